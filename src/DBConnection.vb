@@ -68,5 +68,11 @@ Public Class DBConnection
     Sub Close()
         conn_.Close()
     End Sub
+    ' Команда на этом же соединении (открывается при необходимости) - для запросов с параметрами "?"
+    Protected Function NewCommand(query As String) As OleDbCommand
+        OpenConnectDB()
+        NewCommand = conn_.CreateCommand()
+        NewCommand.CommandText = query
+    End Function
 
 End Class

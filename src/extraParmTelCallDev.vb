@@ -346,7 +346,7 @@ Public Class extraParmTelCallDev
     ''' </summary>
     Private Sub valuePassword_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles valueRepeatPasswd.KeyPress, valuePassword.KeyPress
         ' запрещение вводить пробелы
-        If Asc(e.KeyChar) = Keys.Space Then
+        If Asc(e.KeyChar) = System.Windows.Forms.Keys.Space Then
             e.KeyChar = ""
         End If
     End Sub

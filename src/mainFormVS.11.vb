@@ -58,7 +58,7 @@ Partial Public Class mainFormVS
 
         ' Tactic 2 drops the key section; other tactics keep what the caller set.
         If (numTaktik = 2) Then
-            configDateDevice.sectionKey = vbNullString
+            configDateDevice.sectionKey = Nothing
         End If
         ' Each zone flag is stored as MODE(k) And (1 << j), so it holds that bit's weight, not 1.
         ' MODE(5) = 32 gives zone 6 (j = 5) the value 32 and every other zone 0. TYPES needs at
@@ -162,7 +162,7 @@ Partial Public Class mainFormVS
         configDateDevice.sectionPK.D4 = 0      'задержка на опрос пожарных зон
         configDateDevice.sectionPK.D1 = 1      'реакция ШС на срабатывание любого извещателя 1-я тактика 
         configDateDevice.sectionPK.logicDOUBLE = _Double
-        configDateDevice.sectionKey = vbNullString
+        configDateDevice.sectionKey = Nothing
         ' Tactic 1 puts zones 3 to 5 in the first partition. MODE(0) = 1 sets the exit/entry delay
         ' flag on zone 1 only.
         CalckTactic(pName, pТ, 1)
@@ -214,7 +214,7 @@ Partial Public Class mainFormVS
         configDateDevice.sectionPK.D4 = 0      'задержка на опрос пожарных зон
         configDateDevice.sectionPK.D1 = 1      'реакция ШС на срабатывание любого извещателя 1-я тактика 
         configDateDevice.sectionPK.logicDOUBLE = _Double
-        configDateDevice.sectionKey = vbNullString
+        configDateDevice.sectionKey = Nothing
         CalckTactic(pName, pТ, 5)
 
         ДляДомаИОфисаВариант3ToolStripMenuItem.BackColor = Color.MistyRose
@@ -268,7 +268,7 @@ Partial Public Class mainFormVS
         configDateDevice.sectionPK.D4 = 0 'задержка на опрос пожарных зон
         configDateDevice.sectionPK.D5 = d5 'время отрытия двери таммбурка
         configDateDevice.sectionPK.logicDOUBLE = _Double
-        configDateDevice.sectionKey = vbNullString
+        configDateDevice.sectionKey = Nothing
         ' Tactic 8 is not 1, 5 or 7, so every zone gets partition code 0.
         CalckTactic(pName, pТ, 8)
 

@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Data.OleDb
-Imports System.String
 Partial Public Class mainFormVS
     Inherits System.Windows.Forms.Form
 
@@ -74,7 +73,7 @@ Partial Public Class mainFormVS
         Dim path As String = ""
         Dim pathToDB As String = ""
         Dim pos As Integer = 0
-        path = My.Application.Info.DirectoryPath()
+        path = My.Application.Info.DirectoryPath().Replace("/", "\")
         ' Each InStrRev/Mid pair drops the last folder, so the three pairs climb three levels:
         ' "C:\Prog\App\bin\Debug" becomes "C:\Prog", and the database is then looked for at
         ' "C:\Prog\DB_VGSM2019\ZalrariaGSM.vdb". The application directory needs at least three

@@ -116,7 +116,7 @@ Partial Public Class mainFormVS
       End If
     End If
     If Not tableAllDevices.CurrentRow Is Nothing Then
-      typeDev = CStr(tableAllDevices.Item(2, tableAllDevices.SelectedRows(0).Index).Value)
+      typeDev = CStr(tableAllDevices.Item(2, tableAllDevices.CurrentRow.Index).Value)
       num_tail = dataIO_DB.ConvTypeDeviceTextToDig(typeDev, numOrderTypeDevice)
       ' Because 8 and up is tested first, the next branch is reached only for type 7. Every type
       ' from 4 up enables the journal and temperature menus and shows column 12.

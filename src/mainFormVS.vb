@@ -144,7 +144,6 @@ Partial Public Class mainFormVS
     ''' Inclusive limits for temperature values, spanning 180 units from lowest to highest.
     ''' </summary>
     Const minTemp As Integer = -55
-    Const maxTemp As Integer = 125
 
     ''' <summary>
     ''' Each group pairs a version with a revision; the suffix after the name (none, 2, 369BM) picks

@@ -1,0 +1,362 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class extParmFireZon
+    Inherits System.Windows.Forms.Form
+
+    'Форма переопределяет dispose для очистки списка компонентов.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Является обязательной для конструктора форм Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'Примечание: следующая процедура является обязательной для конструктора форм Windows Forms
+    'Для ее изменения используйте конструктор форм Windows Form.  
+    'Не изменяйте ее в редакторе исходного кода.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(extParmFireZon))
+        Me.btnDefault = New System.Windows.Forms.Button()
+        Me.btnOk = New System.Windows.Forms.Button()
+        Me.btnCancel = New System.Windows.Forms.Button()
+        Me.btnChange = New System.Windows.Forms.Button()
+        Me.lbRele = New System.Windows.Forms.Label()
+        Me.lbSMS = New System.Windows.Forms.Label()
+        Me.lbChbAutoset = New System.Windows.Forms.Label()
+        Me.lbChb24hour = New System.Windows.Forms.Label()
+        Me.lbTailBigJobPower = New System.Windows.Forms.Label()
+        Me.panelCtrlEnabled = New System.Windows.Forms.Panel()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox()
+        Me.chbAutoset = New System.Windows.Forms.CheckBox()
+        Me.chb24hour = New System.Windows.Forms.CheckBox()
+        Me.tailBigJobPower = New System.Windows.Forms.CheckBox()
+        Me.valueSMS = New System.Windows.Forms.TextBox()
+        Me.numbersRele = New System.Windows.Forms.Label()
+        Me.chbRele1 = New System.Windows.Forms.CheckBox()
+        Me.chbRele2 = New System.Windows.Forms.CheckBox()
+        Me.chbRele3 = New System.Windows.Forms.CheckBox()
+        Me.chbRele4 = New System.Windows.Forms.CheckBox()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.panelCtrlEnabled.SuspendLayout()
+        Me.GroupBox2.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'btnDefault
+        '
+        Me.btnDefault.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnDefault.Location = New System.Drawing.Point(365, 279)
+        Me.btnDefault.Name = "btnDefault"
+        Me.btnDefault.Size = New System.Drawing.Size(97, 36)
+        Me.btnDefault.TabIndex = 129
+        Me.btnDefault.Text = "Исходные значения"
+        Me.btnDefault.UseVisualStyleBackColor = True
+        '
+        'btnOk
+        '
+        Me.btnOk.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnOk.Enabled = False
+        Me.btnOk.Location = New System.Drawing.Point(173, 279)
+        Me.btnOk.Name = "btnOk"
+        Me.btnOk.Size = New System.Drawing.Size(75, 36)
+        Me.btnOk.TabIndex = 128
+        Me.btnOk.Text = "Применить"
+        Me.btnOk.UseVisualStyleBackColor = True
+        '
+        'btnCancel
+        '
+        Me.btnCancel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnCancel.Enabled = False
+        Me.btnCancel.Location = New System.Drawing.Point(93, 279)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(74, 36)
+        Me.btnCancel.TabIndex = 127
+        Me.btnCancel.Text = "Отменить"
+        Me.btnCancel.UseVisualStyleBackColor = True
+        '
+        'btnChange
+        '
+        Me.btnChange.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnChange.Location = New System.Drawing.Point(14, 279)
+        Me.btnChange.Name = "btnChange"
+        Me.btnChange.Size = New System.Drawing.Size(74, 36)
+        Me.btnChange.TabIndex = 126
+        Me.btnChange.Text = "Изменить (добавить)"
+        Me.btnChange.UseVisualStyleBackColor = True
+        '
+        'lbRele
+        '
+        Me.lbRele.AutoSize = True
+        Me.lbRele.BackColor = System.Drawing.SystemColors.ControlLight
+        Me.lbRele.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.lbRele.Location = New System.Drawing.Point(26, 229)
+        Me.lbRele.Name = "lbRele"
+        Me.lbRele.Size = New System.Drawing.Size(195, 13)
+        Me.lbRele.TabIndex = 195
+        Me.lbRele.Text = "Назначение на реле ( Реле 1, 2, 3, 4 )"
+        '
+        'lbSMS
+        '
+        Me.lbSMS.AutoSize = True
+        Me.lbSMS.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.lbSMS.Location = New System.Drawing.Point(26, 181)
+        Me.lbSMS.Name = "lbSMS"
+        Me.lbSMS.Size = New System.Drawing.Size(36, 13)
+        Me.lbSMS.TabIndex = 194
+        Me.lbSMS.Text = "SMS :"
+        '
+        'lbChbAutoset
+        '
+        Me.lbChbAutoset.AutoSize = True
+        Me.lbChbAutoset.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.lbChbAutoset.Location = New System.Drawing.Point(13, 18)
+        Me.lbChbAutoset.Name = "lbChbAutoset"
+        Me.lbChbAutoset.Size = New System.Drawing.Size(130, 13)
+        Me.lbChbAutoset.TabIndex = 204
+        Me.lbChbAutoset.Text = "Тактика ""Автовзятие"""
+        '
+        'lbChb24hour
+        '
+        Me.lbChb24hour.AutoSize = True
+        Me.lbChb24hour.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.lbChb24hour.Location = New System.Drawing.Point(13, 63)
+        Me.lbChb24hour.Name = "lbChb24hour"
+        Me.lbChb24hour.Size = New System.Drawing.Size(144, 13)
+        Me.lbChb24hour.TabIndex = 205
+        Me.lbChb24hour.Text = "Тактика ""Круглосуточный"""
+        '
+        'lbTailBigJobPower
+        '
+        Me.lbTailBigJobPower.AutoSize = True
+        Me.lbTailBigJobPower.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.lbTailBigJobPower.Location = New System.Drawing.Point(13, 109)
+        Me.lbTailBigJobPower.Name = "lbTailBigJobPower"
+        Me.lbTailBigJobPower.Size = New System.Drawing.Size(150, 13)
+        Me.lbTailBigJobPower.TabIndex = 206
+        Me.lbTailBigJobPower.Text = "Шлейф повышенной мощности"
+        '
+        'panelCtrlEnabled
+        '
+        Me.panelCtrlEnabled.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.panelCtrlEnabled.Controls.Add(Me.Label1)
+        Me.panelCtrlEnabled.Controls.Add(Me.GroupBox2)
+        Me.panelCtrlEnabled.Controls.Add(Me.valueSMS)
+        Me.panelCtrlEnabled.Enabled = False
+        Me.panelCtrlEnabled.Location = New System.Drawing.Point(349, 9)
+        Me.panelCtrlEnabled.Name = "panelCtrlEnabled"
+        Me.panelCtrlEnabled.Size = New System.Drawing.Size(124, 196)
+        Me.panelCtrlEnabled.TabIndex = 206
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(12, 141)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(103, 13)
+        Me.Label1.TabIndex = 204
+        Me.Label1.Text = "________________"
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.BackColor = System.Drawing.SystemColors.ControlLight
+        Me.GroupBox2.Controls.Add(Me.chbAutoset)
+        Me.GroupBox2.Controls.Add(Me.chb24hour)
+        Me.GroupBox2.Controls.Add(Me.tailBigJobPower)
+        Me.GroupBox2.Location = New System.Drawing.Point(15, 2)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(99, 134)
+        Me.GroupBox2.TabIndex = 0
+        Me.GroupBox2.TabStop = False
+        '
+        'chbAutoset
+        '
+        Me.chbAutoset.AutoSize = True
+        Me.chbAutoset.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.chbAutoset.Location = New System.Drawing.Point(43, 17)
+        Me.chbAutoset.Name = "chbAutoset"
+        Me.chbAutoset.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.chbAutoset.Size = New System.Drawing.Size(15, 14)
+        Me.chbAutoset.TabIndex = 192
+        Me.chbAutoset.UseVisualStyleBackColor = True
+        '
+        'chb24hour
+        '
+        Me.chb24hour.AutoSize = True
+        Me.chb24hour.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.chb24hour.Location = New System.Drawing.Point(43, 62)
+        Me.chb24hour.Name = "chb24hour"
+        Me.chb24hour.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.chb24hour.Size = New System.Drawing.Size(15, 14)
+        Me.chb24hour.TabIndex = 193
+        Me.chb24hour.UseVisualStyleBackColor = True
+        '
+        'tailBigJobPower
+        '
+        Me.tailBigJobPower.AutoSize = True
+        Me.tailBigJobPower.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.tailBigJobPower.Location = New System.Drawing.Point(43, 107)
+        Me.tailBigJobPower.Name = "tailBigJobPower"
+        Me.tailBigJobPower.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.tailBigJobPower.Size = New System.Drawing.Size(15, 14)
+        Me.tailBigJobPower.TabIndex = 194
+        Me.tailBigJobPower.UseVisualStyleBackColor = True
+        '
+        'valueSMS
+        '
+        Me.valueSMS.BackColor = System.Drawing.SystemColors.Menu
+        Me.valueSMS.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.valueSMS.Location = New System.Drawing.Point(15, 171)
+        Me.valueSMS.MaxLength = 15
+        Me.valueSMS.Name = "valueSMS"
+        Me.valueSMS.Size = New System.Drawing.Size(97, 20)
+        Me.valueSMS.TabIndex = 196
+        '
+        'numbersRele
+        '
+        Me.numbersRele.AutoSize = True
+        Me.numbersRele.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.numbersRele.Location = New System.Drawing.Point(367, 219)
+        Me.numbersRele.Name = "numbersRele"
+        Me.numbersRele.Size = New System.Drawing.Size(94, 13)
+        Me.numbersRele.TabIndex = 202
+        Me.numbersRele.Text = "1       2       3       4"
+        '
+        'chbRele1
+        '
+        Me.chbRele1.AutoSize = True
+        Me.chbRele1.BackColor = System.Drawing.SystemColors.ControlLight
+        Me.chbRele1.Enabled = False
+        Me.chbRele1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.chbRele1.Location = New System.Drawing.Point(367, 235)
+        Me.chbRele1.Name = "chbRele1"
+        Me.chbRele1.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.chbRele1.Size = New System.Drawing.Size(15, 14)
+        Me.chbRele1.TabIndex = 199
+        Me.chbRele1.UseVisualStyleBackColor = False
+        '
+        'chbRele2
+        '
+        Me.chbRele2.AutoSize = True
+        Me.chbRele2.BackColor = System.Drawing.SystemColors.ControlLight
+        Me.chbRele2.Enabled = False
+        Me.chbRele2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.chbRele2.Location = New System.Drawing.Point(393, 235)
+        Me.chbRele2.Name = "chbRele2"
+        Me.chbRele2.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.chbRele2.Size = New System.Drawing.Size(15, 14)
+        Me.chbRele2.TabIndex = 201
+        Me.chbRele2.UseVisualStyleBackColor = False
+        '
+        'chbRele3
+        '
+        Me.chbRele3.AutoSize = True
+        Me.chbRele3.BackColor = System.Drawing.SystemColors.ControlLight
+        Me.chbRele3.Enabled = False
+        Me.chbRele3.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.chbRele3.Location = New System.Drawing.Point(420, 235)
+        Me.chbRele3.Name = "chbRele3"
+        Me.chbRele3.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.chbRele3.Size = New System.Drawing.Size(15, 14)
+        Me.chbRele3.TabIndex = 200
+        Me.chbRele3.UseVisualStyleBackColor = False
+        '
+        'chbRele4
+        '
+        Me.chbRele4.AutoSize = True
+        Me.chbRele4.BackColor = System.Drawing.SystemColors.ControlLight
+        Me.chbRele4.Enabled = False
+        Me.chbRele4.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.chbRele4.Location = New System.Drawing.Point(446, 235)
+        Me.chbRele4.Name = "chbRele4"
+        Me.chbRele4.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.chbRele4.Size = New System.Drawing.Size(15, 14)
+        Me.chbRele4.TabIndex = 211
+        Me.chbRele4.UseVisualStyleBackColor = False
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(12, 148)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(295, 13)
+        Me.Label2.TabIndex = 209
+        Me.Label2.Text = "________________________________________________"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.BackColor = System.Drawing.SystemColors.ControlLight
+        Me.GroupBox1.Controls.Add(Me.lbChbAutoset)
+        Me.GroupBox1.Controls.Add(Me.lbChb24hour)
+        Me.GroupBox1.Controls.Add(Me.lbTailBigJobPower)
+        Me.GroupBox1.Location = New System.Drawing.Point(12, 9)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(295, 134)
+        Me.GroupBox1.TabIndex = 210
+        Me.GroupBox1.TabStop = False
+        '
+        'extParmFireZon
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(485, 327)
+        Me.Controls.Add(Me.chbRele4)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.lbSMS)
+        Me.Controls.Add(Me.panelCtrlEnabled)
+        Me.Controls.Add(Me.numbersRele)
+        Me.Controls.Add(Me.btnDefault)
+        Me.Controls.Add(Me.chbRele1)
+        Me.Controls.Add(Me.btnOk)
+        Me.Controls.Add(Me.chbRele2)
+        Me.Controls.Add(Me.lbRele)
+        Me.Controls.Add(Me.chbRele3)
+        Me.Controls.Add(Me.btnCancel)
+        Me.Controls.Add(Me.btnChange)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "extParmFireZon"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "Дополнительные параметры пожарной зоны:"
+        Me.panelCtrlEnabled.ResumeLayout(False)
+        Me.panelCtrlEnabled.PerformLayout()
+        Me.GroupBox2.ResumeLayout(False)
+        Me.GroupBox2.PerformLayout()
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents btnDefault As System.Windows.Forms.Button
+    Friend WithEvents btnOk As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btnChange As System.Windows.Forms.Button
+    Friend WithEvents lbRele As System.Windows.Forms.Label
+    Friend WithEvents lbSMS As System.Windows.Forms.Label
+    Friend WithEvents lbChbAutoset As System.Windows.Forms.Label
+    Friend WithEvents lbChb24hour As System.Windows.Forms.Label
+    Friend WithEvents lbTailBigJobPower As System.Windows.Forms.Label
+    Friend WithEvents panelCtrlEnabled As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents chbAutoset As System.Windows.Forms.CheckBox
+    Friend WithEvents chb24hour As System.Windows.Forms.CheckBox
+    Friend WithEvents tailBigJobPower As System.Windows.Forms.CheckBox
+    Friend WithEvents valueSMS As System.Windows.Forms.TextBox
+    Friend WithEvents numbersRele As System.Windows.Forms.Label
+    Friend WithEvents chbRele1 As System.Windows.Forms.CheckBox
+    Friend WithEvents chbRele2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chbRele3 As System.Windows.Forms.CheckBox
+    Friend WithEvents chbRele4 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+End Class

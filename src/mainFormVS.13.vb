@@ -1,0 +1,57 @@
+Partial Public Class mainFormVS
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Applies the "Вид программы" options of childSetting: the zone table's "Наименование" and
+    ''' "Параметры" columns, and, when isResize is set, the splitters fitted to the grids' rows
+    ''' (по высоте) and to the phone grid's columns (по ширине).
+    ''' </summary>
+    Private Sub ReSizeTable(ByVal isResize As Boolean)
+        tableZones.Columns(3).Visible = childSetting.chbIsColmnNames.Checked
+        tableZones.Columns(4).Visible = childSetting.chbIsColmnParmtrs.Checked
+        If Not isResize Then Return
+        If childSetting.cbAllTablesAlwaysVisible.Checked Then
+            FitSplitter(SplitVtlDevice, NeededHeight(tableAllDevices) - tableAllDevices.Height)
+        End If
+        If childSetting.cbAllTablesAlwaysVisibleHz.Checked Then
+            FitSplitter(SplitHztDevZone, tableTel_GrpEvents.Columns.GetColumnsWidth(DataGridViewElementStates.Visible) _
+                        + tableTel_GrpEvents.RowHeadersWidth + SystemInformation.VerticalScrollBarWidth + 3 - tableTel_GrpEvents.Width)
+        End If
+        ReSizeTableDivisionsAndZones()
+    End Sub
+
+    ''' <summary>
+    ''' Fits the partition grid to its rows, so that the zone grid below gets the rest.
+    ''' </summary>
+    Private Sub ReSizeTableDivisionsAndZones()
+        If childSetting.cbAllTablesAlwaysVisible.Checked Then
+            FitSplitter(SplitVtlDivisionZones, NeededHeight(tableDivisions) - tableDivisions.Height)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The height that shows every row; an empty grid keeps room for two rows.
+    ''' </summary>
+    Private Function NeededHeight(ByVal table As DataGridView) As Integer
+        Return table.ColumnHeadersHeight + Math.Max(table.Rows.GetRowsHeight(DataGridViewElementStates.Visible), table.RowTemplate.Height * 2) + 3
+    End Function
+
+    ''' <summary>
+    ''' Moves the splitter by delta pixels, kept within the panels' minimum sizes.
+    ''' </summary>
+    Private Sub FitSplitter(ByVal split As SplitContainer, ByVal delta As Integer)
+        Dim size As Integer = If(split.Orientation = Orientation.Horizontal, split.Height, split.Width)
+        Dim maxDistance As Integer = size - split.Panel2MinSize - split.SplitterWidth
+        If maxDistance < split.Panel1MinSize Then Return
+        split.SplitterDistance = Math.Max(split.Panel1MinSize, Math.Min(maxDistance, split.SplitterDistance + delta))
+    End Sub
+
+    ''' <summary>
+    ''' Replaces the zone-number choices in column 12 of one phone row with listNumbersZone.
+    ''' </summary>
+    Private Sub ListNumZoneForTelephCall(ByVal numRow As Integer, ByVal listNumbersZone() As String)
+        Dim cboxCell As DataGridViewComboBoxCell = tableTel_GrpEvents.Rows(numRow).Cells(12)
+        cboxCell.Items.Clear()
+        cboxCell.Items.AddRange(listNumbersZone)
+    End Sub
+End Class

@@ -1,0 +1,165 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+Imports Mono.Data.Sqlite
+
+''' <summary>
+''' Runs test code on one long-lived UI thread: the program's default form instances belong to the
+''' thread that made them, as they do in the running program.
+''' </summary>
+Public Module Ui
+    Private ReadOnly work As New BlockingCollection(Of Action)
+    Private uiThread As Thread
+
+    Public Sub Run(ByVal action As Action)
+        If uiThread Is Nothing Then
+            uiThread = New Thread(Sub()
+                                      For Each item In work.GetConsumingEnumerable()
+                                          item()
+                                      Next
+                                  End Sub)
+            uiThread.SetApartmentState(ApartmentState.STA)
+            uiThread.IsBackground = True
+            uiThread.Start()
+        End If
+        Dim failure As Exception = Nothing
+        Dim done As New ManualResetEventSlim
+        work.Add(Sub()
+                     Try
+                         action()
+                     Catch ex As Exception
+                         failure = ex
+                     Finally
+                         done.Set()
+                     End Try
+                 End Sub)
+        done.Wait()
+        If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>Lets the UI thread handle what is queued, for about ms milliseconds.</summary>
+    Public Sub Pump(Optional ByVal ms As Integer = 50)
+        Dim until = DateTime.Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            Thread.Sleep(5)
+        Loop While DateTime.Now < until
+    End Sub
+
+    ''' <summary>The main form as the program makes it: the default instance, shown.</summary>
+    Public Function StartMainForm() As AllaLin.mainFormVS
+        Dim form = AllaLin.My.MyProject.Forms.mainFormVS
+        form.Show()
+        Pump()
+        Return form
+    End Function
+
+    Public Sub CloseMainForm()
+        If AllaLin.My.MyProject.Forms.m_mainFormVS IsNot Nothing Then
+            AllaLin.My.MyProject.Forms.mainFormVS = Nothing
+        End If
+    End Sub
+
+    ''' <summary>Calls a private member of the program, as its own events do.</summary>
+    Public Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
+    End Function
+
+    Public Function Field(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(target)
+    End Function
+End Module
+
+''' <summary>
+''' Answers the modal message boxes the program opens: a UI-thread timer finds each one, records
+''' its text and presses the button that the test's answer names.
+''' </summary>
+Public Class Dialogs
+    Implements IDisposable
+    Public ReadOnly Texts As New List(Of String)
+    Private ReadOnly timer As New System.Windows.Forms.Timer With {.Interval = 100}
+    Private ReadOnly answer As Func(Of String, DialogResult)
+
+    Public Sub New(Optional ByVal answer As Func(Of String, DialogResult) = Nothing)
+        Me.answer = If(answer, Function(text) DialogResult.OK)
+        AddHandler timer.Tick, AddressOf Tick
+        timer.Start()
+    End Sub
+
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If form.GetType().Name = "MessageBoxForm" AndAlso form.Visible Then
+                Dim text = CStr(form.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form))
+                Texts.Add(text)
+                Console.WriteLine("MSGBOX: " & text)
+                form.DialogResult = answer(text)
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+    End Sub
+End Class
+
+''' <summary>
+''' The tests' own database, where the program looks for it from the tests' folder: three folders
+''' above the runner, in tests/DB_VGSM2019, made from the schema that ships with the program.
+''' </summary>
+Public Module TestDb
+    Public ReadOnly Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", ".."))
+    Public ReadOnly FilePath As String = Path.Combine(Root, "DB_VGSM2019", "ZalrariaGSM.vdb")
+    Public ReadOnly SchemaPath As String = Path.Combine(Root, "..", "src", "DB_VGSM2019", "ZalrariaGSM.sql")
+
+    Public Sub Create(Optional ByVal version As String = "2.0")
+        Directory.CreateDirectory(Path.GetDirectoryName(FilePath))
+        If File.Exists(FilePath) Then File.Delete(FilePath)
+        Exec(File.ReadAllText(SchemaPath))
+        Exec("UPDATE База SET ВерсияБазы = @p0", version)
+    End Sub
+
+    Public Sub Exec(ByVal sql As String, ParamArray values() As Object)
+        Using conn = Open(), cmd = Command(conn, sql, values)
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Public Function Scalar(ByVal sql As String, ParamArray values() As Object) As Object
+        Using conn = Open(), cmd = Command(conn, sql, values)
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Function Open() As SqliteConnection
+        Dim conn As New SqliteConnection("Data Source=" & FilePath)
+        conn.Open()
+        Return conn
+    End Function
+
+    Private Function Command(ByVal conn As SqliteConnection, ByVal sql As String, ByVal values() As Object) As SqliteCommand
+        Dim cmd As New SqliteCommand(sql, conn)
+        For i = 0 To values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, values(i))
+        Next
+        Return cmd
+    End Function
+End Module
+
+''' <summary>Devices put into the tests' database through the program's own data layer.</summary>
+Public Module Seed
+    Public Function Db() As AllaLin.workWithDB
+        Return New AllaLin.workWithDB("Provider= Microsoft.Jet.OLEDB.4.0; Data Source=" & TestDb.FilePath)
+    End Function
+
+    ''' <summary>A device of the program's type with its phones, partitions and zones, as
+    ''' CreateNewDeviceTelCalls makes it; returns its code.</summary>
+    Public Function Device(ByVal data As AllaLin.workWithDB, ByVal ordinal As UInteger, ByVal number As String, ByVal phone As String) As UInteger
+        Dim order As Integer
+        Dim code = CUInt(data.InsertNewDeviceToDB1(ordinal, data.ConvTypeDeviceTextToDig(AllaLin.PrjConstants.typesDevice(7), order), number, phone, data.GetOnlyDigitInStr(phone), ""))
+        data.InsertNewTelCalls(code, False)
+        data.InsertNewDivisions(code)
+        data.InsertNewZones(code)
+        Return code
+    End Function
+End Module
