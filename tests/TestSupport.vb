@@ -66,6 +66,17 @@ Public Module Ui
         Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
     End Function
 
+    ''' <summary>Presses a control as a user does: mouse down, mouse up, click.</summary>
+    Public Sub Press(ByVal control As Control)
+        If Not control.Enabled OrElse Not control.Visible Then Throw New InvalidOperationException(control.Name & " cannot be pressed")
+        Dim args As New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)
+        For Each name In {"OnMouseDown", "OnMouseUp"}
+            GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, New Object() {args})
+        Next
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, New Object() {EventArgs.Empty})
+        Pump()
+    End Sub
+
     Public Function Field(ByVal target As Object, ByVal name As String) As Object
         Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(target)
     End Function
@@ -87,8 +98,21 @@ Public Class Dialogs
         timer.Start()
     End Sub
 
+    Private ReadOnly formActions As New List(Of KeyValuePair(Of Type, Action(Of Form)))
+    Private ReadOnly handled As New HashSet(Of Form)
+
+    ''' <summary>The test's part in a modal form of the program, once each time it is shown.</summary>
+    Public Function OnForm(Of T As Form)(ByVal action As Action(Of T)) As Dialogs
+        formActions.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) action(DirectCast(f, T))))
+        Return Me
+    End Function
+
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+        handled.RemoveWhere(Function(f) Not f.Visible)
         For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            For Each pair In formActions
+                If form.GetType() Is pair.Key AndAlso form.Visible AndAlso handled.Add(form) Then pair.Value(form)
+            Next
             If form.GetType().Name = "MessageBoxForm" AndAlso form.Visible Then
                 Dim text = CStr(form.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form))
                 Texts.Add(text)
