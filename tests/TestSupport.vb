@@ -111,7 +111,7 @@ Public Class Dialogs
         handled.RemoveWhere(Function(f) Not f.Visible)
         For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
             For Each pair In formActions
-                If form.GetType() Is pair.Key AndAlso form.Visible AndAlso handled.Add(form) Then pair.Value(form)
+                If form.GetType() Is pair.Key AndAlso form.Visible AndAlso handled.Add(form) Then pair.Value.Invoke(form)
             Next
             If form.GetType().Name = "MessageBoxForm" AndAlso form.Visible Then
                 Dim text = CStr(form.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form))
