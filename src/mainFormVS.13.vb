@@ -21,6 +21,18 @@ Partial Public Class mainFormVS
     End Sub
 
     ''' <summary>
+    ''' "Вид программы": показывает форму настроек; по "Применить" применяет её опции к таблицам.
+    ''' </summary>
+    Private Sub menuImagePro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuImagePro.Click, ВидПрограммыToolStripMenuItem.Click
+        If childSetting.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
+        ReSizeTable(True)
+        ' столбец "Параметры" заполняется при чтении зон, поэтому зоны прибора перечитываются
+        If tableAllDevices.RowCount > 0 Then
+            selectZones(False, tableAllDevices(0, tableAllDevices.CurrentRow.Index).Value, tableZones.CurrentRow.Index)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Fits the partition grid to its rows, so that the zone grid below gets the rest.
     ''' </summary>
     Private Sub ReSizeTableDivisionsAndZones()
