@@ -30,9 +30,9 @@ Partial Public Class mainFormVS
         ' From here any error jumps to label 1, which reopens the database connection and restores
         ' the cursor.
         On Error GoTo 1
-        ' A return value of 1 means the user cancelled the choice of path; an empty path means the
-        ' default copy path is used.
-        If (CreatePathNameDB(pathToNewDB) = 1) Then
+        ' A return value of -111 means the user kept the existing file at the chosen path; a
+        ' cancelled choice of path gives the default copy path.
+        If (CreatePathNameDB(pathToNewDB) = -111) Then
             MsgBox("Копирование базы прервано пользователем!", MsgBoxStyle.Information, "")
             Exit Sub
         End If
