@@ -409,6 +409,14 @@ Partial Public Class mainFormVS
 
     End Sub
 
+    ''' <summary>
+    ''' Закрытие главного окна делает то же, что "Выход": БД сверх limSizeDB сжимается. Программа
+    ''' затем завершается сама, после закрытия главной формы.
+    ''' </summary>
+    Private Sub mainFormVS_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        checkLimSizeDB()
+    End Sub
+
 #Region "Выбор тактики"
     ''' <summary>
     ''' Resets every scenario item to the default green.
