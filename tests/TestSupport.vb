@@ -187,3 +187,31 @@ Public Module Seed
         Return code
     End Function
 End Module
+
+''' <summary>
+''' Answers the program's file dialogs (Mono's own dialog form), once each time one is shown: types
+''' the file name and presses its save/open button, or presses Cancel when the name is Nothing.
+''' </summary>
+Public Class FileDialogs
+    Implements IDisposable
+    Private ReadOnly timer As New System.Windows.Forms.Timer With {.Interval = 100}
+    Private ReadOnly handled As New HashSet(Of Form)
+
+    Public Sub New(ByVal fileName As String)
+        AddHandler timer.Tick, Sub()
+                                   handled.RemoveWhere(Function(f) Not f.Visible)
+                                   For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If form.GetType().Name <> "DialogForm" OrElse Not form.Visible OrElse Not handled.Add(form) Then Continue For
+                                       Dim dialog = Ui.Field(form, "owner")
+                                       Dim member = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialog)
+                                       If fileName IsNot Nothing Then DirectCast(member("fileNameComboBox"), ComboBox).Text = fileName
+                                       Ui.Press(DirectCast(member(If(fileName Is Nothing, "cancelButton", "openSaveButton")), Button))
+                                   Next
+                               End Sub
+        timer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+    End Sub
+End Class
