@@ -171,7 +171,7 @@ Partial Public Class mainFormVS
         MsgBox("Установлена конфигурация прибора: 'Надежная охрана'.", vbOKOnly, "Выбор конфигурации")
 
     End Sub
-    Private Sub ДляДомаИОфисаВариант3ToolStripMenuItem_Click__(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ДляДомаИОфисаВариант3ToolStripMenuItem_Click__(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ДляДомаИОфисаВариант3ToolStripMenuItem.Click, iconForHomeOffice3.Click
         Dim d5, _Double As Byte
         Dim nD As Integer
         Dim typeDevice As String
@@ -222,6 +222,54 @@ Partial Public Class mainFormVS
         MsgBox("Установлена конфигурация прибора: 'Для дома и офиса, вариант 3'.", vbOKOnly, "")
 
 
+    End Sub
+    ''' <summary>
+    ''' Общая часть конфигураций 2, 4, 5 и 6: вопрос, заполнение configDateDevice.sectionPK, CalckTactic,
+    ''' выключение термостабилизации (реле 2 занято тактикой), цвет пункта меню и сообщение.
+    ''' </summary>
+    Private Sub SetConfigDevice(ByVal nameConf As String, ByVal itemMenu As ToolStripMenuItem, ByVal zT() As Byte, ByVal zM() As UInteger, ByVal zP() As UInteger, ByVal pТ() As UInteger, ByVal rL(,) As UInteger, ByVal d2 As Byte, ByVal numTaktik As UInteger)
+        Dim pName() As String = {" ", " ", " ", " "}
+        Dim nD As Integer = tableAllDevices.Item(0, tableAllDevices.CurrentRow.Index).Value
+
+        If MsgBox("Выбрана конфигурация прибора: '" + nameConf + "'. Установить её?", vbYesNo, "Выбор конфигурации") = vbNo Then Return
+
+        configDateDevice.sectionPK.TYPES = zT
+        configDateDevice.sectionPK.MODE = zM
+        configDateDevice.sectionPK.PART = zP
+        configDateDevice.sectionPK.RELAY = rL
+        configDateDevice.sectionPK.D5 = 0
+        configDateDevice.sectionPK.D2 = d2     'задержка на вход на постановку охраны
+        configDateDevice.sectionPK.D3 = 2      'задержка на вход на тревогу по нарушению ШС 
+        configDateDevice.sectionPK.D4 = 0      'задержка на опрос пожарных зон
+        configDateDevice.sectionPK.D1 = 1      'реакция ШС на срабатывание любого извещателя 1-я тактика 
+        configDateDevice.sectionPK.logicDOUBLE = 0
+        configDateDevice.sectionKey = Nothing
+        CalckTactic(pName, pТ, numTaktik)
+        TermostabOff(nD)
+
+        itemMenu.BackColor = Color.MistyRose
+
+        MsgBox("Установлена конфигурация прибора: '" + nameConf + "'.", vbOKOnly, "Выбор конфигурации")
+    End Sub
+    'Загородный дом: зоны 1-4 охранные (1 - входная дверь с задержкой), 5 - технологическая (протечка), 6 - пожарная; без разделов
+    Private Sub ЗагородныйДомToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ЗагородныйДомToolStripMenuItem.Click, iconDacha.Click
+        SetConfigDevice("Загородный дом", ЗагородныйДомToolStripMenuItem, New Byte() {0, 0, 0, 0, 3, 2, 0, 0}, New UInteger() {1, 0, 0, 0, 0, 16, 0, 0, 0},
+                        New UInteger() {0, 0, 0, 0}, New UInteger() {4, 4, 4, 4}, New UInteger(,) {{1, 32}, {0, 15}, {13, 16}, {14, 0}}, 3, 2)
+    End Sub
+    'Охрана от пожара: все 6 зон пожарные в пожарном разделе 1, реле 1 - пожар по всем зонам
+    Private Sub ОхранаОтПожараToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ОхранаОтПожараToolStripMenuItem.Click, iconGuardFire.Click
+        SetConfigDevice("Охрана от пожара", ОхранаОтПожараToolStripMenuItem, New Byte() {2, 2, 2, 2, 2, 2, 0, 0}, New UInteger() {0, 0, 0, 0, 0, 0, 0, 0, 0},
+                        New UInteger() {63, 0, 0, 0}, New UInteger() {2, 4, 4, 4}, New UInteger(,) {{1, 63}, {0, 0}, {10, 0}, {14, 0}}, 3, 7)
+    End Sub
+    'Для дома и офиса, вариант 1: все 6 зон охранные (1 - с задержкой) в охранном разделе 1
+    Private Sub ДляДомаИОфисаВариант1ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ДляДомаИОфисаВариант1ToolStripMenuItem.Click, iconForHomeOffice1.Click
+        SetConfigDevice("Для дома и офиса, вариант 1", ДляДомаИОфисаВариант1ToolStripMenuItem, New Byte() {0, 0, 0, 0, 0, 0, 0, 0}, New UInteger() {1, 0, 0, 0, 0, 0, 0, 0, 0},
+                        New UInteger() {63, 0, 0, 0}, New UInteger() {0, 4, 4, 4}, New UInteger(,) {{1, 0}, {0, 63}, {10, 0}, {14, 0}}, 1, 5)
+    End Sub
+    'Для дома и офиса, вариант 2: зоны 1-5 охранные (1 - с задержкой), 6 - пожарная, все в охранном разделе 1
+    Private Sub ДляДомаИОфисаВариант2ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ДляДомаИОфисаВариант2ToolStripMenuItem.Click, iconForHomeOffice2NotMinZone.Click
+        SetConfigDevice("Для дома и офиса, вариант 2", ДляДомаИОфисаВариант2ToolStripMenuItem, New Byte() {0, 0, 0, 0, 0, 2, 0, 0}, New UInteger() {1, 0, 0, 0, 0, 0, 0, 0, 0},
+                        New UInteger() {63, 0, 0, 0}, New UInteger() {0, 4, 4, 4}, New UInteger(,) {{1, 32}, {0, 31}, {10, 0}, {14, 0}}, 1, 7)
     End Sub
     Private Sub ManageHeat(ByVal isOutMassege As Boolean)
 

@@ -93,6 +93,11 @@ Partial Public Class mainFormVS
         ' True asks for confirmation first; the closing message appears either way.
         CntrlHeatProtectFlooding(True)
     End Sub
+
+    'Надежная охрана: пункт меню и значок панели инструментов
+    Private Sub НадежнаяОхранаToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles НадежнаяОхранаToolStripMenuItem.Click, reliableProtection.Click
+        ReliableGuard(True)
+    End Sub
 #End Region
 
 #End Region
