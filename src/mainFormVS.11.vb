@@ -225,7 +225,7 @@ Partial Public Class mainFormVS
     End Sub
     ''' <summary>
     ''' Общая часть конфигураций 2, 4, 5 и 6: вопрос, заполнение configDateDevice.sectionPK, CalckTactic,
-    ''' выключение термостабилизации (реле 2 занято тактикой), цвет пункта меню и сообщение.
+    ''' выключение термостабилизации (как в "Надежной охране": реле 2 отдано тактике), цвет пункта меню и сообщение.
     ''' </summary>
     Private Sub SetConfigDevice(ByVal nameConf As String, ByVal itemMenu As ToolStripMenuItem, ByVal zT() As Byte, ByVal zM() As UInteger, ByVal zP() As UInteger, ByVal pТ() As UInteger, ByVal rL(,) As UInteger, ByVal d2 As Byte, ByVal numTaktik As UInteger)
         Dim pName() As String = {" ", " ", " ", " "}
