@@ -15,6 +15,9 @@ Partial Public Class mainFormVS
         isPressNew = False
 
         tableAllDevices.ReadOnly = True
+        ' Mono: контекст привязки формы создаётся здесь, а не при первом входе в ячейку-список таблицы
+        ' (там его создание завершает правку и стирает значение ячейки)
+        Me.BindingContext = New BindingContext
         ' Jet 4.0 OLE DB connection with the database password taken from prl. It is copied to
         ' connProviderConfig before workWithDB is built from it.
         connProviderConf = "Provider= Microsoft.Jet.OLEDB.4.0; Data Source=" & pathToDBS & ";Jet OLEDB:Database Password=" & prl
@@ -107,6 +110,9 @@ Partial Public Class mainFormVS
                 ' The first device is selected by its id in column 0, and CUInt throws if that
                 ' cell is not numeric.
                 updateAfterSelDevice(True, CUInt(tableAllDevices.Item(0, 0).Value))
+                ' Mono: RowEnter первой строки приходит из Rows.Add, пока тип прибора не записан, -
+                ' повторяем его для заполненной строки (numOrderTypeDevice, seekingLabel, меню)
+                tableAllDevices_RowEnter(tableAllDevices, New DataGridViewCellEventArgs(2, 0))
             End If
         Else
             ' With no devices, every editing control that depends on a selected device is switched
