@@ -93,6 +93,9 @@ Partial Public Class mainFormVS
     ' While isPressNew is set, the remembered selection is not updated and the tables are not
     ' reloaded.
     If Not isPressNew Then
+      ' Mono: выделение переходит на строку после RowEnter (в .NET - до него), а прибор
+      ' здесь и в updateAfterSelDevice берётся из SelectedRows
+      tableAllDevices.Rows(e.RowIndex).Selected = True
       ' nTDevSelect can point past the last row, so the last row's name is used instead.
       If nTDevSelect > tableAllDevices.RowCount - 1 Then
         nameDevSelect = CStr(tableAllDevices.Item(2, tableAllDevices.RowCount - 1).Value)
