@@ -425,6 +425,7 @@ Public Class Keys
         If maxOrdNumRowOnScreen = 0 Then Exit Sub
 
         isPressNewKey = False
+        isPressBtnInput = True ' изменяется ключ (или код-портал ключа), а не вводится новый код портала
         changeKey.Enabled = False
         btnDelKey.Enabled = False
         newKey.Enabled = False
@@ -834,11 +835,12 @@ Public Class Keys
                 sqlZapros = "INSERT INTO Ключи ( НомерКлючаВСистеме, НомерКлючаВПриборе, ТипКлюча,  ИД_КЛЮЧА, ИД_КЛЮЧА_ПОРТАЛ, ФИО, КодЗоны, КодРаздела, КодПользователя ) VALUES ( " + maxOrdNumRowOnScreen.ToString + ", " + (MaxNomerKeyInDevice + numState).ToString + ", " + numStState.ToString + ", '" + valueIDKeySql + "', '" + codePortal + "', '" + nameKeySql + "', " + CodeZoneKey.ToString + ", " + codeSubSystemKey.ToString + ", " + codeUserKey.ToString + ");"
 
                 ' These values repeat the VALUES list of sqlZapros, in the same column order.
-                dataIO_DB.InsertNewKeys(maxOrdNumRowOnScreen.ToString + ", " + (MaxNomerKeyInDevice + numState).ToString + ", " + numStState.ToString + ", '" + valueIDKeySql + "', '" + codePortal + "', '" + nameKeySql + "', " + CodeZoneKey.ToString + ", " + codeSubSystemKey.ToString + ", " + codeUserKey.ToString)
+                keysZone.Item(0, i).Value = dataIO_DB.InsertNewKeys(maxOrdNumRowOnScreen.ToString + ", " + (MaxNomerKeyInDevice + numState).ToString + ", " + numStState.ToString + ", '" + valueIDKeySql + "', '" + codePortal + "', '" + nameKeySql + "', " + CodeZoneKey.ToString + ", " + codeSubSystemKey.ToString + ", " + codeUserKey.ToString)
 
                 changeKey.Enabled = True
                 btnDelKey.Enabled = True
             Else
+                If i > numKeyInTable Then Exit For ' при изменении записывается только текущая строка
                 ' Only a row whose name or ID differs from the values saved on [Изменить] is
                 ' updated.
                 If (recTablKeys(0) <> nameKey) Or (recTablKeys(1) <> valueIDKeyStr) Then

@@ -282,10 +282,12 @@ Partial Public Class workWithDB
     ''' <summary>
     ''' Добавляет ключ. values - список VALUES, собранный Keys (текст уже с удвоенными кавычками), для полей
     ''' НомерКлючаВСистеме, НомерКлючаВПриборе, ТипКлюча, ИД_КЛЮЧА, ИД_КЛЮЧА_ПОРТАЛ, ФИО, КодЗоны, КодРаздела, КодПользователя.
+    ''' Возвращает КодКлюча нового ключа (его строка в таблице ключей получает этот код); 0 - сбой записи.
     ''' </summary>
-    Public Sub InsertNewKeys(values As String)
-        ExecParams("INSERT INTO Ключи (НомерКлючаВСистеме, НомерКлючаВПриборе, ТипКлюча, ИД_КЛЮЧА, ИД_КЛЮЧА_ПОРТАЛ, ФИО, КодЗоны, КодРаздела, КодПользователя) VALUES (" & values & ")")
-    End Sub
+    Public Function InsertNewKeys(values As String) As Integer
+        If ExecParams("INSERT INTO Ключи (НомерКлючаВСистеме, НомерКлючаВПриборе, ТипКлюча, ИД_КЛЮЧА, ИД_КЛЮЧА_ПОРТАЛ, ФИО, КодЗоны, КодРаздела, КодПользователя) VALUES (" & values & ")") <> 1 Then Return 0
+        Return DbInt(ValueParams("SELECT MAX(КодКлюча) FROM Ключи"))
+    End Function
 
     ''' <summary>
     ''' Удаляет ключ с ИД_КЛЮЧА keyId из зоны zoneCode. 0 - строку можно убрать из таблицы (ключ
