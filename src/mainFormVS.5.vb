@@ -375,6 +375,7 @@ Partial Public Class mainFormVS
 
 
         ' после выхода из формы и изменений в ней - обновляем таблицу зон
+        selectDivisions(False, tableAllDevices(0, tableAllDevices.CurrentRow.Index).Value) ' и ключи разделов
         selectZones(False, tableAllDevices(0, tableAllDevices.CurrentRow.Index).Value, tableZones.CurrentRow.Index)
 
         ' Column 6 is rebuilt from column 2 of the key grid as a comma list with a trailing comma,
