@@ -310,7 +310,63 @@ Partial Public Class mainFormVS
     End Sub
 
 
+    ''' <summary>
+    ''' Сохраняет строки телефонов, изменённые после "Изменить (добавить)" (сравнение с recTablAllTelCalls).
+    ''' Сначала проверяются все изменённые строки (как телефон прибора): при ошибке - сообщение,
+    ''' ничего не записывается и таблица остаётся в режиме редактирования.
+    ''' </summary>
     Private Sub btnOkTelDev_Click(sender As Object, e As EventArgs) Handles btnOkTelDev.Click
+        Dim i As Integer
+        Dim ind As Integer
+        Dim strTel As String
+        Dim nText(tableTel_GrpEvents.RowCount - 1) As String    'цифры телефона; Nothing - строка не изменена
+        Dim groupSelect(7) As Char
+        Dim numZoneTel As String
+        Dim V_textSplitTel() As String = {"'"}
+        Dim isChange As Boolean
+
+        tableTel_GrpEvents.EndEdit()
+        For i = 0 To tableTel_GrpEvents.RowCount - 1
+            isChange = CStr(tableTel_GrpEvents(2, i).Value) <> recTablAllTelCalls(i).numTel Or CBool(tableTel_GrpEvents(11, i).Value) <> recTablAllTelCalls(i).prolongTCall _
+                Or CStr(tableTel_GrpEvents(13, i).Value) <> recTablAllTelCalls(i).abonent Or CStr(tableTel_GrpEvents(12, i).Value) <> recTablAllTelCalls(i).numZone
+            For ind = 0 To 7
+                If CChar(tableTel_GrpEvents(indGrTelCall(ind), i).Value) <> recTablAllTelCalls(i).group(ind) Then isChange = True
+            Next
+            If isChange Then
+                strTel = CStr(tableTel_GrpEvents(2, i).Value)
+                If Not CheckDateSimAndLen(strTel, "Номер телефона", V_textSplitTel, maxLengthTelefWDiv) Then Exit Sub
+                nText(i) = dataIO_DB.GetOnlyDigitInStr(strTel)
+                If nText(i) = "error" Then Exit Sub
+                If nText(i).Length > maxLengthTelefWDiv Then
+                    MsgBox("Внимание! Длинна номера телефона (без разделителей) не может превышать " & maxLengthTelefWDiv & " символов !", MsgBoxStyle.OkOnly, "")
+                    Exit Sub
+                End If
+            End If
+        Next
+        For i = 0 To tableTel_GrpEvents.RowCount - 1
+            If nText(i) IsNot Nothing Then
+                For ind = 0 To 7
+                    groupSelect(ind) = CChar(tableTel_GrpEvents(indGrTelCall(ind), i).Value)
+                Next
+                ' "-" (зона не задана) пишется в БД как "0", как при удалении телефона
+                numZoneTel = CStr(tableTel_GrpEvents(12, i).Value)
+                If numZoneTel = "-" Or numZoneTel = "" Then numZoneTel = "0"
+                dataIO_DB.UpdateTelCallsToDB(CUInt(tableTel_GrpEvents(0, i).Value), CUInt(tableTel_GrpEvents(1, i).Value), CStr(tableTel_GrpEvents(2, i).Value),
+                                             nText(i), groupSelect, CBool(tableTel_GrpEvents(11, i).Value), CStr(tableTel_GrpEvents(13, i).Value), numZoneTel)
+            End If
+        Next
+
+        'таблица - в режим просмотра, как при отмене
+        panelMoveTelCall.Enabled = True
+        btnCancelTelDev.Enabled = False
+        btnOkTelDev.Enabled = False
+        btnChgTelDev.Enabled = True
+        btnDelTelDev.Enabled = True
+        tableTel_GrpEvents.ReadOnly = True
+        EnabledOtherTableBtn(1, True)
+        changeStyleDGCombColmn(DataGridViewComboBoxDisplayStyle.Nothing, FlatStyle.Standard)
+        isExitEditRowT = False
+        btnDelAllTelDev.Enabled = True
     End Sub
 
     Private Function ReadFileConfNewDev() As Integer

@@ -335,6 +335,10 @@ Partial Public Class mainFormVS
     Loop
 
     tableTel_GrpEvents.ReadOnly = False
+    ' Mono хранит ReadOnly столбцов, заданный дизайнером при таблице "только чтение" (.NET его не сохраняет)
+    For Each colTel As DataGridViewColumn In tableTel_GrpEvents.Columns
+      colTel.ReadOnly = False
+    Next
     ' Column 1 is kept read-only because delete and reorder use it to locate the stored record.
     tableTel_GrpEvents.Columns(1).ReadOnly = True
     ' The current cell is parked on column 2 while the column styles and zone lists change. It is
