@@ -325,7 +325,7 @@ Partial Public Class mainFormVS
         Dim V_textSplitTel() As String = {"'"}
         Dim isChange As Boolean
 
-        tableTel_GrpEvents.EndEdit()
+        tableTel_GrpEvents.EndEdit()    'значение, ещё не принятое ячейкой (ввод не завершён), принимается
         For i = 0 To tableTel_GrpEvents.RowCount - 1
             isChange = CStr(tableTel_GrpEvents(2, i).Value) <> recTablAllTelCalls(i).numTel Or CBool(tableTel_GrpEvents(11, i).Value) <> recTablAllTelCalls(i).prolongTCall _
                 Or CStr(tableTel_GrpEvents(13, i).Value) <> recTablAllTelCalls(i).abonent Or CStr(tableTel_GrpEvents(12, i).Value) <> recTablAllTelCalls(i).numZone
