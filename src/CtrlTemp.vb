@@ -34,6 +34,8 @@ Public Class CtrlTemp
 #End Region
     '----------------------------------------------------------------------------
     Private Sub CtrlTemp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Код 111 - ни одна кнопка ещё не нажата (как в ExtParamOnDevice_Load): главная форма сохраняет только по коду 2
+        PrjConstants.endBttnPrsExtForm = 111
 
         'Устанавливаем состояния кнопкам + в основном изначальное "выключеное" состояние всей формы (на клиентском месте)
         defaultState()

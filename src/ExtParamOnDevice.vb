@@ -407,6 +407,9 @@ Public Class ExtParamOnDevice
 
         isAltLogicRele = altLogicRele.Checked
 
+        ' Окно "Реле" ставит тот же код кнопки: код этого окна сохраним и вернём, если там не нажато "Применить"
+        Dim endBttnExtForm As Integer = endBttnPrsExtForm
+        endBttnPrsExtForm = 111
         formDevReleConfig.ShowDialog()
 
         ' A box is ticked only when its mask is exactly &H14.
@@ -424,6 +427,8 @@ Public Class ExtParamOnDevice
             If globMaskRele3 = &H14UL Then
                 chbRele3.Checked = True
             End If
+        Else
+            endBttnPrsExtForm = endBttnExtForm
         End If
     End Sub
 
