@@ -328,9 +328,9 @@ Public Class ExtParamOnDevice
         altLogicReleS = altLogicRele.Checked
     End Sub
 
-    Private Sub ExtraOnDevice_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
+    Private Sub ExtraOnDevice_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate, MyBase.FormClosed
         ' The point-access state is copied to the global checkPointAccess each time the window
-        ' loses focus.
+        ' loses focus, and when it closes (Mono without a window manager raises no Deactivate).
         checkPointAccess = modePointAccess.Checked
         Dim k As Boolean = btnChgTelDev.Enabled
     End Sub

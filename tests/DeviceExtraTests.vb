@@ -126,7 +126,7 @@ Public Class DeviceExtraTests
     End Sub
 
     <Fact>
-    Public Sub DoubleRelaySetsRelays1To3ByTheZoneTypeAndDefaultsPutEverythingBack()
+    Public Sub DoubleRelaySetsRelays1To3ByTheZoneTypeAndBack()
         FromStart(True, Sub(form)
                             Extra(form, Sub(f)
                                             Ui.Press(f.btnChgTelDev)
@@ -140,13 +140,35 @@ Public Class DeviceExtraTests
                             Dim seen As New List(Of Object)
                             Extra(form, Sub(f)
                                             seen.Add(f.doubleRele.Checked)
-                                            Ui.Press(f.btnDefaultExtraDev)
+                                            Ui.Press(f.btnChgTelDev)
+                                            Ui.Press(f.doubleRele)
                                             Ui.Press(f.btnOkTelDev)
                                         End Sub)
                             Assert.Equal(New Object() {True}, seen.ToArray())
                             Assert.Equal(New UInteger() {1, 0, 0, 0, 10, 0, 14, 0}, Relay(form))
+                            Assert.Equal(0, CInt(PrjConstants.configDateDevice.sectionPK.logicDOUBLE))
+                        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DefaultsPutTheParametersRelaysAndZone1Back()
+        FromStart(True, Sub(form)
+                            Extra(form, Sub(f)
+                                            Ui.Press(f.btnChgTelDev)
+                                            f.pauseSetGuard.SelectedIndex = 3
+                                            Ui.Press(f.ctrlExtRPS)
+                                            Ui.Press(f.modePointAccess)
+                                            Ui.Press(f.btnOkTelDev)
+                                        End Sub)
+                            form = Restart()
+                            Extra(form, Sub(f)
+                                            Ui.Press(f.btnDefaultExtraDev)
+                                            Ui.Press(f.btnOkTelDev)
+                                        End Sub)
+                            Assert.Equal(PrjConstants.typesZone(0), form.tableZones(2, 0).Value)
+                            Assert.Equal(New UInteger() {1, 0, 0, 0, 10, 0, 14, 0}, Relay(form))
                             Dim pk = PrjConstants.configDateDevice.sectionPK
-                            Assert.Equal(New Integer() {0, 0, 3, 2, 0, 1, 0}, New Integer() {pk.logicDOUBLE, pk.D5, pk.D2, pk.D3, pk.D4, pk.D1, pk.E2})
+                            Assert.Equal(New Integer() {0, 0, 0, 3, 2, 0, 1, 0, 0}, New Integer() {pk.TYPES(0), pk.MODE(7), pk.D5, pk.D2, pk.D3, pk.D4, pk.D1, pk.E1, pk.E2})
                         End Sub)
     End Sub
 
