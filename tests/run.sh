@@ -3,6 +3,8 @@
 set -e
 cd "$(dirname "$0")"
 dotnet build AllaLin.Tests.vbproj -nologo -v q
+# the panel stand-in, which the panel tests start on a folder of their own
+dotnet build ../stubs/Panel -c Release -nologo -v q
 out=bin/Debug/net48
 set +e
 xvfb-run -a -s "-screen 0 1600x1000x24" env MONO_IOMAP=all \
