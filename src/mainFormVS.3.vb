@@ -101,6 +101,7 @@ Partial Public Class mainFormVS
         ВыборТактикиToolStripMenuItem.Enabled = False
         ToolStripMenuItem1.Enabled = False
         ЗаписьПараметровToolStripMenuItem1.Enabled = False
+        tsbWriteConf.Enabled = False
         ToolStripButton5.Enabled = False
     End Sub
     ''' <summary>

@@ -499,6 +499,7 @@ Partial Public Class mainFormVS
         isExitEditRowD = False
         nTDevSelect = tableAllDevices.SelectedRows.Item(0).Index
         ЗаписьПараметровToolStripMenuItem1.Enabled = True
+        tsbWriteConf.Enabled = True
         err = dataIO_DB.ConvTypeDeviceTextToDig(typeText1, err1)
         ' The temperature menu is enabled only for device type codes 4 to 9.
         If (err1 > 3) And (err1 <= 9) Then КонтрольТемпературыToolStripMenuItem1.Enabled = True Else КонтрольТемпературыToolStripMenuItem1.Enabled = False

@@ -343,6 +343,7 @@ Partial Public Class mainFormVS
 
             EnabledOtherTableBtn(0, True)
             ЗаписьПараметровToolStripMenuItem1.Enabled = True
+            tsbWriteConf.Enabled = True
             ВыборТактикиToolStripMenuItem.Enabled = True
             ReSizeTable(True)
             ToolStripMenuItem1.Enabled = True
