@@ -12,6 +12,9 @@ Partial Public Class mainFormVS
     Private Sub CreateStructConfigDateDevice(ByRef refStructConfDate As configDataType)
         'Инициализация полей массивов структуры общего конфига
         Dim i As Integer
+        ' все поля, не только массивы, - в начальное состояние: строки, которых нет в файле, не берут
+        ' значений предыдущего прибора
+        refStructConfDate = New configDataType
         ' TEL has 10 rows and 10 columns. Column 0 starts as "*", columns 1 to 8 as "-", and
         ' column 9 stays Nothing.
         ReDim refStructConfDate.sectionGSM.TEL(9, 9)
