@@ -213,10 +213,10 @@ Public Class PanelTests
             Ui.Run(Sub()
                        Try
                            Dim form = Ui.StartMainForm()
-                           Using d = FileDialogs.OnFileDialog(New Dialogs(Function(text) If(text.EndsWith("Продолжить?"), DialogResult.Yes, DialogResult.OK)), "")
+                           Using d As New Dialogs(Function(text) If(text.EndsWith("Продолжить?"), DialogResult.Yes, DialogResult.OK)), f As New FileDialogs(onDisk)
                                form.ЗаписьПараметровToolStripMenuItem1.PerformClick()
                            End Using
-                           Using d = FileDialogs.OnFileDialog(New Dialogs(), onDisk)
+                           Using d As New Dialogs(), f As New FileDialogs(onDisk)
                                form.КонфигурацияToolStripMenuItem.PerformClick()
                            End Using
                            Assert.Equal(2, form.tableAllDevices.Rows.Count)
@@ -238,7 +238,7 @@ Public Class PanelTests
             Ui.Run(Sub()
                        Try
                            Dim form = Ui.StartMainForm()
-                           Using d = FileDialogs.OnFileDialog(New Dialogs(), Nothing)
+                           Using d As New Dialogs(), f As New FileDialogs(Nothing)
                                form.КонфигурацияToolStripMenuItem.PerformClick()
                                Assert.Equal({"Внимание! Сбой у прибора - в директории 'CFG\', должен присутствовать файл 'SAVE.TXT' !"}, d.Texts.Select(Function(t) t.Trim()))
                            End Using
@@ -291,7 +291,9 @@ Public Class PanelTests
                        Try
                            Dim form = Ui.StartMainForm()
                            Assert.False(form.tsbWriteConf.Enabled)
-                           Using d = FileDialogs.OnFileDialog(New Dialogs(), onDisk)
+                           ' what a device read or written before left in memory is not taken for a line the file lacks
+                           AllaLin.PrjConstants.configDateDevice.sectionGSM.POVTOR = 3
+                           Using d As New Dialogs(), f As New FileDialogs(onDisk)
                                form.КонфигурацияToolStripMenuItem.PerformClick()
                                Assert.Equal(5, d.Texts.Count)
                                Assert.Contains("Параметр FOO секции GSM, не является зарегистрированным", d.Texts(1))
@@ -301,12 +303,12 @@ Public Class PanelTests
                            End Using
                            Assert.True(form.tsbWriteConf.Enabled)
                            ' number 7, E2 (КонтрЦепВншОпов) from hex, relay 1 on zone 3; groups S, W; TYPES 6 and 7 as 0 and 4
-                           Dim carried = Carried(form.tableAllDevices(0, 0).Value).Split(CChar(vbLf))
-                           Assert.StartsWith("7,206,0,0,00000,0,*,0,0,0,0,0,-1,0,1,0,10,14,4,0,0,0,", carried(0))
-                           Assert.StartsWith("1,+7 911 111-11-11,79111111111,S--W----,-1,0,0 ; 2,-,-,--------,0,0,0 ;", carried(1))
-                           Assert.Equal("1,0,5 ; 2,4,0 ; 3,4,0 ; 4,4,0", carried(2))
-                           Assert.Equal("1,0,1,,-100000000 ; 2,4,-,,000000000 ; 3,2,1,Пожар,000000000 ; 4,4,-,,000000000 ; 5,4,-,,000000000 ; 6,4,-,,000000000", carried(3))
-                           Assert.Equal("1,0,1A2B3C4D5E6F,0,1", carried(4))
+                           Dim lines = Carried(form.tableAllDevices(0, 0).Value).Split(CChar(vbLf))
+                           Assert.StartsWith("7,206,0,0,00000,0,*,0,0,0,0,0,-1,0,1,0,10,14,4,0,0,0,", lines(0))
+                           Assert.StartsWith("1,+7 911 111-11-11,79111111111,S--W----,-1,0,0 ; 2,-,-,--------,0,0,0 ;", lines(1))
+                           Assert.Equal("1,0,5 ; 2,4,0 ; 3,4,0 ; 4,4,0", lines(2))
+                           Assert.Equal("1,0,1,,-100000000 ; 2,4,-,,000000000 ; 3,2,1,Пожар,000000000 ; 4,4,-,,000000000 ; 5,4,-,,000000000 ; 6,4,-,,000000000", lines(3))
+                           Assert.Equal("1,0,1A2B3C4D5E6F,0,1", lines(4))
                        Finally
                            Ui.CloseMainForm()
                        End Try
