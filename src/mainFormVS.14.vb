@@ -190,7 +190,7 @@ Partial Public Class mainFormVS
 
     ''' <summary>
     ''' Fills the key section with the keys of zones 1-6, in the order of their numbers in the
-    ''' device: keyID = ИД_КЛЮЧА, tailOfKey = the zone's number (1-6), keyLock = ТипКлюча (0
+    ''' device: keyID = ИД_КЛЮЧА (ИД_КЛЮЧА_ПОРТАЛ for a portal code), tailOfKey = the zone's number (1-6), keyLock = ТипКлюча (0
     ''' control, 1 access point) followed by 1 when the key is a portal code, else 0.
     ''' </summary>
     Private Function ReadKeyFromDB(ByVal codeDevice As UInteger) As Boolean
@@ -204,9 +204,11 @@ Partial Public Class mainFormVS
                 If keysZone Is Nothing Then Continue For
                 For r As Integer = 0 To UBound(keysZone, 2)
                     Dim key As configDataType.keyType
-                    key.keyID = Mid(Trim(keysZone(5, r)) & "000000000000", 1, 12)
+                    ' код Портала уходит в прибор в виде кода ключа (ИД_КЛЮЧА_ПОРТАЛ), а не набранными цифрами
+                    Dim isPortal As Boolean = Not (keysZone(6, r) = "0" Or Trim(keysZone(6, r)) = "")
+                    key.keyID = If(isPortal, Trim(keysZone(6, r)), Mid(Trim(keysZone(5, r)) & "000000000000", 1, 12))
                     key.tailOfKey = CByte(j + 1)
-                    key.keyLock = CStr(keysZone(4, r)) & If(keysZone(6, r) = "0" Or Trim(keysZone(6, r)) = "", "0", "1")
+                    key.keyLock = CStr(keysZone(4, r)) & If(isPortal, "1", "0")
                     keys.Add(Tuple.Create(CInt(Val(keysZone(2, r))), key))
                 Next
             Next
@@ -404,8 +406,17 @@ Partial Public Class mainFormVS
                     If j < 0 Or j >= confZones OrElse zones(j, 0) Is Nothing Then Continue For
                     Dim lock As String = If(key.keyLock, "00") & "00"
                     Dim idKey As String = Replace(If(key.keyID, ""), "'", "''")
+                    ' код Портала: набранные цифры - пары кода ключа в обратном порядке, без "f" (обратное transCodePortal)
+                    Dim typedKey As String = idKey
+                    If lock(1) = "1"c Then
+                        typedKey = ""
+                        For p As Integer = 1 To 9 Step 2
+                            typedKey &= Mid(idKey, p + 1, 1) & Mid(idKey, p, 1)
+                        Next
+                        typedKey = typedKey.TrimEnd("f"c, "F"c)
+                    End If
                     numInZone(j) += 1
-                    dataIO_DB.InsertNewKeys(numInZone(j).ToString & ", " & (i + 1).ToString & ", " & If(lock(0) = "1"c, "1", "0") & ", '" & idKey & "', '" &
+                    dataIO_DB.InsertNewKeys(numInZone(j).ToString & ", " & (i + 1).ToString & ", " & If(lock(0) = "1"c, "1", "0") & ", '" & typedKey & "', '" &
                                             If(lock(1) = "1"c, idKey, "0") & "', ' ', " & zones(j, 0) & ", 0, 0")
                 Next
             End If

@@ -34,7 +34,7 @@ Public Class PanelTests
         TestDb.Exec("UPDATE Приборы SET ТипРеле1 = 13, ТипРеле4 = 20 WHERE КодПРИБОРА = @p0", code)
         data.InsertNewKeys("1, 1, 0, '1A2B3C4D5E6F', '0', 'Иванов', " & zones(1, 0) & ", 0, 0")
         data.InsertNewKeys("1, 2, 1, 'AABBCCDDEEFF', '0', ' ', " & zones(0, 0) & ", 0, 0")
-        data.InsertNewKeys("2, 3, 1, '2143f5ffff01', '2143f5ffff01', ' ', " & zones(0, 0) & ", 0, 0")
+        data.InsertNewKeys("2, 3, 1, '12345', '2143f5ffff01', ' ', " & zones(0, 0) & ", 0, 0")
         data.CloseConnectToDB()
         Return code
     End Function
