@@ -59,17 +59,17 @@ Public Class extParmTechnZon
         ' The apostrophe is the only forbidden character here.
         Dim prohibSim(0) As String
 
-        PrjConstants.endBttnPrsExtForm = 2
-        panelCtrlEnabled.Enabled = False
-        btnChange.Enabled = True
-        btnCancel.Enabled = False
-        btnOk.Enabled = False
-
         'Проверка valueSMS на допустимые символы
         prohibSim(0) = "'"
         If (Not CheckDateSimAndLen(valueSMS.Text, "SMS", prohibSim)) Then
             Exit Sub
         End If
+
+        PrjConstants.endBttnPrsExtForm = 2
+        panelCtrlEnabled.Enabled = False
+        btnChange.Enabled = True
+        btnCancel.Enabled = False
+        btnOk.Enabled = False
     End Sub
 
     Private Sub btnChgTelDev_Click(sender As Object, e As EventArgs) Handles btnChange.Click

@@ -512,6 +512,49 @@ Partial Public Class mainFormVS
         tableDivisions.BeginEdit(True)
     End Sub
 
+    ' кнопка сохранения раздела
+    Private Sub btnOkDivsn_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnOkDivsn.MouseDown
+        Dim textSplit() As String = {Chr(39)}
+        Dim typeDivis As String
+        Dim nameDivis As String
+
+        If btnNewChgDivsn.Enabled = False Then
+            typeDivis = tableDivisions(2, numEditRowDivins).Value
+            nameDivis = tableDivisions(3, numEditRowDivins).Value
+            If Not CheckDateSimAndLen(nameDivis, "Наименование", textSplit, maxLenStr) Then Exit Sub
+
+            ' тип или наименование изменились - записываем в БД (код типа = индекс в typesDivision)
+            If (recTablDivis(1) <> typeDivis) Or (recTablDivis(2) <> nameDivis) Then
+                dataIO_DB.UpdateDivisToDB(CUInt(tableDivisions(0, numEditRowDivins).Value), CUInt(Array.IndexOf(typesDivision, typeDivis)), nameDivis)
+            End If
+
+            btnCancelDivsn.Enabled = False
+            btnOkDivsn.Enabled = False
+            btnNewChgDivsn.Enabled = True
+            btnDelDivsn.Enabled = True
+            tableDivisions.ReadOnly = True
+            EnabledOtherTableBtn(2, True)
+            isExitEditRowS = False 'разрешаем переход на новую запись
+            ' списки разделов у зон зависят от типов разделов - перечитываем
+            updAftrChngDivOrZone(False, tableAllDevices.SelectedRows.Item(0).Cells(0).Value, numEditRowDivins, tableZones.CurrentRow.Index)
+        End If
+    End Sub
+
+    ' кнопка отмены изменений раздела
+    Private Sub btnCancelDivsn_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnCancelDivsn.MouseDown
+        If Not btnNewChgDivsn.Enabled Then
+            btnCancelDivsn.Enabled = False
+            btnOkDivsn.Enabled = False
+            btnNewChgDivsn.Enabled = True
+            btnDelDivsn.Enabled = True
+            tableDivisions(2, numEditRowDivins).Value = recTablDivis(1)
+            tableDivisions(3, numEditRowDivins).Value = recTablDivis(2)
+            tableDivisions.ReadOnly = True
+            EnabledOtherTableBtn(2, True)
+            isExitEditRowS = False
+        End If
+    End Sub
+
     ' список номеров разделов для зоны
     Private Function GetListNumDivForZone(ByVal typeZone As UInteger) As String()
         Dim codeDev As UInteger = 0

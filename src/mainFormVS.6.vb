@@ -647,10 +647,11 @@ Partial Public Class mainFormVS
       btnCancelZone.Enabled = False
       btnOkZone.Enabled = False
       btnNewChgZone.Enabled = True
-      ' Columns 2, 3 and 7 are restored from recTabZones slots 0, 1 and 3, and slot 2 is not used
-      ' here.
+      ' Columns 2, 3, 5 and 7 are restored from recTabZones slots 0, 1, 2 ("0" - no partition, "-")
+      ' and 3.
       tableZones(2, tableZones.CurrentRow.Index).Value = recTabZones(0)
       tableZones(3, tableZones.CurrentRow.Index).Value = recTabZones(1)
+      tableZones(5, tableZones.CurrentRow.Index).Value = IIf(recTabZones(2) = "0", "-", recTabZones(2))
       tableZones(7, tableZones.CurrentRow.Index).Value = recTabZones(3)
       tableZones.ReadOnly = True
       EnabledOtherTableBtn(3, True)

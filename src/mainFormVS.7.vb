@@ -296,8 +296,8 @@ Partial Public Class mainFormVS
                 fTanales(indZ) = False
             Next
             dataIO_DB.SetDefTaktsZone(numDev, fTanales)                'обновляем деф.тактики зоны в БД
-            'выполняем сброс связанного данного ключа и связанных выходов
-            saveSmsReleInZone(numDev, "", False, False, False, False)
+            'выполняем сброс связанного данного ключа и связанных выходов (SMS зоны - введенное выше)
+            saveSmsReleInZone(numDev, tableZones.Item(7, tableZones.CurrentRow.Index).Value, False, False, False, False)
             deffRele5Def = dataIO_DB.GetRele(typeRecDev) 'считываем дефолтное значение Реле
             ' When both options are checked, all four relay zone masks are cleared. Otherwise only
             ' this zone's bit is removed: 255 minus the bit keeps bits 0-7, so row 3 gives 247.

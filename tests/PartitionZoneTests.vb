@@ -1,0 +1,201 @@
+Imports AllaLin
+
+''' <summary>The partition and zone panels of the main window: change, cancel, free, extra parameters.</summary>
+Public Class PartitionZoneTests
+    Private Shared dev As UInteger, divs(,) As String, zones(,) As String
+
+    ' A device made by the program's data layer; setup adds what a test needs through it.
+    Private Shared Sub NewDevice(Optional ByVal setup As Action(Of workWithDB) = Nothing)
+        TestDb.Create()
+        Dim data = Seed.Db()
+        dev = Seed.Device(data, 1, "12", "+7 912-345-67-89")
+        divs = data.GetDivisions(CStr(dev))
+        zones = data.GetZones1(CStr(dev))
+        If setup IsNot Nothing Then setup(data)
+        data.CloseConnectToDB()
+    End Sub
+
+    Private Shared Function Db(ByVal sql As String, ParamArray values() As Object) As String
+        Return CStr(TestDb.Scalar(sql, values))
+    End Function
+
+    Private Shared Function Zone(ByVal row As Integer, ByVal column As String) As String
+        Return Db("SELECT " & column & " FROM Зоны WHERE КодЗоны = @p0", zones(row, 0))
+    End Function
+
+    ' The program from its start; the form is closed afterwards.
+    Private Shared Sub Program(ByVal body As Action(Of mainFormVS))
+        Ui.Run(Sub()
+                   Try
+                       body(Ui.StartMainForm())
+                   Finally
+                       Ui.CloseMainForm()
+                   End Try
+               End Sub)
+    End Sub
+
+    Private Shared Function Restart() As mainFormVS
+        Ui.CloseMainForm()
+        Return Ui.StartMainForm()
+    End Function
+
+    Private Shared Sub SelectRow(ByVal grid As DataGridView, ByVal row As Integer)
+        grid.CurrentCell = grid(1, row)
+        Ui.Pump()
+    End Sub
+
+    ' The user chooses or types a value in the edited row; the grid commits it when the focus leaves.
+    Private Shared Sub Edit(ByVal grid As DataGridView, ByVal col As Integer, ByVal value As String)
+        grid.EndEdit()
+        grid(col, grid.CurrentRow.Index).Value = value
+    End Sub
+
+    Private Shared Sub EditZone(ByVal form As mainFormVS, ByVal row As Integer, ByVal type As String, ByVal division As String, ByVal sms As String)
+        SelectRow(form.tableZones, row)
+        Ui.Press(form.btnNewChgZone)
+        If type IsNot Nothing Then Edit(form.tableZones, 2, type)
+        If division IsNot Nothing Then Edit(form.tableZones, 5, division)
+        If sms IsNot Nothing Then Edit(form.tableZones, 7, sms)
+    End Sub
+
+    Private Shared Sub AssertPanelsBack(ByVal form As mainFormVS)
+        Assert.True(form.SplitVtlDevice.Panel1.Enabled And form.SplitVtlDevice.Panel2.Enabled And form.SplitVtlDivisionZones.Panel1.Enabled And form.SplitVtlDivisionZones.Panel2.Enabled)
+        Assert.True(form.КонфигурацияToolStripMenuItem.Enabled And form.ВыборТактикиToolStripMenuItem.Enabled)
+        Assert.True(form.tableDivisions.ReadOnly And form.tableZones.ReadOnly)
+        Assert.True(form.btnNewChgDivsn.Enabled And form.btnNewChgZone.Enabled)
+        Assert.False(form.btnOkDivsn.Enabled Or form.btnCancelDivsn.Enabled Or form.btnOkZone.Enabled Or form.btnCancelZone.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub APartitionRenamedAndRetypedShowsAfterARestart()
+        NewDevice()
+        Program(Sub(form)
+                    SelectRow(form.tableDivisions, 1)
+                    Ui.Press(form.btnNewChgDivsn)
+                    Assert.False(form.КонфигурацияToolStripMenuItem.Enabled Or form.SplitVtlDivisionZones.Panel2.Enabled)
+                    Edit(form.tableDivisions, 2, "Пожарный")
+                    Edit(form.tableDivisions, 3, "Склад")
+                    Ui.Press(form.btnOkDivsn)
+                    AssertPanelsBack(form)
+                    form = Restart()
+                    Assert.Equal("Пожарный", form.tableDivisions(2, 1).Value)
+                    Assert.Equal("Склад", form.tableDivisions(3, 1).Value)
+                End Sub)
+        Assert.Equal("2", Db("SELECT ТипРаздела FROM Разделы WHERE КодРаздела = @p0", divs(1, 0)))
+    End Sub
+
+    <Fact>
+    Public Sub FreeingAPartitionDetachesItsZonesAndMarksItUnused()
+        NewDevice(Sub(data)
+                      data.UpdateDivisToDB(CUInt(divs(0, 0)), 0, "Дом")
+                      data.UpdateZonesPrt1(CUInt(zones(0, 0)), 0, CUInt(divs(0, 0)), "Вход")
+                  End Sub)
+        Program(Sub(form)
+                    Assert.Equal("1", form.tableZones(5, 0).Value)
+                    SelectRow(form.tableDivisions, 0)
+                    Using d As New Dialogs(Function(text) DialogResult.Cancel)
+                        Ui.Press(form.btnDelDivsn)
+                        Assert.Contains("Продолжить удаление раздела?", d.Texts.Single())
+                    End Using
+                    Assert.Equal("Дом", form.tableDivisions(3, 0).Value)
+                    Using New Dialogs(Function(text) DialogResult.OK)
+                        Ui.Press(form.btnDelDivsn)
+                    End Using
+                    Assert.Equal("Неиспользуемый", form.tableDivisions(2, 0).Value)
+                    Assert.Equal("-", form.tableZones(5, 0).Value)
+                    form = Restart()
+                    Assert.Equal("Неиспользуемый", form.tableDivisions(2, 0).Value)
+                    Assert.Equal("-", form.tableZones(5, 0).Value)
+                End Sub)
+        Assert.Equal("0", Zone(0, "КодРаздела"))
+        Assert.Equal(" ", Db("SELECT Наименование FROM Разделы WHERE КодРаздела = @p0", divs(0, 0)))
+    End Sub
+
+    <Fact>
+    Public Sub AZoneMovedIntoAPartitionWithANewTypeAndSmsShowsAfterARestart()
+        NewDevice(Sub(data) data.UpdateDivisToDB(CUInt(divs(0, 0)), 0, "Дом"))
+        Program(Sub(form)
+                    EditZone(form, 2, "Охранная", "1", "Окно")
+                    Ui.Press(form.btnOkZone)
+                    AssertPanelsBack(form)
+                    form = Restart()
+                    Assert.Equal({"Охранная", "1", "Окно"}, {form.tableZones(2, 2).Value, form.tableZones(5, 2).Value, form.tableZones(7, 2).Value})
+                End Sub)
+        Assert.Equal("4", Db("SELECT PART FROM Разделы WHERE КодРаздела = @p0", divs(0, 0)))
+    End Sub
+
+    <Fact>
+    Public Sub ATypeChangeDropsKeysTacticsAndRelayLinksAndMovesThePartitionBit()
+        NewDevice(Sub(data)
+                      data.UpdateDivisToDB(CUInt(divs(0, 0)), 0, "Дом")
+                      data.UpdateDivisToDB(CUInt(divs(1, 0)), 2, "Котельная")
+                      data.UpdateZonesPrt1(CUInt(zones(0, 0)), 0, CUInt(divs(0, 0)), "Вход")
+                      data.SetDefTaktsZone(CInt(zones(0, 0)), {False, False, False, False, True, False, False, False, False})
+                      data.UpdateAddParmsZone(CUInt(zones(0, 0)), "Дверь", 3)
+                      data.InsertNewKeys("1, 1, 0, '0123456789AB', '0', 'Иванов', " & zones(0, 0) & ", 0, 0")
+                      TestDb.Exec("UPDATE Приборы SET ТипРеле2 = 13, Double = 1")
+                      TestDb.Exec("UPDATE Разделы SET PART = 1 WHERE КодРаздела = @p0", divs(0, 0))
+                  End Sub)
+        Program(Sub(form)
+                    Assert.Equal("1,", form.tableZones(6, 0).Value)
+                    EditZone(form, 0, "Пожарная", "2", Nothing)
+                    Ui.Press(form.btnOkZone)
+                    Assert.Equal({"Пожарная", "2", "-", "Дверь"}, {form.tableZones(2, 0).Value, form.tableZones(5, 0).Value, form.tableZones(6, 0).Value, form.tableZones(7, 0).Value})
+                End Sub)
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM Ключи"))
+        Assert.Equal("False", Zone(0, "Т_Автовзятие"))
+        Assert.Equal("Дверь", Zone(0, "SMS"))
+        Assert.Equal("0 1", Db("SELECT PART || ' ' || (SELECT PART FROM Разделы WHERE КодРаздела = @p1) FROM Разделы WHERE КодРаздела = @p0", divs(0, 0), divs(1, 0)))
+        Assert.Equal("0 0 0 0", Db("SELECT Реле1 || ' ' || Реле2 || ' ' || ТипРеле2 || ' ' || Double FROM Приборы"))
+    End Sub
+
+    <Fact>
+    Public Sub CancelledEditsChangeNothing()
+        NewDevice(Sub(data) data.UpdateDivisToDB(CUInt(divs(0, 0)), 0, "Дом"))
+        Program(Sub(form)
+                    SelectRow(form.tableDivisions, 0)
+                    Ui.Press(form.btnNewChgDivsn)
+                    Edit(form.tableDivisions, 2, "Технологический")
+                    Edit(form.tableDivisions, 3, "Гараж")
+                    Ui.Press(form.btnCancelDivsn)
+                    Assert.Equal({"Охранный", "Дом"}, {form.tableDivisions(2, 0).Value, form.tableDivisions(3, 0).Value})
+                    EditZone(form, 1, "Охранная", "1", "Окно")
+                    Ui.Press(form.btnCancelZone)
+                    Assert.Equal({"Неиспользуемая", "-", ""}, {form.tableZones(2, 1).Value, form.tableZones(5, 1).Value, form.tableZones(7, 1).Value})
+                    AssertPanelsBack(form)
+                End Sub)
+        Assert.Equal("0 Дом", Db("SELECT ТипРаздела || ' ' || Наименование FROM Разделы WHERE КодРаздела = @p0", divs(0, 0)))
+        Assert.Equal("4 0 ", Zone(1, "ТипЗоны || ' ' || КодРаздела || ' ' || SMS"))
+    End Sub
+
+    <Fact>
+    Public Sub AQuoteOrADifferentRoundTheClockTacticShowsItsMessageAndSavesNothing()
+        NewDevice(Sub(data)
+                      data.UpdateDivisToDB(CUInt(divs(0, 0)), 0, "Дом")
+                      data.UpdateZonesPrt1(CUInt(zones(0, 0)), 0, CUInt(divs(0, 0)), "Вход")
+                      data.UpdateAddParmsZoneAlarm(CUInt(zones(0, 0)), {False, False, False, False, False, False, True})
+                      data.UpdateZonesPrt1(CUInt(zones(1, 0)), 0, 0, "Окно")
+                  End Sub)
+        Program(Sub(form)
+                    Using d As New Dialogs()
+                        SelectRow(form.tableDivisions, 0)
+                        Ui.Press(form.btnNewChgDivsn)
+                        Edit(form.tableDivisions, 3, "Д'ом")
+                        Ui.Press(form.btnOkDivsn)
+                        Assert.True(form.btnOkDivsn.Enabled)
+                        Ui.Press(form.btnCancelDivsn)
+                        EditZone(form, 1, Nothing, Nothing, "Ок'но")
+                        Ui.Press(form.btnOkZone)
+                        Edit(form.tableZones, 7, "Окно")
+                        Edit(form.tableZones, 5, "1")
+                        Ui.Press(form.btnOkZone)
+                        Assert.True(form.btnOkZone.Enabled)
+                        Assert.Equal({"ВНИМАНИЕ! В тексте поля Наименование присутствует недопустимый символ (') !",
+                                      "ВНИМАНИЕ! В тексте поля SMS присутствует недопустимый символ (') !",
+                                      "Внимание! В раздел включаются зоны с одинаковым значением тактики 'Круглосуточно' ! "}, d.Texts)
+                    End Using
+                End Sub)
+        Assert.Equal("Дом", Db("SELECT Наименование FROM Разделы WHERE КодРаздела = @p0", divs(0, 0)))
+        Assert.Equal("0 ", Zone(1, "КодРаздела || ' ' || SMS"))
+    End Sub
+End Class
