@@ -44,10 +44,14 @@ Public Class PartitionZoneTests
         Ui.Pump()
     End Sub
 
-    ' The user chooses or types a value in the edited row; the grid commits it when the focus leaves.
+    ' The user chooses or types a value in a cell of the edited row; the grid commits it when the
+    ' focus leaves the cell.
     Private Shared Sub Edit(ByVal grid As DataGridView, ByVal col As Integer, ByVal value As String)
+        grid.CurrentCell = grid(col, grid.CurrentRow.Index)
+        If Not grid.IsCurrentCellInEditMode Then Assert.True(grid.BeginEdit(True))
+        grid.EditingControl.Text = value
         grid.EndEdit()
-        grid(col, grid.CurrentRow.Index).Value = value
+        Assert.Equal(value, grid.CurrentCell.Value)
     End Sub
 
     Private Shared Sub EditZone(ByVal form As mainFormVS, ByVal row As Integer, ByVal type As String, ByVal division As String, ByVal sms As String)
@@ -77,6 +81,7 @@ Public Class PartitionZoneTests
                     Edit(form.tableDivisions, 3, "Склад")
                     Ui.Press(form.btnOkDivsn)
                     AssertPanelsBack(form)
+                    Assert.True(form.tableDivisions(3, 1).ReadOnly)
                     form = Restart()
                     Assert.Equal("Пожарный", form.tableDivisions(2, 1).Value)
                     Assert.Equal("Склад", form.tableDivisions(3, 1).Value)
@@ -197,5 +202,131 @@ Public Class PartitionZoneTests
                 End Sub)
         Assert.Equal("Дом", Db("SELECT Наименование FROM Разделы WHERE КодРаздела = @p0", divs(0, 0)))
         Assert.Equal("0 ", Zone(1, "КодРаздела || ' ' || SMS"))
+    End Sub
+
+    ' Opens "Дополнительно" of a zone row; act works in the dialog and closes it.
+    Private Shared Function Extra(Of T As Form)(ByVal form As mainFormVS, ByVal row As Integer, ByVal act As Action(Of T)) As List(Of String)
+        SelectRow(form.tableZones, row)
+        Using d As New Dialogs()
+            d.OnForm(Of T)(Sub(f)
+                               Try
+                                   act(f)
+                               Finally
+                                   f.Close()
+                               End Try
+                           End Sub)
+            Ui.Press(form.btnExtraZone)
+            Return d.Texts
+        End Using
+    End Function
+
+    Private Shared Sub SeedZoneTypes(ByVal data As workWithDB)
+        data.UpdateZonesPrt1(CUInt(zones(0, 0)), 0, 0, "Вход")
+        data.UpdateZonesPrt1(CUInt(zones(1, 0)), 2, 0, "Кухня")
+        data.UpdateZonesPrt1(CUInt(zones(2, 0)), 3, 0, "Подвал")
+    End Sub
+
+    <Fact>
+    Public Sub ExtraParametersOfAZoneOfEachTypeShowAfterARestart()
+        NewDevice(AddressOf SeedZoneTypes)
+        Program(Sub(form)
+                    form.tableZones.Columns(4).Visible = True
+                    Extra(Of extParamAlarmZon)(form, 0, Sub(f)
+                                                            Ui.Press(f.btnChange)
+                                                            Ui.Press(f.openDoor)
+                                                            Ui.Press(f.autoset)
+                                                            f.valueSMS.Text = "Вор"
+                                                            Ui.Press(f.btnOk)
+                                                        End Sub)
+                    Extra(Of extParmFireZon)(form, 1, Sub(f)
+                                                          Ui.Press(f.btnChange)
+                                                          Ui.Press(f.chb24hour)
+                                                          Ui.Press(f.tailBigJobPower)
+                                                          f.valueSMS.Text = "Дым"
+                                                          Ui.Press(f.btnOk)
+                                                      End Sub)
+                    Extra(Of extParmTechnZon)(form, 2, Sub(f)
+                                                           Ui.Press(f.btnChange)
+                                                           Ui.Press(f.chbFailVTS)
+                                                           Ui.Press(f.fixActiv)
+                                                           f.valueSMS.Text = "Вода"
+                                                           Ui.Press(f.btnOk)
+                                                       End Sub)
+                    Assert.Equal({"Задержка 0 зона открытия, автовзятие. SMS: Вор.", "Круглосуточная, ШС большой мощности. SMS: Дым.", "Неисправность внешнего РИП, фиксация срабатывания. SMS: Вода."},
+                                 {form.tableZones(4, 0).Value, form.tableZones(4, 1).Value, form.tableZones(4, 2).Value})
+                    form = Restart()
+                    Dim seen As New List(Of Object)
+                    Extra(Of extParamAlarmZon)(form, 0, Sub(f) seen.AddRange({f.openDoor.Checked, f.pauseOnExit.Checked, f.autoset.Checked, f.licenseDelayInOut.Checked, f.valueSMS.Text}))
+                    Extra(Of extParmFireZon)(form, 1, Sub(f) seen.AddRange({f.chb24hour.Checked, f.tailBigJobPower.Checked, f.chbAutoset.Checked, f.valueSMS.Text}))
+                    Extra(Of extParmTechnZon)(form, 2, Sub(f) seen.AddRange({f.chbFailVTS.Checked, f.fixActiv.Checked, f.chb24hour.Checked, f.valueSMS.Text}))
+                    Assert.Equal(New Object() {True, False, True, False, "Вор", True, True, False, "Дым", True, True, False, "Вода"}, seen.ToArray())
+                    Assert.Equal({"Вор", "Дым", "Вода"}, {form.tableZones(7, 0).Value, form.tableZones(7, 1).Value, form.tableZones(7, 2).Value})
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExtraParameterDialogsCancelRestoreDefaultsClearAndAQuoteSavesNothing()
+        NewDevice(Sub(data)
+                      SeedZoneTypes(data)
+                      data.UpdateAddParmsZoneFire(CUInt(zones(1, 0)), False, True, False, "0")
+                      data.UpdateAddParmsZone(CUInt(zones(1, 0)), "Дым", 5)
+                  End Sub)
+        Program(Sub(form)
+                    Extra(Of extParamAlarmZon)(form, 0, Sub(f)
+                                                            Ui.Press(f.btnChange)
+                                                            Ui.Press(f.lowAlarm)
+                                                            f.valueSMS.Text = "Вор"
+                                                            Ui.Press(f.btnCancel)
+                                                            Assert.False(f.lowAlarm.Checked)
+                                                            Assert.Equal("", f.valueSMS.Text)
+                                                        End Sub)
+                    Extra(Of extParmFireZon)(form, 1, Sub(f)
+                                                          Assert.True(f.chbRele1.Checked And f.chbRele3.Checked And Not f.chbRele2.Checked)
+                                                          Ui.Press(f.btnDefault)
+                                                          Assert.False(f.chb24hour.Checked Or f.chbRele1.Checked Or f.chbRele3.Checked)
+                                                          Ui.Press(f.btnOk)
+                                                      End Sub)
+                    Extra(Of extParmTechnZon)(form, 2, Sub(f)
+                                                           Ui.Press(f.btnChange)
+                                                           Ui.Press(f.fixActiv)
+                                                           f.valueSMS.Text = "Во'да"
+                                                           Using d As New Dialogs()
+                                                               Ui.Press(f.btnOk)
+                                                               Assert.Equal({"ВНИМАНИЕ! В тексте поля SMS присутствует недопустимый символ (') !"}, d.Texts)
+                                                           End Using
+                                                       End Sub)
+                End Sub)
+        Assert.Equal("0 ", Zone(0, "Т_ТихаяТревога || ' ' || SMS"))
+        Assert.Equal("0 ", Zone(1, "Т_Круглосуточно || ' ' || SMS"))
+        Assert.Equal("0 0", Db("SELECT Реле1 || ' ' || Реле3 FROM Приборы"))
+        Assert.Equal("0 ", Zone(2, "Т_ШПНС || ' ' || SMS"))
+    End Sub
+
+    <Fact>
+    Public Sub ExtraParameterDialogsWarnOfContradictoryTacticsAndLockWhatTheZoneForbids()
+        NewDevice(Sub(data)
+                      data.UpdateDivisToDB(CUInt(divs(0, 0)), 1, "Дверь")
+                      data.UpdateZonesPrt1(CUInt(zones(0, 0)), 1, CUInt(divs(0, 0)), "Вход")
+                      data.UpdateZonesPrt1(CUInt(zones(1, 0)), 0, CUInt(divs(0, 0)), "Холл")
+                      data.UpdateAddParmsZoneAlarm(CUInt(zones(0, 0)), {False, False, True, False, False, True, False})
+                      data.UpdateZonesPrt1(CUInt(zones(2, 0)), 2, 0, "Кухня")
+                      data.UpdateAddParmsZoneFire(CUInt(zones(2, 0)), True, False, False, "0")
+                      TestDb.Exec("UPDATE Приборы SET ЗадерОпрПожЗон = 1")
+                  End Sub)
+        Program(Sub(form)
+                    Dim texts = Extra(Of extParamAlarmZon)(form, 0, Sub(f)
+                                                                        Ui.Press(f.btnChange)
+                                                                        Assert.False(f.alarmButton.Enabled Or f.controlTailOff.Enabled Or f.lbChb24hour.Enabled Or f.chb24hour.Enabled Or f.panelForEnabledT24h.Enabled)
+                                                                        Assert.True(f.autoset.Enabled And f.alarmButton.Checked And f.autoset.Checked)
+                                                                    End Sub)
+                    texts.AddRange(Extra(Of extParmFireZon)(form, 2, Sub(f)
+                                                                         Ui.Press(f.btnChange)
+                                                                         Assert.True(f.chb24hour.Enabled)
+                                                                         Assert.False(f.chbAutoset.Checked Or f.chbAutoset.Enabled Or f.lbChbAutoset.Enabled)
+                                                                     End Sub))
+                    Assert.Equal(2, texts.Count)
+                    Assert.Contains("(для охранной зоны) противоречива!", texts(0))
+                    Assert.Contains("(для пожарной зоны) противоречива!", texts(1))
+                End Sub)
     End Sub
 End Class
