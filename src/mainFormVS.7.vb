@@ -296,7 +296,7 @@ Partial Public Class mainFormVS
                 fTanales(indZ) = False
             Next
             dataIO_DB.SetDefTaktsZone(numDev, fTanales)                'обновляем деф.тактики зоны в БД
-            'выполняем сброс связанного данного ключа и связанных выходов (SMS зоны - введенное выше)
+            'выполняем сброс связанного данного ключа и связанных выходов
             saveSmsReleInZone(numDev, tableZones.Item(7, tableZones.CurrentRow.Index).Value, False, False, False, False)
             deffRele5Def = dataIO_DB.GetRele(typeRecDev) 'считываем дефолтное значение Реле
             ' When both options are checked, all four relay zone masks are cleared. Otherwise only
