@@ -506,9 +506,10 @@ Partial Public Class mainFormVS
 
         numEditRowDivins = tableDivisions.CurrentRow.Index
         tableDivisions.ReadOnly = False
-        ' под Mono ReadOnly таблицы не снимает ReadOnly, заданный столбцам в Designer
-        tableDivisions.Columns(2).ReadOnly = False
-        tableDivisions.Columns(3).ReadOnly = False
+        ' Mono хранит ReadOnly столбцов, заданный дизайнером при таблице "только чтение" (.NET его не сохраняет)
+        For Each colDiv As DataGridViewColumn In tableDivisions.Columns
+            colDiv.ReadOnly = False
+        Next
         tableDivisions.Columns(1).ReadOnly = True
         tableDivisions.Columns(4).ReadOnly = True
         tableDivisions.CurrentCell = tableDivisions.Item(2, tableDivisions.CurrentRow.Index)
@@ -651,10 +652,10 @@ Partial Public Class mainFormVS
         listNums = GetListNumDivForZone(dataIO_DB.ConvTypeZoneTextToDig(recTabZones(0)))
 
         tableZones.ReadOnly = False
-        ' под Mono ReadOnly таблицы не снимает ReadOnly, заданный столбцам в Designer
-        tableZones.Columns(3).ReadOnly = False
-        tableZones.Columns(5).ReadOnly = False
-        tableZones.Columns(7).ReadOnly = False
+        ' Mono хранит ReadOnly столбцов, заданный дизайнером при таблице "только чтение" (.NET его не сохраняет)
+        For Each colZone As DataGridViewColumn In tableZones.Columns
+            colZone.ReadOnly = False
+        Next
         tableZones.Columns(1).ReadOnly = True
 
         ' The type cell of the first row is locked when checkPointAccess is set.

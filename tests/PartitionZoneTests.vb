@@ -230,7 +230,14 @@ Public Class PartitionZoneTests
     Public Sub ExtraParametersOfAZoneOfEachTypeShowAfterARestart()
         NewDevice(AddressOf SeedZoneTypes)
         Program(Sub(form)
-                    form.tableZones.Columns(4).Visible = True
+                    Using d As New Dialogs()
+                        d.OnForm(Of setting)(Sub(f)
+                                                 Ui.Press(f.chbIsColmnParmtrs)
+                                                 Ui.Press(f.btnOkSetting)
+                                             End Sub)
+                        form.ВидПрограммыToolStripMenuItem.PerformClick()
+                    End Using
+                    Assert.True(form.tableZones.Columns(4).Visible)
                     Extra(Of extParamAlarmZon)(form, 0, Sub(f)
                                                             Ui.Press(f.btnChange)
                                                             Ui.Press(f.openDoor)
