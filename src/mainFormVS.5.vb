@@ -506,10 +506,57 @@ Partial Public Class mainFormVS
 
         numEditRowDivins = tableDivisions.CurrentRow.Index
         tableDivisions.ReadOnly = False
+        ' Mono хранит ReadOnly столбцов, заданный дизайнером при таблице "только чтение" (.NET его не сохраняет)
+        For Each colDiv As DataGridViewColumn In tableDivisions.Columns
+            colDiv.ReadOnly = False
+        Next
         tableDivisions.Columns(1).ReadOnly = True
         tableDivisions.Columns(4).ReadOnly = True
         tableDivisions.CurrentCell = tableDivisions.Item(2, tableDivisions.CurrentRow.Index)
         tableDivisions.BeginEdit(True)
+    End Sub
+
+    ' кнопка сохранения раздела
+    Private Sub btnOkDivsn_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnOkDivsn.MouseDown
+        Dim textSplit() As String = {Chr(39)}
+        Dim typeDivis As String
+        Dim nameDivis As String
+
+        If btnNewChgDivsn.Enabled = False Then
+            typeDivis = tableDivisions(2, numEditRowDivins).Value
+            nameDivis = tableDivisions(3, numEditRowDivins).Value
+            If Not CheckDateSimAndLen(nameDivis, "Наименование", textSplit, maxLenStr) Then Exit Sub
+
+            ' тип или наименование изменились - записываем в БД (код типа = индекс в typesDivision)
+            If (recTablDivis(1) <> typeDivis) Or (recTablDivis(2) <> nameDivis) Then
+                dataIO_DB.UpdateDivisToDB(CUInt(tableDivisions(0, numEditRowDivins).Value), CUInt(Array.IndexOf(typesDivision, typeDivis)), nameDivis)
+            End If
+
+            btnCancelDivsn.Enabled = False
+            btnOkDivsn.Enabled = False
+            btnNewChgDivsn.Enabled = True
+            btnDelDivsn.Enabled = True
+            tableDivisions.ReadOnly = True
+            EnabledOtherTableBtn(2, True)
+            isExitEditRowS = False 'разрешаем переход на новую запись
+            ' списки разделов у зон зависят от типов разделов - перечитываем
+            updAftrChngDivOrZone(False, tableAllDevices.SelectedRows.Item(0).Cells(0).Value, numEditRowDivins, tableZones.CurrentRow.Index)
+        End If
+    End Sub
+
+    ' кнопка отмены изменений раздела
+    Private Sub btnCancelDivsn_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnCancelDivsn.MouseDown
+        If Not btnNewChgDivsn.Enabled Then
+            btnCancelDivsn.Enabled = False
+            btnOkDivsn.Enabled = False
+            btnNewChgDivsn.Enabled = True
+            btnDelDivsn.Enabled = True
+            tableDivisions(2, numEditRowDivins).Value = recTablDivis(1)
+            tableDivisions(3, numEditRowDivins).Value = recTablDivis(2)
+            tableDivisions.ReadOnly = True
+            EnabledOtherTableBtn(2, True)
+            isExitEditRowS = False
+        End If
     End Sub
 
     ' список номеров разделов для зоны
@@ -605,6 +652,10 @@ Partial Public Class mainFormVS
         listNums = GetListNumDivForZone(dataIO_DB.ConvTypeZoneTextToDig(recTabZones(0)))
 
         tableZones.ReadOnly = False
+        ' Mono хранит ReadOnly столбцов, заданный дизайнером при таблице "только чтение" (.NET его не сохраняет)
+        For Each colZone As DataGridViewColumn In tableZones.Columns
+            colZone.ReadOnly = False
+        Next
         tableZones.Columns(1).ReadOnly = True
 
         ' The type cell of the first row is locked when checkPointAccess is set.
