@@ -12,32 +12,8 @@ Public Class DeviceExtraTests
         Dim code = Seed.Device(data, 1, "12", "+7 912-345-67-89")
         If guardZone1 Then data.UpdateZonesPrt1(CUInt(data.GetZones1(CStr(code))(0, 0)), 0, 0, "Имя зоны")
         data.CloseConnectToDB()
-        Ui.Run(Sub()
-                   Try
-                       body(Ui.StartMainForm())
-                   Finally
-                       Ui.CloseMainForm()
-                   End Try
-               End Sub)
+        Ui.WithProgram(body)
     End Sub
-
-    Private Shared Function Restart() As mainFormVS
-        Ui.CloseMainForm()
-        Return Ui.StartMainForm()
-    End Function
-
-    ''' <summary>Acts in a modal form of the program while press opens it, then closes it; returns the message texts.</summary>
-    Private Shared Function InDialog(Of T As Form)(ByVal press As Action, ByVal act As Action(Of T)) As List(Of String)
-        Using d As New Dialogs()
-            d.OnForm(Of T)(Sub(f)
-                               act(f)
-                               f.Close()
-                           End Sub)
-            press()
-            Ui.Pump()
-            Return d.Texts
-        End Using
-    End Function
 
     Private Shared Function Extra(ByVal form As mainFormVS, ByVal act As Action(Of ExtParamOnDevice)) As List(Of String)
         Return InDialog(Sub() Ui.Press(form.btnExtraDevices), act)
@@ -84,7 +60,7 @@ Public Class DeviceExtraTests
                                              Ui.Press(f.chkExtChainsOpovshl)
                                              Ui.Press(f.btnOkTelDev)
                                          End Sub)
-                             form = Restart()
+                             form = Ui.Restart()
                              Dim seen As New List(Of Object)
                              Extra(form, Sub(f) seen.AddRange({f.pauseSetGuard.SelectedIndex, f.pauseAlarmZone.SelectedIndex, f.timeReactnZonOnSensor.SelectedIndex,
                                                                f.pausChkFireZonVerifn.SelectedIndex, f.modeChkFireZonVerifn.Checked, f.chkExtChainsOpovshl.Checked, f.ctrlExtRPS.Checked}))
@@ -108,7 +84,7 @@ Public Class DeviceExtraTests
                             ' зона 1 - "точка доступа" с контролем снятого ШС, реле 3 - за ней, 20 с открытой двери (код 1)
                             Assert.Equal(New Object() {1, 1UI, 0UI, 1UI, 1}, New Object() {CInt(pk.TYPES(0)), pk.MODE(7), pk.RELAY(2, 0), pk.RELAY(2, 1), CInt(pk.D5)})
                             TestDb.Exec("INSERT INTO Ключи (ТипКлюча, ИД_КЛЮЧА, КодЗоны) VALUES (1, 'A1B2C3D4E5F6', @p0)", form.tableZones(0, 0).Value)
-                            form = Restart()
+                            form = Ui.Restart()
                             Dim seen As New List(Of Object)
                             texts = Extra(form, Sub(f)
                                                     seen.AddRange({f.modePointAccess.Checked, f.timeFreeAccess.Text})
@@ -136,7 +112,7 @@ Public Class DeviceExtraTests
                                         End Sub)
                             Assert.Equal(New UInteger() {0, &H1FF, 0, &H1FF, 0, &H1FF, 14, 0}, Relay(form))
                             Assert.Equal(1, CInt(PrjConstants.configDateDevice.sectionPK.logicDOUBLE))
-                            form = Restart()
+                            form = Ui.Restart()
                             Dim seen As New List(Of Object)
                             Extra(form, Sub(f)
                                             seen.Add(f.doubleRele.Checked)
@@ -160,7 +136,7 @@ Public Class DeviceExtraTests
                                             Ui.Press(f.modePointAccess)
                                             Ui.Press(f.btnOkTelDev)
                                         End Sub)
-                            form = Restart()
+                            form = Ui.Restart()
                             Extra(form, Sub(f)
                                             Ui.Press(f.btnDefaultExtraDev)
                                             Ui.Press(f.btnOkTelDev)
@@ -183,7 +159,7 @@ Public Class DeviceExtraTests
                                             Ui.Press(f.btnOkTelDev)
                                         End Sub)
                             Assert.True(CBool(TestDb.Scalar("SELECT AlternLogicRele FROM Приборы")))
-                            form = Restart()
+                            form = Ui.Restart()
                             Dim seen As New List(Of Object)
                             Relays(form, Sub(r)
                                              Ui.Press(r.btnChange)
@@ -217,7 +193,7 @@ Public Class DeviceExtraTests
                                              Ui.Press(r.distCtrlRele3)
                                              Ui.Press(r.btnOk)
                                          End Sub)
-                            form = Restart()
+                            form = Ui.Restart()
                             Dim seen As New List(Of Object)
                             Relays(form, Sub(r) seen.AddRange({r.lbTypeRele1.Text, r.lbTypeRele2.Text, r.cbZone1OnRele2.Checked, r.lbTypeRele3.Text, r.distCtrlRele3.Checked, r.lbTypeRele4.Text}))
                             Assert.Equal(New Object() {" Пожар", " Тревога", True, " Дистанционное", True, " Оповещение"}, seen.ToArray())
@@ -289,7 +265,7 @@ Public Class DeviceExtraTests
                                                     Ui.Press(f.temprDown1)
                                                     Ui.Press(f.btnOk)
                                                 End Sub)
-                             form = Restart()
+                             form = Ui.Restart()
                              Dim seen As New List(Of Object)
                              Temperatures(form, Sub(f) seen.AddRange({f.isThermosensor1.Checked, f.limMinTemp1.Text, f.limMaxTemp1.Text, f.isThermosensor2.Checked,
                                                                       f.isThermosensor3.Checked, f.limMinTemp3.Text, f.limMaxTemp3.Text,
@@ -334,19 +310,15 @@ Public Class DeviceExtraTests
     <Fact>
     Public Sub ALimitOutOfRangeOrNotANumberShowsTheMessageAndIsKeptInRange()
         FromStart(False, Sub(form)
-                             Dim texts As New List(Of String)
-                             Temperatures(form, Sub(f)
-                                                    Ui.Press(f.btnChange)
-                                                    Ui.Press(f.isThermosensor1)
-                                                    Ui.Press(f.isThermosensor2)
-                                                    Using d As New Dialogs()
-                                                        f.limMaxTemp1.Text = "150"
-                                                        f.limMinTemp1.Text = "abc"
-                                                        f.limMinTemp2.Text = "-60"
-                                                        Ui.Press(f.btnOk)
-                                                        texts = d.Texts
-                                                    End Using
-                                                End Sub)
+                             Dim texts = Temperatures(form, Sub(f)
+                                                                Ui.Press(f.btnChange)
+                                                                Ui.Press(f.isThermosensor1)
+                                                                Ui.Press(f.isThermosensor2)
+                                                                f.limMaxTemp1.Text = "150"
+                                                                f.limMinTemp1.Text = "abc"
+                                                                f.limMinTemp2.Text = "-60"
+                                                                Ui.Press(f.btnOk)
+                                                            End Sub)
                              Assert.Contains("Внимание! Максимальное значение температуры = 99 градусов Цельсия!", texts)
                              Assert.Contains("Внимание! Минимальное значение температуры = -55 градусов Цельсия!", texts)
                              Assert.Contains("Внимание! Не верный формат числа. Числа допускаются целые. Допустимы отрицательные значения.", texts)

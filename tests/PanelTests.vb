@@ -62,20 +62,15 @@ Public Class PanelTests
         TestDb.Create()
         Dim code = SeedFullDevice()
         Using panel As New PanelStandIn()
-            Ui.Run(Sub()
-                       Try
-                           Dim form = Ui.StartMainForm()
-                           Using d As New Dialogs()
-                               form.ЗаписьПараметровToolStripMenuItem1.PerformClick()
-                               form.КонфигурацияToolStripMenuItem.PerformClick()
-                               Assert.Equal({"Конфигурация успешно записана в прибор!", "Конфигурация успешно прочитана из прибора!"}, d.Texts.Select(Function(t) t.Trim()))
-                           End Using
-                           Assert.Equal(2, form.tableAllDevices.Rows.Count)
-                           Assert.Equal(Carried(code), Carried(form.tableAllDevices(0, 1).Value))
-                       Finally
-                           Ui.CloseMainForm()
-                       End Try
-                   End Sub)
+            Ui.WithProgram(Sub(form)
+                               Using d As New Dialogs()
+                                   form.ЗаписьПараметровToolStripMenuItem1.PerformClick()
+                                   form.КонфигурацияToolStripMenuItem.PerformClick()
+                                   Assert.Equal({"Конфигурация успешно записана в прибор!", "Конфигурация успешно прочитана из прибора!"}, d.Texts.Select(Function(t) t.Trim()))
+                               End Using
+                               Assert.Equal(2, form.tableAllDevices.Rows.Count)
+                               Assert.Equal(Carried(code), Carried(form.tableAllDevices(0, 1).Value))
+                           End Sub)
         End Using
     End Sub
 
@@ -83,18 +78,13 @@ Public Class PanelTests
     Public Sub TheClockRequestIsTakenByThePanel()
         TestDb.Create()
         Using panel As New PanelStandIn()
-            Ui.Run(Sub()
-                       Try
-                           Dim form = Ui.StartMainForm()
-                           Using d As New Dialogs(Function(text) DialogResult.Yes)
-                               form.УстановкаЧасовРеальногоВремениПрибораToolStripMenuItem.PerformClick()
-                               Assert.Equal(2, d.Texts.Count)
-                               Assert.StartsWith("   Успешно установлено новое значение, часов реального времени прибора.", d.Texts(1))
-                           End Using
-                       Finally
-                           Ui.CloseMainForm()
-                       End Try
-                   End Sub)
+            Ui.WithProgram(Sub(form)
+                               Using d As New Dialogs(Function(text) DialogResult.Yes)
+                                   form.УстановкаЧасовРеальногоВремениПрибораToolStripMenuItem.PerformClick()
+                                   Assert.Equal(2, d.Texts.Count)
+                                   Assert.StartsWith("   Успешно установлено новое значение, часов реального времени прибора.", d.Texts(1))
+                               End Using
+                           End Sub)
             Assert.False(File.Exists(Path.Combine(panel.Folder, "TIME-GSM.TXT")))
             Assert.Contains(";Часы установлены", panel.Journal())
         End Using
@@ -109,36 +99,31 @@ Public Class PanelTests
         data.UpdateZonesPrt1(zone, 0, 0, "Имя зоны")
         data.CloseConnectToDB()
         Using panel As New PanelStandIn()
-            Ui.Run(Sub()
-                       Try
-                           Dim form = Ui.StartMainForm()
-                           Dim notes As New List(Of String)
-                           Using d As New Dialogs()
-                               d.OnForm(Of AllaLin.Keys)(Sub(k) k.BeginInvoke(Sub()
-                                                                                  Ui.Press(k.newKey)
-                                                                                  Ui.Press(k.inputViaDevice)
-                                                                                  Ui.Press(k.okEditKey)
-                                                                                  k.Close()
-                                                                              End Sub))
-                               ' the keys touch the reader while the program waits, each once the program took the one before
-                               d.OnForm(Of AllaLin.WaitReadKeyOfDeviceCycle)(Sub(w) Threading.Tasks.Task.Run(
-                                   Sub()
-                                       panel.WaitTaken("START-TM.txt")
-                                       For Each id In {"1A2B3C4D5E6F", "1A2B3C4D5E6F", "AABBCCDDEEFF"}
-                                           panel.TouchKey(id)
-                                           panel.WaitTaken(AllaLin.PrjConstants.fileTMCode)
-                                           notes.Add(CStr(w.Invoke(Function() w.Label3.Text)).Trim())
-                                       Next
-                                       w.BeginInvoke(Sub() Ui.Press(w.btnFinish))
-                                   End Sub))
-                               Ui.Press(form.btnKeysZone)
-                           End Using
-                           Assert.Equal({"Ключ успешно считан.", "Внимание! Такой ключ уже введён!", "Ключ успешно считан."}, notes)
-                           Assert.Equal("1,2,", form.tableZones(6, 0).Value)
-                       Finally
-                           Ui.CloseMainForm()
-                       End Try
-                   End Sub)
+            Ui.WithProgram(Sub(form)
+                               Dim notes As New List(Of String)
+                               Using d As New Dialogs()
+                                   d.OnForm(Of AllaLin.Keys)(Sub(k) k.BeginInvoke(Sub()
+                                                                                      Ui.Press(k.newKey)
+                                                                                      Ui.Press(k.inputViaDevice)
+                                                                                      Ui.Press(k.okEditKey)
+                                                                                      k.Close()
+                                                                                  End Sub))
+                                   ' the keys touch the reader while the program waits, each once the program took the one before
+                                   d.OnForm(Of AllaLin.WaitReadKeyOfDeviceCycle)(Sub(w) Threading.Tasks.Task.Run(
+                                       Sub()
+                                           panel.WaitTaken("START-TM.txt")
+                                           For Each id In {"1A2B3C4D5E6F", "1A2B3C4D5E6F", "AABBCCDDEEFF"}
+                                               panel.TouchKey(id)
+                                               panel.WaitTaken(AllaLin.PrjConstants.fileTMCode)
+                                               notes.Add(CStr(w.Invoke(Function() w.Label3.Text)).Trim())
+                                           Next
+                                           w.BeginInvoke(Sub() Ui.Press(w.btnFinish))
+                                       End Sub))
+                                   Ui.Press(form.btnKeysZone)
+                               End Using
+                               Assert.Equal({"Ключ успешно считан.", "Внимание! Такой ключ уже введён!", "Ключ успешно считан."}, notes)
+                               Assert.Equal("1,2,", form.tableZones(6, 0).Value)
+                           End Sub)
             Assert.Equal("1A2B3C4D5E6F,AABBCCDDEEFF", TestDb.Scalar("SELECT group_concat(ИД_КЛЮЧА) FROM (SELECT ИД_КЛЮЧА FROM Ключи WHERE КодЗоны = @p0 ORDER BY НомерКлючаВПриборе)", zone))
             Dim journal = panel.Journal()
             Assert.True(journal.IndexOf("Начато чтение ключей") < journal.IndexOf("Ключ считан") AndAlso journal.LastIndexOf("Ключ считан") < journal.IndexOf("Чтение ключей завершено"), journal)
@@ -156,22 +141,17 @@ Public Class PanelTests
             While Not panel.Journal().Contains("Часы установлены") AndAlso DateTime.Now < until
                 Threading.Thread.Sleep(100)
             End While
-            Ui.Run(Sub()
-                       Try
-                           Dim form = Ui.StartMainForm()
-                           Dim events As New List(Of String)
-                           Using d As New Dialogs()
-                               d.OnForm(Of AllaLin.jrnEvents)(Sub(j)
-                                                                  events.AddRange(j.lvJournal.Items.Cast(Of ListViewItem)().Select(Function(item) item.SubItems(1).Text))
-                                                                  Ui.Press(j.btnClose)
-                                                              End Sub)
-                               form.ЖурналСобытийToolStripMenuItem.PerformClick()
-                           End Using
-                           Assert.Equal({"Часы установлены"}, events)
-                       Finally
-                           Ui.CloseMainForm()
-                       End Try
-                   End Sub)
+            Ui.WithProgram(Sub(form)
+                               Dim events As New List(Of String)
+                               Using d As New Dialogs()
+                                   d.OnForm(Of AllaLin.jrnEvents)(Sub(j)
+                                                                      events.AddRange(j.lvJournal.Items.Cast(Of ListViewItem)().Select(Function(item) item.SubItems(1).Text))
+                                                                      Ui.Press(j.btnClose)
+                                                                  End Sub)
+                                   form.ЖурналСобытийToolStripMenuItem.PerformClick()
+                               End Using
+                               Assert.Equal({"Часы установлены"}, events)
+                           End Sub)
         End Using
     End Sub
 
@@ -182,26 +162,21 @@ Public Class PanelTests
         Dim code = Seed.Device(data, 1, "12", "+7 912-345-67-89")
         data.UpdateZonesPrt1(CUInt(data.GetZones1(CStr(code))(0, 0)), 0, 0, "Имя зоны")
         data.CloseConnectToDB()
-        Ui.Run(Sub()
-                   Try
-                       Dim form = Ui.StartMainForm()
-                       Using d As New Dialogs(Function(text) DialogResult.Yes)
-                           form.УстановкаЧасовРеальногоВремениПрибораToolStripMenuItem.PerformClick()
-                           form.ЖурналСобытийToolStripMenuItem.PerformClick()
-                           d.OnForm(Of AllaLin.Keys)(Sub(k) k.BeginInvoke(Sub()
-                                                                              Ui.Press(k.newKey)
-                                                                              Ui.Press(k.inputViaDevice)
-                                                                              k.Close()
-                                                                          End Sub))
-                           Ui.Press(form.btnKeysZone)
-                           Assert.Equal({"Не обнаружено подключение прибора MIRAVIO - ДОМ GSM ! Подключите его и попробуйте снова.",
-                                         "Внимание! Прибор не подключён! Перед началом работы с прибором, подключите его.",
-                                         "Внимание! Прибор не подключён! Перед началом работы с прибором, подключите его."}, d.Texts.Skip(1).Where(Function(t) Not t.StartsWith("Внимание! Для ввода")).Select(Function(t) t.Trim()))
-                       End Using
-                   Finally
-                       Ui.CloseMainForm()
-                   End Try
-               End Sub)
+        Ui.WithProgram(Sub(form)
+                           Using d As New Dialogs(Function(text) DialogResult.Yes)
+                               form.УстановкаЧасовРеальногоВремениПрибораToolStripMenuItem.PerformClick()
+                               form.ЖурналСобытийToolStripMenuItem.PerformClick()
+                               d.OnForm(Of AllaLin.Keys)(Sub(k) k.BeginInvoke(Sub()
+                                                                                  Ui.Press(k.newKey)
+                                                                                  Ui.Press(k.inputViaDevice)
+                                                                                  k.Close()
+                                                                              End Sub))
+                               Ui.Press(form.btnKeysZone)
+                               Assert.Equal({"Не обнаружено подключение прибора MIRAVIO - ДОМ GSM ! Подключите его и попробуйте снова.",
+                                             "Внимание! Прибор не подключён! Перед началом работы с прибором, подключите его.",
+                                             "Внимание! Прибор не подключён! Перед началом работы с прибором, подключите его."}, d.Texts.Skip(1).Where(Function(t) Not t.StartsWith("Внимание! Для ввода")).Select(Function(t) t.Trim()))
+                           End Using
+                       End Sub)
     End Sub
 
     <Fact>
@@ -210,21 +185,16 @@ Public Class PanelTests
         Dim code = SeedFullDevice()
         Dim onDisk = Path.Combine(TestDb.Root, "Load.txt")
         Try
-            Ui.Run(Sub()
-                       Try
-                           Dim form = Ui.StartMainForm()
-                           Using d As New Dialogs(Function(text) If(text.EndsWith("Продолжить?"), DialogResult.Yes, DialogResult.OK)), f As New FileDialogs(onDisk)
-                               form.ЗаписьПараметровToolStripMenuItem1.PerformClick()
-                           End Using
-                           Using d As New Dialogs(), f As New FileDialogs(onDisk)
-                               form.КонфигурацияToolStripMenuItem.PerformClick()
-                           End Using
-                           Assert.Equal(2, form.tableAllDevices.Rows.Count)
-                           Assert.Equal(Carried(code), Carried(form.tableAllDevices(0, 1).Value))
-                       Finally
-                           Ui.CloseMainForm()
-                       End Try
-                   End Sub)
+            Ui.WithProgram(Sub(form)
+                               Using d As New Dialogs(Function(text) If(text.EndsWith("Продолжить?"), DialogResult.Yes, DialogResult.OK)), f As New FileDialogs(onDisk)
+                                   form.ЗаписьПараметровToolStripMenuItem1.PerformClick()
+                               End Using
+                               Using d As New Dialogs(), f As New FileDialogs(onDisk)
+                                   form.КонфигурацияToolStripMenuItem.PerformClick()
+                               End Using
+                               Assert.Equal(2, form.tableAllDevices.Rows.Count)
+                               Assert.Equal(Carried(code), Carried(form.tableAllDevices(0, 1).Value))
+                           End Sub)
         Finally
             File.Delete(onDisk)
         End Try
@@ -235,18 +205,13 @@ Public Class PanelTests
         TestDb.Create()
         Seed.Device(Seed.Db(), 1, "12", "+7 912-345-67-89")
         Using panel As New PanelStandIn()
-            Ui.Run(Sub()
-                       Try
-                           Dim form = Ui.StartMainForm()
-                           Using d As New Dialogs(), f As New FileDialogs(Nothing)
-                               form.КонфигурацияToolStripMenuItem.PerformClick()
-                               Assert.Equal({"Внимание! Сбой у прибора - в директории 'CFG\', должен присутствовать файл 'SAVE.TXT' !"}, d.Texts.Select(Function(t) t.Trim()))
-                           End Using
-                           Assert.Equal(1, form.tableAllDevices.Rows.Count)
-                       Finally
-                           Ui.CloseMainForm()
-                       End Try
-                   End Sub)
+            Ui.WithProgram(Sub(form)
+                               Using d As New Dialogs(), f As New FileDialogs(Nothing)
+                                   form.КонфигурацияToolStripMenuItem.PerformClick()
+                                   Assert.Equal({"Внимание! Сбой у прибора - в директории 'CFG\', должен присутствовать файл 'SAVE.TXT' !"}, d.Texts.Select(Function(t) t.Trim()))
+                               End Using
+                               Assert.Equal(1, form.tableAllDevices.Rows.Count)
+                           End Sub)
             Assert.Contains(";Конфигурация не считана: прибор не сконфигурирован", panel.Journal())
         End Using
     End Sub
@@ -255,20 +220,15 @@ Public Class PanelTests
     Public Sub APanelThatDoesNotActEndsTheWaitAfterItsTimeoutAndItsRequestLeftRefusesTheNext()
         TestDb.Create()
         Using panel As New PanelStandIn(serve:=False)
-            Ui.Run(Sub()
-                       Try
-                           Dim form = Ui.StartMainForm()
-                           Using d As New Dialogs(Function(text) DialogResult.Yes)
-                               Dim started = DateTime.Now
-                               form.УстановкаЧасовРеальногоВремениПрибораToolStripMenuItem.PerformClick()
-                               Assert.InRange((DateTime.Now - started).TotalSeconds, 29, 40)
-                               form.УстановкаЧасовРеальногоВремениПрибораToolStripMenuItem.PerformClick()
-                               Assert.Equal("Внимание! Сбой у прибора - в корневой директории прибора должен отсутствовать файл TIME-GSM.TXT !", d.Texts.Last().Trim())
-                           End Using
-                       Finally
-                           Ui.CloseMainForm()
-                       End Try
-                   End Sub)
+            Ui.WithProgram(Sub(form)
+                               Using d As New Dialogs(Function(text) DialogResult.Yes)
+                                   Dim started = DateTime.Now
+                                   form.УстановкаЧасовРеальногоВремениПрибораToolStripMenuItem.PerformClick()
+                                   Assert.InRange((DateTime.Now - started).TotalSeconds, 29, 40)
+                                   form.УстановкаЧасовРеальногоВремениПрибораToolStripMenuItem.PerformClick()
+                                   Assert.Equal("Внимание! Сбой у прибора - в корневой директории прибора должен отсутствовать файл TIME-GSM.TXT !", d.Texts.Last().Trim())
+                               End Using
+                           End Sub)
         End Using
     End Sub
 
@@ -287,32 +247,27 @@ Public Class PanelTests
                                     "**** Конфигурация ключей ТМ ****", "TM0=0x1A2B3C4D5E6F0100", "TM1=0x1A2B",
                                     "**** Конфигурация имен зон ****", "ZN3=Пожар"}, Text.Encoding.GetEncoding(1251))
         Try
-            Ui.Run(Sub()
-                       Try
-                           Dim form = Ui.StartMainForm()
-                           Assert.False(form.tsbWriteConf.Enabled)
-                           ' what a device read or written before left in memory is not taken for a line the file lacks
-                           AllaLin.PrjConstants.configDateDevice.sectionGSM.POVTOR = 3
-                           Using d As New Dialogs(), f As New FileDialogs(onDisk)
-                               form.КонфигурацияToolStripMenuItem.PerformClick()
-                               Assert.Equal(5, d.Texts.Count)
-                               Assert.Contains("Параметр FOO секции GSM, не является зарегистрированным", d.Texts(1))
-                               Assert.Contains("Длина значения параметра Ключ НЕ равна", d.Texts(2))
-                               Assert.StartsWith("Версия конфигурации прибора (GSM модуль: ПО 3.4, плата 2.1; ПК: ПО 4.4, плата 2.1) не соответствует", d.Texts(3))
-                               Assert.Equal("Конфигурация успешно прочитана из файла!", d.Texts(4).Trim())
-                           End Using
-                           Assert.True(form.tsbWriteConf.Enabled)
-                           ' number 7, E2 (КонтрЦепВншОпов) from hex, relay 1 on zone 3; groups S, W; TYPES 6 and 7 as 0 and 4
-                           Dim lines = Carried(form.tableAllDevices(0, 0).Value).Split(CChar(vbLf))
-                           Assert.StartsWith("7,206,0,0,00000,0,*,0,0,0,0,0,-1,0,1,0,10,14,4,0,0,0,", lines(0))
-                           Assert.StartsWith("1,+7 911 111-11-11,79111111111,S--W----,-1,0,0 ; 2,-,-,--------,0,0,0 ;", lines(1))
-                           Assert.Equal("1,0,5 ; 2,4,0 ; 3,4,0 ; 4,4,0", lines(2))
-                           Assert.Equal("1,0,1,,-100000000 ; 2,4,-,,000000000 ; 3,2,1,Пожар,000000000 ; 4,4,-,,000000000 ; 5,4,-,,000000000 ; 6,4,-,,000000000", lines(3))
-                           Assert.Equal("1,0,1A2B3C4D5E6F,0,1", lines(4))
-                       Finally
-                           Ui.CloseMainForm()
-                       End Try
-                   End Sub)
+            Ui.WithProgram(Sub(form)
+                               Assert.False(form.tsbWriteConf.Enabled)
+                               ' what a device read or written before left in memory is not taken for a line the file lacks
+                               AllaLin.PrjConstants.configDateDevice.sectionGSM.POVTOR = 3
+                               Using d As New Dialogs(), f As New FileDialogs(onDisk)
+                                   form.КонфигурацияToolStripMenuItem.PerformClick()
+                                   Assert.Equal(5, d.Texts.Count)
+                                   Assert.Contains("Параметр FOO секции GSM, не является зарегистрированным", d.Texts(1))
+                                   Assert.Contains("Длина значения параметра Ключ НЕ равна", d.Texts(2))
+                                   Assert.StartsWith("Версия конфигурации прибора (GSM модуль: ПО 3.4, плата 2.1; ПК: ПО 4.4, плата 2.1) не соответствует", d.Texts(3))
+                                   Assert.Equal("Конфигурация успешно прочитана из файла!", d.Texts(4).Trim())
+                               End Using
+                               Assert.True(form.tsbWriteConf.Enabled)
+                               ' number 7, E2 (КонтрЦепВншОпов) from hex, relay 1 on zone 3; groups S, W; TYPES 6 and 7 as 0 and 4
+                               Dim lines = Carried(form.tableAllDevices(0, 0).Value).Split(CChar(vbLf))
+                               Assert.StartsWith("7,206,0,0,00000,0,*,0,0,0,0,0,-1,0,1,0,10,14,4,0,0,0,", lines(0))
+                               Assert.StartsWith("1,+7 911 111-11-11,79111111111,S--W----,-1,0,0 ; 2,-,-,--------,0,0,0 ;", lines(1))
+                               Assert.Equal("1,0,5 ; 2,4,0 ; 3,4,0 ; 4,4,0", lines(2))
+                               Assert.Equal("1,0,1,,-100000000 ; 2,4,-,,000000000 ; 3,2,1,Пожар,000000000 ; 4,4,-,,000000000 ; 5,4,-,,000000000 ; 6,4,-,,000000000", lines(3))
+                               Assert.Equal("1,0,1A2B3C4D5E6F,0,1", lines(4))
+                           End Sub)
         Finally
             File.Delete(onDisk)
         End Try

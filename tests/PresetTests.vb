@@ -45,23 +45,17 @@ Public Class PresetTests
     Public Sub PresetFromTheMenuAndFromTheToolbarStaysAfterARestart(ByVal n As Integer, ByVal coloured As Boolean, ByVal expected As String)
         For Each fromToolbar In {False, True}
             Dim code = SeedOne()
-            Ui.Run(Sub()
-                       Try
-                           Dim form = Ui.StartMainForm()
-                           Using d As New Dialogs(Function(text) If(text.EndsWith("Установить её?"), DialogResult.Yes, DialogResult.OK))
-                               Choose(If(fromToolbar, form.ToolStripMenuItem1, form.ВыборТактикиToolStripMenuItem), n)
-                               Assert.Equal(2, d.Texts.Count)
-                               Assert.StartsWith("Установлена конфигурация прибора", d.Texts(1))
-                           End Using
-                           If coloured Then Assert.Equal(Drawing.Color.MistyRose, form.ВыборТактикиToolStripMenuItem.DropDownItems(n - 1).BackColor)
-                           Ui.CloseMainForm()
-                           form = Ui.StartMainForm()
-                           Dim zones = expected.Split(" "c).Take(6).Select(Function(z) AllaLin.PrjConstants.typesZone(Val(z(0))))
-                           Assert.Equal(zones, form.tableZones.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(2).Value)))
-                       Finally
-                           Ui.CloseMainForm()
-                       End Try
-                   End Sub)
+            Ui.WithProgram(Sub(form)
+                               Using d As New Dialogs(Function(text) If(text.EndsWith("Установить её?"), DialogResult.Yes, DialogResult.OK))
+                                   Choose(If(fromToolbar, form.ToolStripMenuItem1, form.ВыборТактикиToolStripMenuItem), n)
+                                   Assert.Equal(2, d.Texts.Count)
+                                   Assert.StartsWith("Установлена конфигурация прибора", d.Texts(1))
+                               End Using
+                               If coloured Then Assert.Equal(Drawing.Color.MistyRose, form.ВыборТактикиToolStripMenuItem.DropDownItems(n - 1).BackColor)
+                               form = Ui.Restart()
+                               Dim zones = expected.Split(" "c).Take(6).Select(Function(z) AllaLin.PrjConstants.typesZone(Val(z(0))))
+                               Assert.Equal(zones, form.tableZones.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(2).Value)))
+                           End Sub)
             Assert.Equal(expected, State(code))
         Next
     End Sub
@@ -70,22 +64,17 @@ Public Class PresetTests
     Public Sub NoAtThePresetsQuestionChangesNothing()
         Dim code = SeedOne()
         Dim before = State(code)
-        Ui.Run(Sub()
-                   Try
-                       Dim form = Ui.StartMainForm()
-                       Using d As New Dialogs(Function(text) DialogResult.No)
-                           For n = 1 To 7
-                               Choose(form.ВыборТактикиToolStripMenuItem, n)
-                               Choose(form.ToolStripMenuItem1, n)
-                           Next
-                           Assert.All(form.ВыборТактикиToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem), Sub(i) Assert.Equal(Drawing.Color.MediumSeaGreen, i.BackColor))
-                           Assert.Equal(14, d.Texts.Count)
-                           Assert.All(d.Texts, Sub(text) Assert.EndsWith("Установить её?", text))
-                       End Using
-                   Finally
-                       Ui.CloseMainForm()
-                   End Try
-               End Sub)
+        Ui.WithProgram(Sub(form)
+                           Using d As New Dialogs(Function(text) DialogResult.No)
+                               For n = 1 To 7
+                                   Choose(form.ВыборТактикиToolStripMenuItem, n)
+                                   Choose(form.ToolStripMenuItem1, n)
+                               Next
+                               Assert.All(form.ВыборТактикиToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem), Sub(i) Assert.Equal(Drawing.Color.MediumSeaGreen, i.BackColor))
+                               Assert.Equal(14, d.Texts.Count)
+                               Assert.All(d.Texts, Sub(text) Assert.EndsWith("Установить её?", text))
+                           End Using
+                       End Sub)
         Assert.Equal(before, State(code))
     End Sub
 End Class

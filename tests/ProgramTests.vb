@@ -22,87 +22,72 @@ Public Class ProgramTests
     Public Sub ViewSettingsShowAndHideTheZoneNameAndParameterColumns()
         SeedTwoDevices()
         TestDb.Exec("UPDATE Зоны SET ТипЗоны = 0, SMS = 'Окно' WHERE ПорядковыйНомер = 1")
-        Ui.Run(Sub()
-                   Try
-                       Dim form = Ui.StartMainForm()
-                       Assert.False(form.tableZones.Columns(3).Visible)
-                       Assert.False(form.tableZones.Columns(4).Visible)
-                       For Each item In {form.menuImagePro, form.ВидПрограммыToolStripMenuItem}
-                           Using d = New Dialogs().OnForm(Of AllaLin.setting)(Sub(f)
-                                                                                  Ui.Press(f.chbIsColmnNames)
-                                                                                  Ui.Press(f.chbIsColmnParmtrs)
-                                                                                  Ui.Press(f.btnOkSetting)
-                                                                              End Sub)
-                               item.PerformClick()
-                           End Using
-                           If item Is form.menuImagePro Then
-                               Assert.True(form.tableZones.Columns(3).Visible)
-                               Assert.True(form.tableZones.Columns(4).Visible)
-                               Assert.Equal("Имя зоны", form.tableZones(3, 0).Value)
-                               Assert.Contains("SMS: Окно.", CStr(form.tableZones(4, 0).Value))
-                           End If
-                       Next
-                       Assert.False(form.tableZones.Columns(3).Visible)
-                       Assert.False(form.tableZones.Columns(4).Visible)
-                   Finally
-                       Ui.CloseMainForm()
-                   End Try
-               End Sub)
+        Ui.WithProgram(Sub(form)
+                           Assert.False(form.tableZones.Columns(3).Visible)
+                           Assert.False(form.tableZones.Columns(4).Visible)
+                           For Each item In {form.menuImagePro, form.ВидПрограммыToolStripMenuItem}
+                               Using d = New Dialogs().OnForm(Of AllaLin.setting)(Sub(f)
+                                                                                      Ui.Press(f.chbIsColmnNames)
+                                                                                      Ui.Press(f.chbIsColmnParmtrs)
+                                                                                      Ui.Press(f.btnOkSetting)
+                                                                                  End Sub)
+                                   item.PerformClick()
+                               End Using
+                               If item Is form.menuImagePro Then
+                                   Assert.True(form.tableZones.Columns(3).Visible)
+                                   Assert.True(form.tableZones.Columns(4).Visible)
+                                   Assert.Equal("Имя зоны", form.tableZones(3, 0).Value)
+                                   Assert.Contains("SMS: Окно.", CStr(form.tableZones(4, 0).Value))
+                               End If
+                           Next
+                           Assert.False(form.tableZones.Columns(3).Visible)
+                           Assert.False(form.tableZones.Columns(4).Visible)
+                       End Sub)
     End Sub
 
     <Fact>
     Public Sub ViewSettingsKeepTheTablesVisibleByHeightAndByWidthOnlyWhenChosen()
         SeedTwoDevices()
-        Ui.Run(Sub()
-                   Try
-                       Dim form = Ui.StartMainForm()
-                       Dim apply = Sub(boxes As Func(Of AllaLin.setting, CheckBox()))
-                                       Using d = New Dialogs().OnForm(Of AllaLin.setting)(Sub(f)
-                                                                                              For Each box In boxes(f)
-                                                                                                  Ui.Press(box)
-                                                                                              Next
-                                                                                              Ui.Press(f.btnOkSetting)
-                                                                                          End Sub)
-                                           form.menuImagePro.PerformClick()
-                                       End Using
-                                   End Sub
-                       Dim fitted = form.SplitVtlDevice.SplitterDistance
-                       form.SplitVtlDevice.SplitterDistance = fitted + 40
-                       Dim phonesWidth = form.SplitHztDevZone.SplitterDistance
-                       apply(Function(f) {})
-                       Assert.Equal(fitted, form.SplitVtlDevice.SplitterDistance)
-                       Assert.Equal(phonesWidth, form.SplitHztDevZone.SplitterDistance)
-                       form.SplitVtlDevice.SplitterDistance = fitted + 40
-                       apply(Function(f) {f.cbAllTablesAlwaysVisible, f.cbAllTablesAlwaysVisibleHz})
-                       Assert.Equal(fitted + 40, form.SplitVtlDevice.SplitterDistance)
-                       Assert.NotEqual(phonesWidth, form.SplitHztDevZone.SplitterDistance)
-                   Finally
-                       Ui.CloseMainForm()
-                   End Try
-               End Sub)
+        Ui.WithProgram(Sub(form)
+                           Dim apply = Sub(boxes As Func(Of AllaLin.setting, CheckBox()))
+                                           Using d = New Dialogs().OnForm(Of AllaLin.setting)(Sub(f)
+                                                                                                  For Each box In boxes(f)
+                                                                                                      Ui.Press(box)
+                                                                                                  Next
+                                                                                                  Ui.Press(f.btnOkSetting)
+                                                                                              End Sub)
+                                               form.menuImagePro.PerformClick()
+                                           End Using
+                                       End Sub
+                           Dim fitted = form.SplitVtlDevice.SplitterDistance
+                           form.SplitVtlDevice.SplitterDistance = fitted + 40
+                           Dim phonesWidth = form.SplitHztDevZone.SplitterDistance
+                           apply(Function(f) {})
+                           Assert.Equal(fitted, form.SplitVtlDevice.SplitterDistance)
+                           Assert.Equal(phonesWidth, form.SplitHztDevZone.SplitterDistance)
+                           form.SplitVtlDevice.SplitterDistance = fitted + 40
+                           apply(Function(f) {f.cbAllTablesAlwaysVisible, f.cbAllTablesAlwaysVisibleHz})
+                           Assert.Equal(fitted + 40, form.SplitVtlDevice.SplitterDistance)
+                           Assert.NotEqual(phonesWidth, form.SplitHztDevZone.SplitterDistance)
+                       End Sub)
     End Sub
 
     <Fact>
     Public Sub AboutShowsTheProgramsTitleVersionAndDescriptionAndCloses()
         TestDb.Create()
-        Ui.Run(Sub()
-                   Try
-                       Dim form = Ui.StartMainForm()
-                       Dim about As AllaLin.fAbout = Nothing
-                       Dim texts As String() = Nothing
-                       Using d = New Dialogs().OnForm(Of AllaLin.fAbout)(Sub(f)
-                                                                             about = f
-                                                                             texts = {f.lbTitle.Text, f.lbVersion.Text, f.lbDescription.Text}
-                                                                             Ui.Press(f.btnOk)
-                                                                         End Sub)
-                           form.ОПрограммеToolStripMenuItem.PerformClick()
-                       End Using
-                       Assert.Equal({"КОНФИГУРАТОР", "Версия 2.0.0.0", "Программа конфигурирования прибора охранной сигнализации"}, texts)
-                       Assert.False(about.Visible)
-                   Finally
-                       Ui.CloseMainForm()
-                   End Try
-               End Sub)
+        Ui.WithProgram(Sub(form)
+                           Dim about As AllaLin.fAbout = Nothing
+                           Dim texts As String() = Nothing
+                           Using d = New Dialogs().OnForm(Of AllaLin.fAbout)(Sub(f)
+                                                                                 about = f
+                                                                                 texts = {f.lbTitle.Text, f.lbVersion.Text, f.lbDescription.Text}
+                                                                                 Ui.Press(f.btnOk)
+                                                                             End Sub)
+                               form.ОПрограммеToolStripMenuItem.PerformClick()
+                           End Using
+                           Assert.Equal({"КОНФИГУРАТОР", "Версия 2.0.0.0", "Программа конфигурирования прибора охранной сигнализации"}, texts)
+                           Assert.False(about.Visible)
+                       End Sub)
     End Sub
 
     ''' <summary>Runs "Копия (резервирование) БД" to fileName (Nothing: the path dialog cancelled).</summary>
@@ -124,15 +109,10 @@ Public Class ProgramTests
     Public Sub ACopyOfTheDatabaseOpensWithTheSameDevices()
         SeedTwoDevices()
         File.Delete(CopyPath)
-        Ui.Run(Sub()
-                   Try
-                       Dim form = Ui.StartMainForm()
-                       Assert.Contains("Копирование базы ('" & CopyPath & "') выполнено успешно!", CopyDb(form, CopyPath))
-                       Assert.Equal({"12", "34"}, DeviceNumbers(CopyPath))
-                   Finally
-                       Ui.CloseMainForm()
-                   End Try
-               End Sub)
+        Ui.WithProgram(Sub(form)
+                           Assert.Contains("Копирование базы ('" & CopyPath & "') выполнено успешно!", CopyDb(form, CopyPath))
+                           Assert.Equal({"12", "34"}, DeviceNumbers(CopyPath))
+                       End Sub)
     End Sub
 
     <Fact>
@@ -141,20 +121,18 @@ Public Class ProgramTests
         File.WriteAllText(CopyPath, "старая копия")
         Dim defaultPath = Path.Combine(TestDb.Root, "DB_VGSM2019", "ZalrariaGSM.tmp")
         File.Delete(defaultPath)
-        Ui.Run(Sub()
-                   Try
-                       Dim form = Ui.StartMainForm()
-                       Assert.Contains("Копирование базы прервано пользователем!", CopyDb(form, CopyPath, DialogResult.No))
-                       Assert.Equal("старая копия", File.ReadAllText(CopyPath))
-                       CopyDb(form, CopyPath)
-                       Assert.Equal({"12", "34"}, DeviceNumbers(CopyPath))
-                       CopyDb(form, Nothing)
-                       Assert.Equal({"12", "34"}, DeviceNumbers(defaultPath))
-                   Finally
-                       Ui.CloseMainForm()
-                       File.Delete(defaultPath)
-                   End Try
-               End Sub)
+        Try
+            Ui.WithProgram(Sub(form)
+                               Assert.Contains("Копирование базы прервано пользователем!", CopyDb(form, CopyPath, DialogResult.No))
+                               Assert.Equal("старая копия", File.ReadAllText(CopyPath))
+                               CopyDb(form, CopyPath)
+                               Assert.Equal({"12", "34"}, DeviceNumbers(CopyPath))
+                               CopyDb(form, Nothing)
+                               Assert.Equal({"12", "34"}, DeviceNumbers(defaultPath))
+                           End Sub)
+        Finally
+            File.Delete(defaultPath)
+        End Try
     End Sub
 
     Public Shared Sub PressExit(ByVal form As AllaLin.mainFormVS)
@@ -184,13 +162,7 @@ Public Class ProgramTests
         SeedTwoDevices()
         Grow(700000)
         Dim size = New FileInfo(TestDb.FilePath).Length
-        Ui.Run(Sub()
-                   Try
-                       Ui.StartMainForm().Close()
-                   Finally
-                       Ui.CloseMainForm()
-                   End Try
-               End Sub)
+        Ui.WithProgram(Sub(form) form.Close())
         Assert.Equal(size, New FileInfo(TestDb.FilePath).Length)
     End Sub
 End Class

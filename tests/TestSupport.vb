@@ -61,6 +61,47 @@ Public Module Ui
         End If
     End Sub
 
+    ''' <summary>The program from its start: body gets the main form, which is closed afterwards.</summary>
+    Public Sub WithProgram(ByVal body As Action(Of AllaLin.mainFormVS))
+        Run(Sub()
+                Try
+                    body(StartMainForm())
+                Finally
+                    CloseMainForm()
+                End Try
+            End Sub)
+    End Sub
+
+    ''' <summary>The main form closed and started again, as the program after a restart.</summary>
+    Public Function Restart() As AllaLin.mainFormVS
+        CloseMainForm()
+        Return StartMainForm()
+    End Function
+
+    ''' <summary>Acts in a modal form of the program while press opens it, then closes it; returns
+    ''' the message texts in their order. Those inside the form get the answer from an inner
+    ''' Dialogs (Mono does not tick a timer again while its own tick runs), the others OK.</summary>
+    Public Function InDialog(Of T As Form)(ByVal press As Action, ByVal act As Action(Of T), Optional ByVal answer As DialogResult = DialogResult.OK) As List(Of String)
+        Using d As New Dialogs()
+            Dim inner As New List(Of String), at = 0
+            d.OnForm(Of T)(Sub(f)
+                               at = d.Texts.Count
+                               Using m As New Dialogs(Function(text) answer)
+                                   Try
+                                       act(f)
+                                   Finally
+                                       inner.AddRange(m.Texts)
+                                       f.Close()
+                                   End Try
+                               End Using
+                           End Sub)
+            press()
+            Pump()
+            d.Texts.InsertRange(at, inner)
+            Return d.Texts
+        End Using
+    End Function
+
     ''' <summary>Calls a private member of the program, as its own events do.</summary>
     Public Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
         Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, args)
