@@ -7,11 +7,7 @@ Imports AllaLin
 Public Class DeviceExtraTests
     ''' <summary>A fresh database with one device (zone 1 "Охранная" when asked), then the main form.</summary>
     Private Shared Sub FromStart(ByVal guardZone1 As Boolean, ByVal body As Action(Of mainFormVS))
-        TestDb.Create()
-        Dim data = Seed.Db()
-        Dim code = Seed.Device(data, 1, "12", "+7 912-345-67-89")
-        If guardZone1 Then data.UpdateZonesPrt1(CUInt(data.GetZones1(CStr(code))(0, 0)), 0, 0, "Имя зоны")
-        data.CloseConnectToDB()
+        Seed.Fresh(Sub(data, code) If guardZone1 Then data.UpdateZonesPrt1(CUInt(data.GetZones1(CStr(code))(0, 0)), 0, 0, "Имя зоны"))
         Ui.WithProgram(body)
     End Sub
 

@@ -4,11 +4,11 @@ Imports AllaLin
 Public Class DeviceTests
     ' Two devices (ordinals 1 and 3), the first with a key on its first zone; returns their codes.
     Private Shared Function TwoDevices() As UInteger()
-        TestDb.Create()
-        Dim data = Seed.Db()
-        Dim codes = {Seed.Device(data, 1, "12", "+7 912-345-67-89"), Seed.Device(data, 3, "34", "+7 900-000-00-01")}
-        data.UpdateDivisToDB(CUInt(data.GetDivisions(CStr(codes(1)))(0, 0)), 0, "Склад")
-        data.CloseConnectToDB()
+        Dim codes(1) As UInteger
+        codes(0) = Seed.Fresh(Sub(data, code)
+                                  codes(1) = Seed.Device(data, 3, "34", "+7 900-000-00-01")
+                                  data.UpdateDivisToDB(CUInt(data.GetDivisions(CStr(codes(1)))(0, 0)), 0, "Склад")
+                              End Sub)
         TestDb.Exec("INSERT INTO Ключи (КодЗоны, ИД_КЛЮЧА) SELECT MIN(КодЗоны), 'A1' FROM Зоны WHERE КодПрибора = @p0", codes(0))
         Return codes
     End Function

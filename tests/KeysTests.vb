@@ -7,17 +7,16 @@ Public Class KeysTests
     ''' <summary>A device whose zone 1 is of the given type, in partition 1 of the same kind; the
     ''' keys (VALUES lists of InsertNewKeys with {0} for the zone code) are put into it.</summary>
     Private Shared Function SeedZone(ByVal zoneType As UInteger, ParamArray keys() As String) As UInteger
-        TestDb.Create()
-        Dim data = Seed.Db()
-        Dim dev = Seed.Device(data, 1, "12", "+7 912-345-67-89")
-        Dim zone = CUInt(data.GetZones1(CStr(dev))(0, 0))
-        Dim div = CUInt(data.GetDivisions(CStr(dev))(0, 0))
-        data.UpdateDivisToDB(div, zoneType, "Склад")
-        data.UpdateZonesPrt1(zone, zoneType, div, "Имя зоны")
-        For Each k In keys
-            data.InsertNewKeys(String.Format(k, zone))
-        Next
-        data.CloseConnectToDB()
+        Dim zone As UInteger
+        Seed.Fresh(Sub(data, dev)
+                       zone = CUInt(data.GetZones1(CStr(dev))(0, 0))
+                       Dim div = CUInt(data.GetDivisions(CStr(dev))(0, 0))
+                       data.UpdateDivisToDB(div, zoneType, "Склад")
+                       data.UpdateZonesPrt1(zone, zoneType, div, "Имя зоны")
+                       For Each k In keys
+                           data.InsertNewKeys(String.Format(k, zone))
+                       Next
+                   End Sub)
         Return zone
     End Function
 
@@ -35,6 +34,22 @@ Public Class KeysTests
         k.keysZone.EditingControl.Text = text
         k.okEditKey.Focus()
         Ui.Pump()
+    End Sub
+
+    ''' <summary>A new key entered the given way (value or portal code), with its owner when given; then OK.</summary>
+    Private Shared Sub AddKey(ByVal k As AllaLin.Keys, ByVal way As Control, ByVal code As String, Optional ByVal owner As String = Nothing)
+        Ui.Press(k.newKey)
+        Ui.Press(way)
+        If owner IsNot Nothing Then Typed(k, 3, owner)
+        Typed(k, 5, code)
+        Ui.Press(k.okEditKey)
+    End Sub
+
+    ''' <summary>The current key's owner changed; then OK.</summary>
+    Private Shared Sub ChangeOwner(ByVal k As AllaLin.Keys, ByVal owner As String)
+        Ui.Press(k.changeKey)
+        Typed(k, 3, owner)
+        Ui.Press(k.okEditKey)
     End Sub
 
     ''' <summary>The rows on screen: number in the device, owner, code.</summary>
@@ -58,10 +73,7 @@ Public Class KeysTests
                                             Assert.Equal("1 Иванов AAAAAAAAAAAA", Rows(k))
                                             Ui.Press(k.typeKey_PointAccess)
                                             Assert.Equal("2 Петров BBBBBBBBBBBB", Rows(k))
-                                            Ui.Press(k.newKey)
-                                            Ui.Press(k.inputValueKey)
-                                            Typed(k, 5, "CCCCCCCCCCCC")
-                                            Ui.Press(k.okEditKey)
+                                            AddKey(k, k.inputValueKey, "CCCCCCCCCCCC")
                                             Assert.Equal("2 Петров BBBBBBBBBBBB;3  CCCCCCCCCCCC", Rows(k))
                                             Ui.Press(k.typeKey_Control)
                                             Assert.Equal("1 Иванов AAAAAAAAAAAA", Rows(k))
@@ -78,15 +90,8 @@ Public Class KeysTests
                            Assert.Equal("-", form.tableZones(6, 0).Value)
                            Dim texts = InKeys(form, Sub(k)
                                                         Assert.False(k.changeKey.Enabled)
-                                                        Ui.Press(k.newKey)
-                                                        Ui.Press(k.inputValueKey)
-                                                        Typed(k, 3, "Иванов")
-                                                        Typed(k, 5, "1a2B3c4D5e6F")
-                                                        Ui.Press(k.okEditKey)
-                                                        Ui.Press(k.newKey)
-                                                        Ui.Press(k.inputCodePortal)
-                                                        Typed(k, 5, "12345")
-                                                        Ui.Press(k.okEditKey)
+                                                        AddKey(k, k.inputValueKey, "1a2B3c4D5e6F", "Иванов")
+                                                        AddKey(k, k.inputCodePortal, "12345")
                                                         Assert.Equal("1 Иванов 1a2B3c4D5e6F;2  12345", Rows(k))
                                                         Assert.Equal(Portal12345, k.keysZone(6, 1).Value)
                                                         Assert.True(k.changeKey.Enabled And k.newKey.Enabled And Not k.okEditKey.Enabled)
@@ -108,9 +113,7 @@ Public Class KeysTests
                             "3, 3, 0, '12345', '" & Portal12345 & "', 'Сидоров', {0}, 0, 0")
         Ui.WithProgram(Sub(form)
                            Dim texts = InKeys(form, Sub(k)
-                                                        Ui.Press(k.changeKey)
-                                                        Typed(k, 3, "Кузнецов")
-                                                        Ui.Press(k.okEditKey)
+                                                        ChangeOwner(k, "Кузнецов")
                                                         k.keysZone.CurrentCell = k.keysZone(5, 1)
                                                         Ui.Press(k.btnDelKey)
                                                         Assert.Equal("1 Кузнецов AAAAAAAAAAAA;2 Сидоров 12345", Rows(k))
@@ -135,17 +138,10 @@ Public Class KeysTests
         Dim zone = SeedZone(0, "1, 1, 0, 'AAAAAAAAAAAA', '0', 'Иванов', {0}, 0, 0")
         Ui.WithProgram(Sub(form)
                            Dim texts = InKeys(form, Sub(k)
-                                                        Ui.Press(k.newKey)
-                                                        Ui.Press(k.inputCodePortal)
-                                                        Typed(k, 5, "12345")
-                                                        Ui.Press(k.okEditKey)
-                                                        Ui.Press(k.changeKey)
-                                                        Typed(k, 3, "Петров")
-                                                        Ui.Press(k.okEditKey)
+                                                        AddKey(k, k.inputCodePortal, "12345")
+                                                        ChangeOwner(k, "Петров")
                                                         k.keysZone.CurrentCell = k.keysZone(3, 0)
-                                                        Ui.Press(k.changeKey)
-                                                        Typed(k, 3, "Кузнецов")
-                                                        Ui.Press(k.okEditKey)
+                                                        ChangeOwner(k, "Кузнецов")
                                                     End Sub)
                            Assert.Empty(texts)
                        End Sub)

@@ -7,36 +7,34 @@ Public Class PanelTests
 
     ''' <summary>A device with phones, partitions, zones, relays, keys, temperatures and zone SMS texts.</summary>
     Private Shared Function SeedFullDevice() As UInteger
-        Dim data = Seed.Db()
-        Dim code = Seed.Device(data, 1, "12", "+7 912-345-67-89")
-        Dim phones = data.GetAllRecTablTelCalls(CStr(code))
-        data.UpdateTelCallsToDB(CUInt(phones(0, 0)), 1, "+7 911-111-11-11", "79111111111", "SVW-Z--S".ToCharArray(), True, " ", "2")
-        data.UpdateTelCallsToDB(CUInt(phones(1, 0)), 2, "+7 900-000-00-02", "79000000002", "ZZZZZZZS".ToCharArray(), False, " ", "-")
-        data.UpdateTelephForPult(CInt(phones(1, 0)), "79000000002", True)
-        data.UpdateDeviceAdditnlParms(code, True, 3, "12345", 35, "*100#")
-        ' D5 (door time of the access point) 2, D2 1, D3 3, D4 0, D1 1, E2 on, E1 off, no remote relay, DOUBLE on
-        data.UpdateAddParms1Device(code, {"2", "1", "3", "0", "1", "True", "False", "0", "True", "False"})
-        data.UpdateDeviceTemperatures(CInt(code), {True, False, True, True, True}, {3, 5, 30, 0, 0, -10, 40, 22})
-        Dim divisions = data.GetDivisions(CStr(code))
-        Dim zones = data.GetZones1(CStr(code))
-        ' zones 1 (access point) and 2 in partition 1, fire zone 3 in partition 2, technological zone 4 in 3
-        Dim zoneTypes = {1UI, 0UI, 2UI, 3UI}
-        For j = 0 To 3
-            Dim division = divisions(Math.Max(0, j - 1), 0)
-            data.UpdateZonesPrt1(CUInt(zones(j, 0)), zoneTypes(j), CUInt(division), "Имя зоны")
-            data.SetDefTaktsZone(CInt(zones(j, 0)), {j = 0, j = 1, False, j = 1, False, False, j >= 2, False, j = 3})
-            data.UpdateAddParmsZone(CUInt(zones(j, 0)), "Зона " & (j + 1), CByte(1 << j))
-        Next
-        For n = 0 To 2
-            data.UpdateDivisToDB(CUInt(divisions(n, 0)), CUInt(n + 1), "Раздел")
-        Next
-        TestDb.Exec("UPDATE Разделы SET PART = CASE ПорядковыйНомер WHEN 1 THEN 3 WHEN 2 THEN 4 WHEN 3 THEN 8 ELSE 0 END WHERE КодПрибора = @p0", code)
-        TestDb.Exec("UPDATE Приборы SET ТипРеле1 = 13, ТипРеле4 = 20 WHERE КодПРИБОРА = @p0", code)
-        data.InsertNewKeys("1, 1, 0, '1A2B3C4D5E6F', '0', 'Иванов', " & zones(1, 0) & ", 0, 0")
-        data.InsertNewKeys("1, 2, 1, 'AABBCCDDEEFF', '0', ' ', " & zones(0, 0) & ", 0, 0")
-        data.InsertNewKeys("2, 3, 1, '12345', '2143f5ffff01', ' ', " & zones(0, 0) & ", 0, 0")
-        data.CloseConnectToDB()
-        Return code
+        Return Seed.Fresh(Sub(data, code)
+                              Dim phones = data.GetAllRecTablTelCalls(CStr(code))
+                              data.UpdateTelCallsToDB(CUInt(phones(0, 0)), 1, "+7 911-111-11-11", "79111111111", "SVW-Z--S".ToCharArray(), True, " ", "2")
+                              data.UpdateTelCallsToDB(CUInt(phones(1, 0)), 2, "+7 900-000-00-02", "79000000002", "ZZZZZZZS".ToCharArray(), False, " ", "-")
+                              data.UpdateTelephForPult(CInt(phones(1, 0)), "79000000002", True)
+                              data.UpdateDeviceAdditnlParms(code, True, 3, "12345", 35, "*100#")
+                              ' D5 (door time of the access point) 2, D2 1, D3 3, D4 0, D1 1, E2 on, E1 off, no remote relay, DOUBLE on
+                              data.UpdateAddParms1Device(code, {"2", "1", "3", "0", "1", "True", "False", "0", "True", "False"})
+                              data.UpdateDeviceTemperatures(CInt(code), {True, False, True, True, True}, {3, 5, 30, 0, 0, -10, 40, 22})
+                              Dim divisions = data.GetDivisions(CStr(code))
+                              Dim zones = data.GetZones1(CStr(code))
+                              ' zones 1 (access point) and 2 in partition 1, fire zone 3 in partition 2, technological zone 4 in 3
+                              Dim zoneTypes = {1UI, 0UI, 2UI, 3UI}
+                              For j = 0 To 3
+                                  Dim division = divisions(Math.Max(0, j - 1), 0)
+                                  data.UpdateZonesPrt1(CUInt(zones(j, 0)), zoneTypes(j), CUInt(division), "Имя зоны")
+                                  data.SetDefTaktsZone(CInt(zones(j, 0)), {j = 0, j = 1, False, j = 1, False, False, j >= 2, False, j = 3})
+                                  data.UpdateAddParmsZone(CUInt(zones(j, 0)), "Зона " & (j + 1), CByte(1 << j))
+                              Next
+                              For n = 0 To 2
+                                  data.UpdateDivisToDB(CUInt(divisions(n, 0)), CUInt(n + 1), "Раздел")
+                              Next
+                              TestDb.Exec("UPDATE Разделы SET PART = CASE ПорядковыйНомер WHEN 1 THEN 3 WHEN 2 THEN 4 WHEN 3 THEN 8 ELSE 0 END WHERE КодПрибора = @p0", code)
+                              TestDb.Exec("UPDATE Приборы SET ТипРеле1 = 13, ТипРеле4 = 20 WHERE КодПРИБОРА = @p0", code)
+                              data.InsertNewKeys("1, 1, 0, '1A2B3C4D5E6F', '0', 'Иванов', " & zones(1, 0) & ", 0, 0")
+                              data.InsertNewKeys("1, 2, 1, 'AABBCCDDEEFF', '0', ' ', " & zones(0, 0) & ", 0, 0")
+                              data.InsertNewKeys("2, 3, 1, '12345', '2143f5ffff01', ' ', " & zones(0, 0) & ", 0, 0")
+                          End Sub)
     End Function
 
     ''' <summary>What the configuration file carries of a device, as text, to compare two devices.</summary>
@@ -59,7 +57,6 @@ Public Class PanelTests
 
     <Fact>
     Public Sub ADeviceWrittenToThePanelAndReadBackComesInAsANewDeviceEqualToIt()
-        TestDb.Create()
         Dim code = SeedFullDevice()
         Using panel As New PanelStandIn()
             Ui.WithProgram(Sub(form)
@@ -92,12 +89,11 @@ Public Class PanelTests
 
     <Fact>
     Public Sub KeysTouchedOnThePanelLandInTheZoneOnceEach()
-        TestDb.Create()
-        Dim data = Seed.Db()
-        Dim code = Seed.Device(data, 1, "12", "+7 912-345-67-89")
-        Dim zone = CUInt(data.GetZones1(CStr(code))(0, 0))
-        data.UpdateZonesPrt1(zone, 0, 0, "Имя зоны")
-        data.CloseConnectToDB()
+        Dim zone As UInteger
+        Seed.Fresh(Sub(data, code)
+                       zone = CUInt(data.GetZones1(CStr(code))(0, 0))
+                       data.UpdateZonesPrt1(zone, 0, 0, "Имя зоны")
+                   End Sub)
         Using panel As New PanelStandIn()
             Ui.WithProgram(Sub(form)
                                Dim notes As New List(Of String)
@@ -132,8 +128,7 @@ Public Class PanelTests
 
     <Fact>
     Public Sub TheJournalListsWhatThePanelDid()
-        TestDb.Create()
-        Seed.Device(Seed.Db(), 1, "12", "+7 912-345-67-89")
+        Seed.Fresh()
         Using panel As New PanelStandIn()
             ' the panel takes a request of its own
             File.Create(Path.Combine(panel.Folder, "TIME-GSM.TXT")).Dispose()
@@ -157,11 +152,7 @@ Public Class PanelTests
 
     <Fact>
     Public Sub WithNoPanelTheClockTheKeysAndTheJournalSaySo()
-        TestDb.Create()
-        Dim data = Seed.Db()
-        Dim code = Seed.Device(data, 1, "12", "+7 912-345-67-89")
-        data.UpdateZonesPrt1(CUInt(data.GetZones1(CStr(code))(0, 0)), 0, 0, "Имя зоны")
-        data.CloseConnectToDB()
+        Seed.Fresh(Sub(data, code) data.UpdateZonesPrt1(CUInt(data.GetZones1(CStr(code))(0, 0)), 0, 0, "Имя зоны"))
         Ui.WithProgram(Sub(form)
                            Using d As New Dialogs(Function(text) DialogResult.Yes)
                                form.УстановкаЧасовРеальногоВремениПрибораToolStripMenuItem.PerformClick()
@@ -181,7 +172,6 @@ Public Class PanelTests
 
     <Fact>
     Public Sub WithNoPanelTheConfigurationIsWrittenToAFileOnDiskAndReadBackFromIt()
-        TestDb.Create()
         Dim code = SeedFullDevice()
         Dim onDisk = Path.Combine(TestDb.Root, "Load.txt")
         Try
@@ -202,8 +192,7 @@ Public Class PanelTests
 
     <Fact>
     Public Sub APanelHoldingNoConfigurationHasNothingToReadAndTheFileDialogIsOffered()
-        TestDb.Create()
-        Seed.Device(Seed.Db(), 1, "12", "+7 912-345-67-89")
+        Seed.Fresh()
         Using panel As New PanelStandIn()
             Ui.WithProgram(Sub(form)
                                Using d As New Dialogs(), f As New FileDialogs(Nothing)

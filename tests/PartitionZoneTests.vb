@@ -2,17 +2,15 @@ Imports AllaLin
 
 ''' <summary>The partition and zone panels of the main window: change, cancel, free, extra parameters.</summary>
 Public Class PartitionZoneTests
-    Private Shared dev As UInteger, divs(,) As String, zones(,) As String
+    Private Shared divs(,) As String, zones(,) As String
 
     ' A device made by the program's data layer; setup adds what a test needs through it.
     Private Shared Sub NewDevice(Optional ByVal setup As Action(Of workWithDB) = Nothing)
-        TestDb.Create()
-        Dim data = Seed.Db()
-        dev = Seed.Device(data, 1, "12", "+7 912-345-67-89")
-        divs = data.GetDivisions(CStr(dev))
-        zones = data.GetZones1(CStr(dev))
-        If setup IsNot Nothing Then setup(data)
-        data.CloseConnectToDB()
+        Seed.Fresh(Sub(data, code)
+                       divs = data.GetDivisions(CStr(code))
+                       zones = data.GetZones1(CStr(code))
+                       If setup IsNot Nothing Then setup(data)
+                   End Sub)
     End Sub
 
     Private Shared Function Db(ByVal sql As String, ParamArray values() As Object) As String
@@ -204,13 +202,7 @@ Public Class PartitionZoneTests
     Public Sub ExtraParametersOfAZoneOfEachTypeShowAfterARestart()
         NewDevice(AddressOf SeedZoneTypes)
         Ui.WithProgram(Sub(form)
-                           Using d As New Dialogs()
-                               d.OnForm(Of setting)(Sub(f)
-                                                        Ui.Press(f.chbIsColmnParmtrs)
-                                                        Ui.Press(f.btnOkSetting)
-                                                    End Sub)
-                               form.ВидПрограммыToolStripMenuItem.PerformClick()
-                           End Using
+                           Ui.Settings(form.ВидПрограммыToolStripMenuItem, Function(f) {f.chbIsColmnParmtrs})
                            Assert.True(form.tableZones.Columns(4).Visible)
                            Extra(Of extParamAlarmZon)(form, 0, Sub(f)
                                                                    Ui.Press(f.btnChange)

@@ -17,10 +17,7 @@ Public Class PresetTests
 
     ''' <summary>A device with a key on zone 1; returns its code.</summary>
     Private Shared Function SeedOne() As UInteger
-        TestDb.Create()
-        Dim data = Seed.Db()
-        Dim code = Seed.Device(data, 1, "12", "+7 912-345-67-89")
-        data.CloseConnectToDB()
+        Dim code = Seed.Fresh()
         TestDb.Exec("INSERT INTO Ключи (НомерКлючаВСистеме, ИД_КЛЮЧА, КодЗоны) SELECT 1, '1A2B3C4D5E6F', КодЗоны FROM Зоны WHERE ПорядковыйНомер = 1")
         Return code
     End Function

@@ -6,11 +6,7 @@ Public Class ProgramTests
     Private Shared ReadOnly CopyPath As String = Path.Combine(TestDb.Root, "DB_VGSM2019", "copy.vdb")
 
     Private Shared Sub SeedTwoDevices()
-        TestDb.Create()
-        Dim data = Seed.Db()
-        Seed.Device(data, 1, "12", "+7 912-345-67-89")
-        Seed.Device(data, 2, "34", "+7 900-000-00-01")
-        data.CloseConnectToDB()
+        Seed.Fresh(Sub(data, code) Seed.Device(data, 2, "34", "+7 900-000-00-01"))
     End Sub
 
     ''' <summary>Leaves about that many bytes of free pages in the database file, as a database grown by use.</summary>
@@ -26,13 +22,7 @@ Public Class ProgramTests
                            Assert.False(form.tableZones.Columns(3).Visible)
                            Assert.False(form.tableZones.Columns(4).Visible)
                            For Each item In {form.menuImagePro, form.ВидПрограммыToolStripMenuItem}
-                               Using d = New Dialogs().OnForm(Of AllaLin.setting)(Sub(f)
-                                                                                      Ui.Press(f.chbIsColmnNames)
-                                                                                      Ui.Press(f.chbIsColmnParmtrs)
-                                                                                      Ui.Press(f.btnOkSetting)
-                                                                                  End Sub)
-                                   item.PerformClick()
-                               End Using
+                               Ui.Settings(item, Function(f) {f.chbIsColmnNames, f.chbIsColmnParmtrs})
                                If item Is form.menuImagePro Then
                                    Assert.True(form.tableZones.Columns(3).Visible)
                                    Assert.True(form.tableZones.Columns(4).Visible)
@@ -49,24 +39,14 @@ Public Class ProgramTests
     Public Sub ViewSettingsKeepTheTablesVisibleByHeightAndByWidthOnlyWhenChosen()
         SeedTwoDevices()
         Ui.WithProgram(Sub(form)
-                           Dim apply = Sub(boxes As Func(Of AllaLin.setting, CheckBox()))
-                                           Using d = New Dialogs().OnForm(Of AllaLin.setting)(Sub(f)
-                                                                                                  For Each box In boxes(f)
-                                                                                                      Ui.Press(box)
-                                                                                                  Next
-                                                                                                  Ui.Press(f.btnOkSetting)
-                                                                                              End Sub)
-                                               form.menuImagePro.PerformClick()
-                                           End Using
-                                       End Sub
                            Dim fitted = form.SplitVtlDevice.SplitterDistance
                            form.SplitVtlDevice.SplitterDistance = fitted + 40
                            Dim phonesWidth = form.SplitHztDevZone.SplitterDistance
-                           apply(Function(f) {})
+                           Ui.Settings(form.menuImagePro, Function(f) {})
                            Assert.Equal(fitted, form.SplitVtlDevice.SplitterDistance)
                            Assert.Equal(phonesWidth, form.SplitHztDevZone.SplitterDistance)
                            form.SplitVtlDevice.SplitterDistance = fitted + 40
-                           apply(Function(f) {f.cbAllTablesAlwaysVisible, f.cbAllTablesAlwaysVisibleHz})
+                           Ui.Settings(form.menuImagePro, Function(f) {f.cbAllTablesAlwaysVisible, f.cbAllTablesAlwaysVisibleHz})
                            Assert.Equal(fitted + 40, form.SplitVtlDevice.SplitterDistance)
                            Assert.NotEqual(phonesWidth, form.SplitHztDevZone.SplitterDistance)
                        End Sub)

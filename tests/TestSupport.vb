@@ -118,6 +118,18 @@ Public Module Ui
         Pump()
     End Sub
 
+    ''' <summary>The program's settings opened by item: the boxes are pressed, then OK.</summary>
+    Public Sub Settings(ByVal item As ToolStripItem, ByVal boxes As Func(Of AllaLin.setting, CheckBox()))
+        Using d = New Dialogs().OnForm(Of AllaLin.setting)(Sub(f)
+                                                               For Each box In boxes(f)
+                                                                   Press(box)
+                                                               Next
+                                                               Press(f.btnOkSetting)
+                                                           End Sub)
+            item.PerformClick()
+        End Using
+    End Sub
+
     Public Function Field(ByVal target As Object, ByVal name As String) As Object
         Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(target)
     End Function
@@ -225,6 +237,17 @@ Public Module Seed
         data.InsertNewTelCalls(code, False)
         data.InsertNewDivisions(code)
         data.InsertNewZones(code)
+        Return code
+    End Function
+
+    ''' <summary>A fresh database with device 1 ("12", "+7 912-345-67-89"); setup adds what a test
+    ''' needs through the same data layer. Returns the device's code.</summary>
+    Public Function Fresh(Optional ByVal setup As Action(Of AllaLin.workWithDB, UInteger) = Nothing) As UInteger
+        TestDb.Create()
+        Dim data = Db()
+        Dim code = Device(data, 1, "12", "+7 912-345-67-89")
+        If setup IsNot Nothing Then setup(data, code)
+        data.CloseConnectToDB()
         Return code
     End Function
 End Module
