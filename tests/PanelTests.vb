@@ -111,6 +111,11 @@ Public Class PanelTests
                                            For Each id In {"1A2B3C4D5E6F", "1A2B3C4D5E6F", "AABBCCDDEEFF"}
                                                panel.TouchKey(id)
                                                panel.WaitTaken(AllaLin.PrjConstants.fileTMCode)
+                                               ' the program reads the next key in the wait form shown again
+                                               Dim until = DateTime.Now.AddSeconds(20)
+                                               While Not w.Visible AndAlso DateTime.Now < until
+                                                   Threading.Thread.Sleep(50)
+                                               End While
                                                notes.Add(CStr(w.Invoke(Function() w.Label3.Text)).Trim())
                                            Next
                                            w.BeginInvoke(Sub() Ui.Press(w.btnFinish))
