@@ -188,27 +188,6 @@ Public Module PrjConstants
     ' passes it ByRef.
     Public configDateDevice As configDataType
 
-    Sub New()
-        ' Arrays sized as in mainFormVS.CreateStructConfigDateDevice, so that a reader that runs
-        ' before any file or database read (e.g. RELAY in ExtParamOnDevice.SetReleOnDouble) finds
-        ' them.
-        ReDim configDateDevice.sectionGSM.TEL(9, 9)
-        For i As Integer = 0 To 9
-            configDateDevice.sectionGSM.TEL(i, 0) = "*"
-            For j As Integer = 1 To 8
-                configDateDevice.sectionGSM.TEL(i, j) = "-"
-            Next
-        Next
-        ReDim configDateDevice.sectionGSM.z0_9(9)
-        ReDim configDateDevice.sectionGSM.onPult(-1)
-        ReDim configDateDevice.sectionPK.TYPES(5)
-        ReDim configDateDevice.sectionPK.MODE(8)
-        ReDim configDateDevice.sectionPK.PART(3)
-        ReDim configDateDevice.sectionPK.RELAY(3, 1)
-        ReDim configDateDevice.sectionKey(-1)
-        ReDim configDateDevice.sectionConfNameZone(-1)
-    End Sub
-
 #End Region
 
 #Region "Разбор строк конфигурационного файла"
