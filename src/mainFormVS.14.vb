@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports System.Linq
 Imports AllaLin.PrjConstants
 
@@ -15,33 +14,6 @@ Partial Public Class mainFormVS
     ' Столбцы тактик зоны в порядке MODE(0..8), как пишет их CalckTactic / SetDefTaktsZone.
     Private Const zoneTactSelect As String = "SELECT Т_РазрешЗадерНаВыхВход, Т_ЗадержНаВыход, Т_ТихаяТревога, Т_ТревожКнопка, Т_Автовзятие, Т_ШПНС, " &
         "Т_Круглосуточно, Т_КонтрольСнятогоШС, Т_НеиспрВТС FROM Зоны WHERE КодПрибора = ? ORDER BY ПорядковыйНомер, КодЗоны"
-
-    ''' <summary>
-    ''' Runs a query with "?" parameters (values in order) on a connection of its own, opened and
-    ''' closed here, and returns its rows (Null as Nothing); an action query returns no rows.
-    ''' </summary>
-    Private Function ConfigDBRows(ByVal sql As String, ByVal ParamArray values() As Object) As List(Of Object())
-        Dim rows As New List(Of Object())
-        Using conn As New OleDbConnection(connProviderConfig)
-            conn.Open()
-            Dim cmd As OleDbCommand = conn.CreateCommand()
-            cmd.CommandText = sql
-            For Each v As Object In values
-                cmd.Parameters.AddWithValue("?", If(v, DBNull.Value))
-            Next
-            Using rd As OleDbDataReader = cmd.ExecuteReader()
-                While rd.Read()
-                    Dim row(rd.FieldCount - 1) As Object
-                    For i As Integer = 0 To rd.FieldCount - 1
-                        row(i) = rd.GetValue(i)
-                        If IsDBNull(row(i)) Then row(i) = Nothing
-                    Next
-                    rows.Add(row)
-                End While
-            End Using
-        End Using
-        Return rows
-    End Function
 
     ''' <summary>
     ''' Type code (e.g. 206), order (ProgID, 1..9) and number of the device codeDevice, from the
@@ -149,7 +121,7 @@ Partial Public Class mainFormVS
                 ' Зоны по ПорядковыйНомер: тип, код зоны и бит j каждой из 9 тактик
                 Dim zones(,) As String = dataIO_DB.GetZones1(CStr(codeDevice))
                 Dim typesZones() As Integer = dataIO_DB.GetTypeZones(codeDevice)
-                Dim tactics As List(Of Object()) = ConfigDBRows(zoneTactSelect, CInt(codeDevice))
+                Dim tactics As List(Of Object()) = dataIO_DB.RowsParams(zoneTactSelect, CInt(codeDevice))
                 For j As Integer = 0 To confZones - 1
                     codeZone(j) = CUInt(Val(zones(j, 0)))
                     .TYPES(j) = CByte(typesZones(j))
@@ -158,7 +130,7 @@ Partial Public Class mainFormVS
                     Next
                 Next
 
-                Dim parts As List(Of Object()) = ConfigDBRows("SELECT PART FROM Разделы WHERE КодПрибора = ? ORDER BY ПорядковыйНомер, КодРаздела", CInt(codeDevice))
+                Dim parts As List(Of Object()) = dataIO_DB.RowsParams("SELECT PART FROM Разделы WHERE КодПрибора = ? ORDER BY ПорядковыйНомер, КодРаздела", CInt(codeDevice))
                 For n As Integer = 0 To Math.Min(parts.Count, confDivisions) - 1
                     .PART(n) = CUInt(If(parts(n)(0), 0))
                 Next
@@ -352,7 +324,7 @@ Partial Public Class mainFormVS
                     End If
                 Next
                 dataIO_DB.UpdateDivisToDB(CUInt(divisions(n, 0)), typeDiv, " ")
-                ConfigDBRows("UPDATE Разделы SET PART = ? WHERE КодРаздела = ?", CLng(.PART(n)), CInt(divisions(n, 0)))
+                dataIO_DB.ExecParams("UPDATE Разделы SET PART = ? WHERE КодРаздела = ?", CLng(.PART(n)), CInt(divisions(n, 0)))
             Next
 
             ' зоны 1-6: тип, раздел (первый раздел, в маске которого есть зона), тактики, SMS и реле
@@ -393,7 +365,7 @@ Partial Public Class mainFormVS
             Next
             dataIO_DB.UpdateAddParms1Device(codeDev, New String() {CStr(.D5), CStr(.D2), CStr(.D3), CStr(.D4), CStr(.D1),
                                                                    CStr(.E2 <> 0), CStr(.E1 <> 0), CStr(remoteRele), CStr(.logicDOUBLE <> 0), CStr(False)})
-            ConfigDBRows("UPDATE Приборы SET ТипРеле1 = ?, ТипРеле2 = ?, ТипРеле3 = ?, ТипРеле4 = ?, Реле1 = ?, Реле2 = ?, Реле3 = ?, Реле4 = ? WHERE КодПРИБОРА = ?",
+            dataIO_DB.ExecParams("UPDATE Приборы SET ТипРеле1 = ?, ТипРеле2 = ?, ТипРеле3 = ?, ТипРеле4 = ?, Реле1 = ?, Реле2 = ?, Реле3 = ?, Реле4 = ? WHERE КодПРИБОРА = ?",
                          CLng(.RELAY(0, 0)), CLng(.RELAY(1, 0)), CLng(.RELAY(2, 0)), CLng(.RELAY(3, 0)),
                          CLng(.RELAY(0, 1)), CLng(.RELAY(1, 1)), CLng(.RELAY(2, 1)), CLng(.RELAY(3, 1)), CInt(codeDev))
 
@@ -405,7 +377,7 @@ Partial Public Class mainFormVS
                     Dim j As Integer = key.tailOfKey - 1
                     If j < 0 Or j >= confZones OrElse zones(j, 0) Is Nothing Then Continue For
                     Dim lock As String = If(key.keyLock, "00") & "00"
-                    Dim idKey As String = Replace(If(key.keyID, ""), "'", "''")
+                    Dim idKey As String = If(key.keyID, "")
                     ' код Портала: набранные цифры - пары кода ключа в обратном порядке, без "f" (обратное transCodePortal)
                     Dim typedKey As String = idKey
                     If lock(1) = "1"c Then
@@ -416,8 +388,8 @@ Partial Public Class mainFormVS
                         typedKey = typedKey.TrimEnd("f"c, "F"c)
                     End If
                     numInZone(j) += 1
-                    dataIO_DB.InsertNewKeys(numInZone(j).ToString & ", " & (i + 1).ToString & ", " & If(lock(0) = "1"c, "1", "0") & ", '" & typedKey & "', '" &
-                                            If(lock(1) = "1"c, idKey, "0") & "', ' ', " & zones(j, 0) & ", 0, 0")
+                    dataIO_DB.ExecParams("INSERT INTO Ключи (НомерКлючаВСистеме, НомерКлючаВПриборе, ТипКлюча, ИД_КЛЮЧА, ИД_КЛЮЧА_ПОРТАЛ, ФИО, КодЗоны, КодРаздела, КодПользователя) VALUES (?, ?, ?, ?, ?, ' ', ?, 0, 0)",
+                                         numInZone(j), i + 1, If(lock(0) = "1"c, 1, 0), typedKey, If(lock(1) = "1"c, idKey, "0"), CInt(zones(j, 0)))
                 Next
             End If
         End With

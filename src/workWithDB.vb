@@ -40,7 +40,7 @@ Partial Public Class workWithDB
     End Function
 
     ' INSERT / UPDATE / DELETE: число изменённых записей; при сбое - сообщение и -1
-    Private Function ExecParams(sql As String, ParamArray values() As Object) As Integer
+    Friend Function ExecParams(sql As String, ParamArray values() As Object) As Integer
         Try
             Return ParamCmd(sql, values).ExecuteNonQuery()
         Catch ex As Exception
@@ -50,7 +50,7 @@ Partial Public Class workWithDB
     End Function
 
     ' SELECT: все записи, каждая - массив значений полей (Null -> Nothing). Ошибки доходят до вызывающего.
-    Private Function RowsParams(sql As String, ParamArray values() As Object) As List(Of Object())
+    Friend Function RowsParams(sql As String, ParamArray values() As Object) As List(Of Object())
         Dim rows As New List(Of Object())
         Dim rd As OleDbDataReader = ParamCmd(sql, values).ExecuteReader()
         Try
