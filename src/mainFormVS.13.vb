@@ -14,8 +14,7 @@ Partial Public Class mainFormVS
             FitSplitter(SplitVtlDevice, NeededHeight(tableAllDevices) - tableAllDevices.Height)
         End If
         If childSetting.cbAllTablesAlwaysVisibleHz.Checked Then
-            FitSplitter(SplitHztDevZone, tableTel_GrpEvents.Columns.GetColumnsWidth(DataGridViewElementStates.Visible) _
-                        + tableTel_GrpEvents.RowHeadersWidth + SystemInformation.VerticalScrollBarWidth + 3 - tableTel_GrpEvents.Width)
+            FitSplitter(SplitHztDevZone, NeededWidth(tableTel_GrpEvents) - tableTel_GrpEvents.Width)
         End If
         ReSizeTableDivisionsAndZones()
     End Sub
@@ -46,6 +45,20 @@ Partial Public Class mainFormVS
     ''' </summary>
     Private Function NeededHeight(ByVal table As DataGridView) As Integer
         Return table.ColumnHeadersHeight + Math.Max(table.Rows.GetRowsHeight(DataGridViewElementStates.Visible), table.RowTemplate.Height * 2) + 3
+    End Function
+
+    ''' <summary>
+    ''' The width that shows every visible column: a Fill column at its MinimumWidth, the others at
+    ''' their width; with the vertical scroll bar and the border.
+    ''' </summary>
+    Private Function NeededWidth(ByVal table As DataGridView) As Integer
+        Dim width As Integer = SystemInformation.VerticalScrollBarWidth + 2
+        For Each column As DataGridViewColumn In table.Columns
+            If column.Visible Then
+                width += If(column.InheritedAutoSizeMode = DataGridViewAutoSizeColumnMode.Fill, column.MinimumWidth, column.Width)
+            End If
+        Next
+        Return width
     End Function
 
     ''' <summary>

@@ -48,7 +48,14 @@ Public Class ProgramTests
                            form.SplitVtlDevice.SplitterDistance = fitted + 40
                            Ui.Settings(form.menuImagePro, Function(f) {f.cbAllTablesAlwaysVisible, f.cbAllTablesAlwaysVisibleHz})
                            Assert.Equal(fitted + 40, form.SplitVtlDevice.SplitterDistance)
-                           Assert.NotEqual(phonesWidth, form.SplitHztDevZone.SplitterDistance)
+                           ' the phone grid shows its fixed columns and its Fill columns at their minimum
+                           Dim t = form.tableTel_GrpEvents
+                           Dim needed = t.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).
+                               Sum(Function(c) If(c.InheritedAutoSizeMode = DataGridViewAutoSizeColumnMode.Fill, c.MinimumWidth, c.Width))
+                           Assert.Equal(needed + SystemInformation.VerticalScrollBarWidth + 2, t.Width)
+                           phonesWidth = form.SplitHztDevZone.SplitterDistance
+                           Ui.Settings(form.menuImagePro, Function(f) {})
+                           Assert.Equal(phonesWidth, form.SplitHztDevZone.SplitterDistance)
                        End Sub)
     End Sub
 
