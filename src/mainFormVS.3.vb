@@ -280,7 +280,7 @@ Partial Public Class mainFormVS
                     tableTel_GrpEvents.Item(8, numRow).Value = outTelCalls(itCo, 7)
                     tableTel_GrpEvents.Item(9, numRow).Value = outTelCalls(itCo, 8)
                     tableTel_GrpEvents.Item(10, numRow).Value = outTelCalls(itCo, 9)
-                    tableTel_GrpEvents.Item(11, numRow).Value = outTelCalls(itCo, 10)
+                    tableTel_GrpEvents.Item(11, numRow).Value = CBool(outTelCalls(itCo, 10))
 
                     ' A single space and a numeric zero both show as "0"; any other value is shown
                     ' trimmed.
