@@ -735,15 +735,16 @@ Partial Public Class mainFormVS
     ' вычисление типа для выбранной зоны
     Private Sub CalcTypeZone()
         Dim sTypeZone As String = ""
-        ' With no selected row, both buttons are disabled and the type becomes typeZoneNotDefine.
-        If tableZones.SelectedRows.Count = 0 Then ' нет строк для кол-ва строк выборки = 0
+        ' With no current row, both buttons are disabled and the type becomes typeZoneNotDefine.
+        ' Mono: выделение переходит на строку после CurrentCellChanged, поэтому берётся текущая строка
+        If tableZones.CurrentRow Is Nothing Then ' нет строк для кол-ва строк выборки = 0
             btnKeysZone.Enabled = False
             btnExtraZone.Enabled = False
             lastSelectTypeZone = typeZoneNotDefine
             Exit Sub
         End If
 
-        sTypeZone = tableZones.Rows(tableZones.SelectedRows(0).Index).Cells(2).Value
+        sTypeZone = tableZones.Rows(tableZones.CurrentRow.Index).Cells(2).Value
         btnExtraZone.Enabled = True
 
         ' The type text is matched against typesZone. Keys are enabled only for types 0 and 1, and

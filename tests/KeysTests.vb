@@ -84,6 +84,20 @@ Public Class KeysTests
     End Sub
 
     <Fact>
+    Public Sub OneMoveFromAFireZoneToASecurityZoneEnablesKeysThatOpenItsKeys()
+        SeedZone(0, "1, 1, 0, 'AAAAAAAAAAAA', '0', 'Иванов', {0}, 0, 0")
+        TestDb.Exec("UPDATE Зоны SET ТипЗоны = 2 WHERE ПорядковыйНомер = 2")
+        Ui.WithProgram(Sub(form)
+                           form.tableZones.CurrentCell = form.tableZones(2, 1)
+                           Ui.Pump()
+                           Assert.False(form.btnKeysZone.Enabled)
+                           form.tableZones.CurrentCell = form.tableZones(2, 0)
+                           Assert.True(form.btnKeysZone.Enabled)
+                           InDialog(Sub() Ui.Press(form.btnKeysZone), Sub(k As AllaLin.Keys) Assert.Equal("1 Иванов AAAAAAAAAAAA", Rows(k)))
+                       End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ATypedKeyAndAPortalCodeShowInTheDialogTheZoneAndThePartitionAfterARestart()
         Dim zone = SeedZone(0)
         Ui.WithProgram(Sub(form)
