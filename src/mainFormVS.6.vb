@@ -191,7 +191,7 @@ Partial Public Class mainFormVS
 
       .Rows(ind2).Cells(0).Value = accessRing
       .Rows(ind2).Cells(2).Value = numZone
-      .Rows(ind2).Cells(11).Value = prolongCall
+      .Rows(ind2).Cells(11).Value = CBool(prolongCall)
       For ind = 0 To 7
         .Rows(ind2).Cells(indGrTelCall(ind)).Value = group(ind)
       Next
