@@ -23,6 +23,8 @@ Public Class CtrlTemp
     Dim arrLimTemp() As Object = {0, 0, 0, 0, 0, 0, 0}
     '==============================================================================
     Public isTemprUp As Boolean = True
+    ' The toggle's state as saveParamtrs found it, for Cancel. The toggle handlers write isTemprUp only.
+    Dim isTemprUpSaved As Boolean = True
 #Region " Блок - переменных контроля температуры для формы [CtrlTemp]"
     '----------------------------------------------------------------------------
     Private Const minTemp As Integer = -55
@@ -362,9 +364,9 @@ Public Class CtrlTemp
 
         Dim temp As Integer = 0
 
-        ' A lone "-" is a negative number still being typed. Converting it would fail and show the
-        ' format message on the first keystroke.
-        If checkValueOnMinus(sender.Text) Then
+        ' A lone "-" or an empty box is a number still being typed. Converting it would fail and show
+        ' the format message on the first keystroke; Ok checks the box as it is then.
+        If checkValueOnMinus(sender.Text) Or Trim(sender.Text) = "" Then
             Exit Sub
         End If
 
@@ -487,6 +489,8 @@ Public Class CtrlTemp
         isThermostabilisation.Checked = False
 
         temprUp1.Visible = True
+        temprDown1.Visible = False
+        isTemprUp = True
 
     End Sub
     '------------------------------------------------------------------------------
@@ -515,6 +519,7 @@ Public Class CtrlTemp
         '=========================================================================
         'Сохраняем и стадию переключения температуры +/-
         isTemprUp = temprUp1.Visible
+        isTemprUpSaved = isTemprUp
     End Sub
     '------------------------------------------------------------------------------
     Private Sub ReturnParamtrs()
@@ -543,6 +548,7 @@ Public Class CtrlTemp
         '=======================================================================
 
         'Возвращаем исходное состояние + или -
+        isTemprUp = isTemprUpSaved
         temprUp1.Visible = isTemprUp
         ' Both visibilities come from one flag, so exactly one button of the pair is shown.
         temprDown1.Visible = Not (isTemprUp)

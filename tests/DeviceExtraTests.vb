@@ -320,6 +320,17 @@ Public Class DeviceExtraTests
                              Assert.Contains("Внимание! Не верный формат числа. Числа допускаются целые. Допустимы отрицательные значения.", texts)
                              Dim u = Config(form).sectionGSM
                              Assert.Equal(New Integer() {0, 99, -55, 0}, New Integer() {u.u1.thermMin, u.u1.thermMax, u.u2.thermMin, u.u2.thermMax})
+                             ' a box emptied to type a new number
+                             Dim kept = 0
+                             texts = Temperatures(form, Sub(f)
+                                                            Ui.Press(f.btnChange)
+                                                            f.limMaxTemp1.Text = ""
+                                                            kept = f.tbZone1TmprCtrlMax.Value
+                                                            f.limMaxTemp1.Text = "30"
+                                                            Ui.Press(f.btnOk)
+                                                        End Sub)
+                             Assert.Empty(texts)
+                             Assert.Equal(New Integer() {99, 30}, New Integer() {kept, Config(form).sectionGSM.u1.thermMax})
                          End Sub)
     End Sub
 
@@ -354,10 +365,12 @@ Public Class DeviceExtraTests
                                                    Ui.Press(f.btnChange)
                                                    Ui.Press(f.isThermosensor1)
                                                    f.limMaxTemp1.Text = "40"
+                                                   Ui.Press(f.isThermostabilisation)
+                                                   Ui.Press(f.temprDown1)
                                                    Ui.Press(f.btnCancel)
-                                                   seen.AddRange({f.isThermosensor1.Checked, f.limMaxTemp1.Text})
+                                                   seen.AddRange({f.isThermosensor1.Checked, f.limMaxTemp1.Text, f.temprUp1.Visible})
                                                End Sub)
-                            Assert.Equal(New Object() {3, False, 3, False, False, " Пожар", False, " Неисправность", False, "0"}, seen.ToArray())
+                            Assert.Equal(New Object() {3, False, 3, False, False, " Пожар", False, " Неисправность", False, "0", False}, seen.ToArray())
                             Assert.Equal(before, File.ReadAllBytes(TestDb.FilePath))
                         End Sub)
     End Sub
