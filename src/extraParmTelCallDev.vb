@@ -270,6 +270,8 @@ Public Class extraParmTelCallDev
     Private Sub defaultExtraParmDev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles defaultExtraParmDev.Click
         ' признак нажатия клавиши исходные значения Закладка Элекрон. прибор
         PrjConstants.endBttnPrsExtForm = 3
+        ' Without Change pressed first, the values shown are saved here for Cancel
+        If chgExtraParmDev.Enabled Then saveParamBeforeEdit()
         OnPressChangeOrBeginValue()
         ' строка запроса балланса 
         uSSD.Text = "*"
