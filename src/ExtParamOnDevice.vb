@@ -48,20 +48,25 @@ Public Class ExtParamOnDevice
             ' Enabling point access ties relay 3 to it, with type 0 and value 1.
             sqlSelect = "update Зоны SET Зоны.Т_КонтрольСнятогоШС = true WHERE Зоны.КодЗоны = " & indZone
             reader = dataIO_DB.MakeQuery(sqlSelect)
+            reader.Close()
             sqlSelect = "update Приборы SET Приборы.ТипРеле3 = 0, Приборы.Реле3 = 1 WHERE Приборы.КодПрибора = " & indDev
             reader = dataIO_DB.MakeQuery(sqlSelect)
+            reader.Close()
         Else
             sqlSelect = "update Зоны SET Зоны.Т_КонтрольСнятогоШС = false WHERE Зоны.КодЗоны = " & indZone
             reader = dataIO_DB.MakeQuery(sqlSelect)
+            reader.Close()
             ' With double relay on, relay 3 stays as that tactic set it.
             If Not isDoubleRele Then ' выключим реле, если нет "дубль реле"
                 sqlSelect = "update Приборы SET Приборы.ТипРеле3 = " & limTemp2const & ", Приборы.Реле3 = 0 WHERE Приборы.КодПрибора = " & indDev
                 reader = dataIO_DB.MakeQuery(sqlSelect)
+                reader.Close()
             End If
 
             ' Type-1 keys are deleted from every zone of the device, not only zone №1.
             sqlSelect = "delete * from ключи where (Ключи.ТипКлюча = 1 ) and (Ключи.Кодзоны in (select Зоны.КодЗоны from Зоны where Зоны.КодПрибора = " & indDev & " ) )"
             reader = dataIO_DB.MakeQuery(sqlSelect)
+            reader.Close()
         End If
 
     End Sub
@@ -103,6 +108,8 @@ Public Class ExtParamOnDevice
     End Sub
     Private Sub btnDefaultExtraDev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDefaultExtraDev.Click
         endBttnPrsExtForm = 3
+        ' Without the edit button pressed first, Apply compares the door time with the one shown here
+        If btnChgTelDev.Enabled Then oldVPointAccess = CInt(timeFreeAccess.Text)
         btnChgTelDev.Enabled = False
         btnCancelExtraDev.Enabled = True
         btnOkTelDev.Enabled = True
@@ -182,6 +189,7 @@ Public Class ExtParamOnDevice
             idDevChgRel = CInt(mainFormVS.tableZones(0, 0).Value)
             sqlString = "update Зоны SET Зоны.Т_КонтрольСнятогоШС = false WHERE Зоны.КодЗоны = " & idDevChgRel
             Dim reader As OleDbDataReader = dataIO_DB.MakeQuery(sqlString)
+            reader.Close()
 
         End If
 
@@ -210,8 +218,8 @@ Public Class ExtParamOnDevice
 
 
         ' A non-zero door time counts as point access even with the box unticked. Point access is
-        ' removed only when the time was above 0 when editing started; otherwise nothing is
-        ' written for it.
+        ' removed only when the time was above 0 when editing or the defaults started; otherwise
+        ' nothing is written for it.
         If modePointAccess.Checked Or timeFreeAccess.Text <> "0" Then ' есть "точка доступа"
             CreatePointAccess(True, doubleRele.Checked) ' создадим (переустановим) "точку доступа"
             checkPointAccess = True
@@ -261,6 +269,7 @@ Public Class ExtParamOnDevice
                 End If
 
             End If
+            reader2.Close()
         End If
 
 
@@ -299,6 +308,7 @@ Public Class ExtParamOnDevice
                 altLogicRele.Enabled = True ' разрешим редактировать "Альтернативная логика"
             End If
         End If ' reader.Read
+        reader.Close()
 
 
         ' This check can still lock alternative logic after the branch above enabled it.
