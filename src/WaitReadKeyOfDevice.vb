@@ -20,6 +20,7 @@ Public Class WaitReadKeyOfDevice
             calcTick = calcTick + 1
             ' With the 1000 ms interval, 30 misses make the 30 seconds the message quotes.
             If calcTick = maxTick Then
+                Timer2.Enabled = False
                 MsgBox("Внимание! Время ввода очередного ключа истекло. На чтение ключа отводится 30 секунд.")
                 Me.Close()
             End If
