@@ -214,9 +214,8 @@ Partial Public Class Reles
                     ' CUInt throws OverflowException on a negative value, so every
                     ' defaultTypesRele entry must be zero or more.
                     typesRele(0, 0) = CUInt(defaultTypesRele(0))
-                    ' Only flags 0 to 5 are set here. Entries 6 to 8 of enabledZoneOnRele(0, ...)
-                    ' keep the values they already held.
-                    For i = 0 To 5
+                    ' All nine flags are set here, so zones 7 to 9 are free again as well.
+                    For i = 0 To 8
                         enabledZoneOnRele(0, i) = True
                     Next
                     ' With no zone linked, control jumps past SetEnabledZoneOnRele, so the flags
@@ -324,7 +323,7 @@ met:
             If (cbZone4OnRele2.Checked = False) And (cbZone5OnRele2.Checked = False) And (cbZone6OnRele2.Checked = False) Then
                 If (cbZone7OnRele2.Checked = False) And (cbZone8OnRele2.Checked = False) And (cbZone9OnRele2.Checked = False) Then
                     typesRele(0, 1) = CUInt(defaultTypesRele(1))
-                    For i = 0 To 5
+                    For i = 0 To 8
                         enabledZoneOnRele(1, i) = True
                     Next
                     GoTo met
@@ -458,9 +457,8 @@ met:
             If (cbZone4OnRele3.Checked = False) And (cbZone5OnRele3.Checked = False) And (cbZone6OnRele3.Checked = False) Then
                 If (cbZone7OnRele3.Checked = False) And (cbZone8OnRele3.Checked = False) And (cbZone9OnRele3.Checked = False) Then
                     typesRele(0, 2) = CUInt(defaultTypesRele(2))
-                    ' As with relay one, only flags 0 to 5 of enabledZoneOnRele(2, ...) are reset
-                    ' here.
-                    For i = 0 To 5
+                    ' As with relay one, all nine flags of enabledZoneOnRele(2, ...) are reset here.
+                    For i = 0 To 8
                         enabledZoneOnRele(2, i) = True
                     Next
                     GoTo met

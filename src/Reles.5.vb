@@ -367,10 +367,10 @@ Partial Public Class Reles
 
     ''' <summary>
     ''' Zone i is enabled only when its type, converted by ConvTypeZoneToTRele, equals the relay's
-    ''' type code. Only zones 0 to 5 are updated, and entries 6 to 8 keep their values.
+    ''' type code. All nine zones are updated.
     ''' </summary>
     Private Sub SetEnabledZoneOnRele(ByVal numRele As Integer)
-        For i = 0 To 5 Step 1
+        For i = 0 To 8 Step 1
             If (typesRele(0, numRele) = ConvTypeZoneToTRele(typesZones(i))) Then
                 enabledZoneOnRele(numRele, i) = True
             Else
@@ -501,7 +501,7 @@ Partial Public Class Reles
     End Sub
 
     ''' <summary>
-    ''' Puts relay 1 back to its default type with no zones tied, all six zones marked enabled, and
+    ''' Puts relay 1 back to its default type with no zones tied, all nine zones marked enabled, and
     ''' remote control off.
     ''' </summary>
     Private Sub DefaultRele1()
@@ -517,7 +517,7 @@ Partial Public Class Reles
         cbZone8OnRele1.Checked = False
         cbZone9OnRele1.Checked = False
 
-        For n = 0 To 5 Step 1
+        For n = 0 To 8 Step 1
             typesZonesOnRele(0, n) = False
             enabledZoneOnRele(0, n) = True
         Next
@@ -549,7 +549,7 @@ Partial Public Class Reles
         cbZone8OnRele2.Checked = False
         cbZone9OnRele2.Checked = False
 
-        For n = 0 To 5 Step 1
+        For n = 0 To 8 Step 1
             typesZonesOnRele(1, n) = False
             enabledZoneOnRele(1, n) = True
         Next
@@ -587,7 +587,7 @@ Partial Public Class Reles
         cbZone8OnRele3.Checked = False
         cbZone9OnRele3.Checked = False
 
-        For n = 0 To 5 Step 1
+        For n = 0 To 8 Step 1
             typesZonesOnRele(2, n) = False
             enabledZoneOnRele(2, n) = True
         Next
@@ -613,7 +613,7 @@ Partial Public Class Reles
         cbZone8OnRele4.Checked = False
         cbZone9OnRele4.Checked = False
 
-        For n = 0 To 5 Step 1
+        For n = 0 To 8 Step 1
             typesZonesOnRele(3, n) = False
             enabledZoneOnRele(3, n) = True
         Next

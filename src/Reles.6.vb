@@ -223,8 +223,8 @@ Partial Public Class Reles
                 End If
         End Select
 
-        ' When no zone is checked, relay 4 falls back to its default type, and zone columns 0 to 5
-        ' are marked enabled again.
+        ' When no zone is checked, relay 4 falls back to its default type, and all nine zone
+        ' columns are marked enabled again.
         If Not (Me.cbZone1OnRele4.Checked Or Me.cbZone2OnRele4.Checked Or _
             Me.cbZone3OnRele4.Checked Or Me.cbZone4OnRele4.Checked Or Me.cbZone5OnRele4.Checked Or _
             Me.cbZone6OnRele4.Checked Or Me.cbZone7OnRele4.Checked Or Me.cbZone8OnRele4.Checked Or _
@@ -232,7 +232,7 @@ Partial Public Class Reles
 
             typesRele(0, 3) = CType(defaultTypesRele(3), UInt32)
 
-            For iCnt = 0 To 5
+            For iCnt = 0 To 8
                 enabledZoneOnRele(3, iCnt) = True
             Next
         Else

@@ -202,12 +202,22 @@ Public Class DeviceExtraTests
         FromStart(True, Sub(form)
                             Relays(form, Sub(r)
                                              Ui.Press(r.btnChange)
+                                             ' zone 7 (hidden for this type, unused) is locked while zone 1 is linked and free again after
+                                             For n = 1 To 4
+                                                 Dim rele = n
+                                                 Dim box = Function(z As Integer) DirectCast(r.Controls.Find("cbZone" & z & "OnRele" & rele, True)(0), CheckBox)
+                                                 Ui.Press(box(1))
+                                                 Assert.False(box(7).Enabled)
+                                                 Ui.Press(box(1))
+                                                 Assert.True(box(7).Enabled)
+                                             Next
                                              Ui.Press(r.cbZone1OnRele1)
                                              Ui.Press(r.cbZone1OnRele4)
                                              Ui.Press(r.distCtrlRele2)
                                              Ui.Press(r.btnOk)
                                              Ui.Press(r.btnChange)
                                              Ui.Press(r.btnDefaultRele1)
+                                             Assert.True(r.cbZone7OnRele1.Enabled)
                                              Ui.Press(r.btnOk)
                                          End Sub)
                             Assert.Equal(New UInteger() {1, 0, 20, 0, 10, 0, 0, 1}, Relay(form))
