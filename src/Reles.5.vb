@@ -124,10 +124,13 @@ Partial Public Class Reles
                         distCtrlRele1.Checked = True
                     ElseIf (countLRele = 1) Then
                         distCtrlRele2.Checked = True
+                        distCtrlRele2Old = True
                     ElseIf (countLRele = 2) Then
                         distCtrlRele3.Checked = True
+                        distCtrlRele3Old = True
                     Else
                         distCtrlRele4.Checked = True
+                        distCtrlRele4Old = True
                     End If
 
                 Case 11
