@@ -185,7 +185,7 @@ Partial Public Class mainFormVS
 
         Dim zT1() As Byte = {0, 0, 0, 3, 0, 0, 0, 0}
         Dim zM1() As UInteger = {1, 0, 0, 0, 0, 8, 0, 0, 0}
-        Dim rL1(,) As UInteger = {{1, 0}, {0, 0}, {13, 8}}
+        Dim rL1(,) As UInteger = {{1, 0}, {0, 0}, {13, 8}, {14, 0}}
         d5 = 0
         _Double = 0
         nD = tableAllDevices.Item(0, tableAllDevices.CurrentRow.Index).Value
