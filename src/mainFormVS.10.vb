@@ -524,7 +524,7 @@ Partial Public Class mainFormVS
                         ДляДомаИОфисаВариант1ToolStripMenuItem.Enabled = False
                         ДляДомаИОфисаВариант2ToolStripMenuItem.Enabled = False
                         НадежнаяОхранаToolStripMenuItem.Enabled = False
-                        УправТеплЗащЗатоплToolStripMenuItem.Enabled = False
+                        ДляДомаИОфисаВариант3ToolStripMenuItem.Enabled = False
                         ОхранаОтПожараToolStripMenuItem.Enabled = False
                 End Select
             End If
