@@ -2,18 +2,20 @@ Public Class extParmTechnZon
 
     Dim chb24hourS As Boolean
     Dim chbFailVTS_S As Boolean
+    Dim fixActivS As Boolean
     Dim valueSMS_S As String
     Dim chbRele1S As Boolean
     Dim chbRele2S As Boolean
     Dim chbRele3S As Boolean
 
     ''' <summary>
-    ''' Snapshot for Cancel. It covers the 24-hour, VTS, SMS and relay 1–3 boxes only, so fixActiv
-    ''' and relay 4 keep whatever they hold when Cancel restores.
+    ''' Snapshot for Cancel. It covers the 24-hour, VTS, fixActiv, SMS and relay 1–3 boxes only, so
+    ''' relay 4 keeps whatever it holds when Cancel restores.
     ''' </summary>
     Private Sub SaveParamBeforeEdit()
         chb24hourS = chb24hour.Checked
         chbFailVTS_S = chbFailVTS.Checked
+        fixActivS = fixActiv.Checked
         valueSMS_S = valueSMS.Text
         chbRele1S = chbRele1.Checked
         chbRele2S = chbRele2.Checked
@@ -23,6 +25,7 @@ Public Class extParmTechnZon
     Private Sub RestoreParamBeforeEdit()
         chb24hour.Checked = chb24hourS
         chbFailVTS.Checked = chbFailVTS_S
+        fixActiv.Checked = fixActivS
         valueSMS.Text = valueSMS_S
         chbRele1.Checked = chbRele1S
         chbRele2.Checked = chbRele2S

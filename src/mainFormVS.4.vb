@@ -387,12 +387,12 @@ Partial Public Class mainFormVS
             Dim typeZone0before As String
             typeZone0before = CStr(tableZones.Item(2, 0).Value)
 
-            ' With the access point on, the first zone is forced to that type. When it is off, the
-            ' zone is reverted to "Охранная" only if it was the access-point type, so other types
-            ' survive.
+            ' With the access point on, the first zone is forced to that type, and its name is reset
+            ' only when the access point has just been switched on. When it is off, the zone is
+            ' reverted to "Охранная" only if it was the access-point type, so other types survive.
             If checkPointAccess = True Then
                 tableZones.Item(2, 0).Value = "Охранная - Точка доступа"
-                tableZones.Item(3, 0).Value = "Имя зоны"
+                If isKeyPointAccessExist <> checkPointAccess Then tableZones.Item(3, 0).Value = "Имя зоны"
             Else
                 If typeZone0before = "Охранная - Точка доступа" Then
                     tableZones.Item(2, 0).Value = "Охранная"

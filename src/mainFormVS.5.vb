@@ -66,6 +66,7 @@ Partial Public Class mainFormVS
                         ' panel is locked for this zone.
                         If nTmZone > 1 Then extFZone.panelForEnabledT24h.Enabled = False
                     End If
+                    reader.Close()
                 End If
 
                 Dim selectedBoxParames As Boolean()
@@ -135,6 +136,7 @@ Partial Public Class mainFormVS
                     enCountNotifExtr = True
 
                     ' переменные полей из чекбоксов
+                    ReDim selectedBoxParames(6)
                     selectedBoxParames(0) = extFZone.licenseDelayInOut.Checked
                     selectedBoxParames(1) = Not (extFZone.pauseOnExit.Checked)
                     selectedBoxParames(2) = extFZone.alarmButton.Checked
@@ -151,6 +153,7 @@ Partial Public Class mainFormVS
                     ' the SQL string literal.
                     sSqlQ = "update Зоны Set Зоны.SMS = '" & Replace(sSMS, "'", "''") & "'  where Зоны.КодЗоны = " & tableZones(0, tableZones.CurrentRow.Index).Value
                     reader = dataIO_DB.MakeQuery(sSqlQ)
+                    reader.Close()
                     ' Column 7 is written directly so the grid shows the new SMS without another
                     ' reload.
                     tableZones(7, tableZones.CurrentRow.Index).Value = sSMS
@@ -214,6 +217,7 @@ Partial Public Class mainFormVS
                         nTmZone = reader.GetInt32(0)
                         If nTmZone > 1 Then extFZoneAlrm.chb24hour.Enabled = False
                     End If
+                    reader.Close()
                 End If
 
                 extFZoneAlrm.ShowDialog()
@@ -277,6 +281,7 @@ Partial Public Class mainFormVS
                         nTmZone = reader.GetInt32(0)
                         If nTmZone > 1 Then extFZoneTech.chb24hour.Enabled = False
                     End If
+                    reader.Close()
                 End If
 
                 extFZoneTech.ShowDialog()

@@ -243,6 +243,7 @@ Public Class PartitionZoneTests
                       SeedZoneTypes(data)
                       data.UpdateAddParmsZoneFire(CUInt(zones(1, 0)), False, True, False, "0")
                       data.UpdateAddParmsZone(CUInt(zones(1, 0)), "Дым", 5)
+                      data.UpdateAddParmsZoneTech(CUInt(zones(2, 0)), False, False, True)
                   End Sub)
         Ui.WithProgram(Sub(form)
                            Extra(Of extParamAlarmZon)(form, 0, Sub(f)
@@ -260,6 +261,9 @@ Public Class PartitionZoneTests
                                                                  Ui.Press(f.btnOk)
                                                              End Sub)
                            Dim texts = Extra(Of extParmTechnZon)(form, 2, Sub(f)
+                                                                              Ui.Press(f.btnDefault)
+                                                                              Ui.Press(f.btnCancel)
+                                                                              Assert.True(f.fixActiv.Checked)
                                                                               Ui.Press(f.btnChange)
                                                                               Ui.Press(f.fixActiv)
                                                                               f.valueSMS.Text = "Во'да"
@@ -270,7 +274,7 @@ Public Class PartitionZoneTests
         Assert.Equal("0 ", Zone(0, "Т_ТихаяТревога || ' ' || SMS"))
         Assert.Equal("0 ", Zone(1, "Т_Круглосуточно || ' ' || SMS"))
         Assert.Equal("0 0", Db("SELECT Реле1 || ' ' || Реле3 FROM Приборы"))
-        Assert.Equal("0 ", Zone(2, "Т_ШПНС || ' ' || SMS"))
+        Assert.Equal("-1 ", Zone(2, "Т_ШПНС || ' ' || SMS"))
     End Sub
 
     <Fact>
