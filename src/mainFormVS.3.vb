@@ -382,13 +382,7 @@ Partial Public Class mainFormVS
                     tmpTypeDivision(2) = PrjConstants.typesDivision(3)
                     tmpTypeDivision(3) = PrjConstants.typesDivision(4)
                 End If
-                Dim currentRecInComboBox As Integer = 0
-                If tableDivisions.CurrentRow Is Nothing Then
-                    currentRecInComboBox = 0
-                Else
-                    currentRecInComboBox = tableDivisions.CurrentRow.Index
-                End If
-                CreateListTypesDivision(currentRecInComboBox, tmpTypeDivision)
+                CreateListTypesDivision(iD, tmpTypeDivision)
                 ' A blank or missing type defaults to typesDivision(4).
                 If outDivisions(iD, 2) = " " Or outDivisions(iD, 2) Is Nothing Then
                     Me.tableDivisions.Item(2, iD).Value = PrjConstants.typesDivision(4)
@@ -444,6 +438,7 @@ Partial Public Class mainFormVS
                 Me.tableZones.Item(0, iZ).Value = outZones(iZ, 0) 'код
                 Me.tableZones.Item(1, iZ).Value = iZ + 1 'Номер по порядку
                 If outZones(iZ, 2) = "Охранная - Точка доступа" Then
+                    ReDim tmpTypeZone(0)
                     tmpTypeZone(0) = PrjConstants.typesZone(1)
                 Else
                     ReDim tmpTypeZone(3)

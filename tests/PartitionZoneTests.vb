@@ -54,7 +54,7 @@ Public Class PartitionZoneTests
 
     <Fact>
     Public Sub APartitionRenamedAndRetypedShowsAfterARestart()
-        NewDevice()
+        NewDevice(Sub(data) data.UpdateDivisToDB(CUInt(divs(0, 0)), 1, "Дверь"))
         Ui.WithProgram(Sub(form)
                            SelectRow(form.tableDivisions, 1)
                            Ui.Press(form.btnNewChgDivsn)
@@ -67,6 +67,7 @@ Public Class PartitionZoneTests
                            form = Ui.Restart()
                            Assert.Equal("Пожарный", form.tableDivisions(2, 1).Value)
                            Assert.Equal("Склад", form.tableDivisions(3, 1).Value)
+                           Assert.Equal({"Охранный - Точка доступа"}, CType(form.tableDivisions(2, 0), DataGridViewComboBoxCell).Items.Cast(Of String)())
                        End Sub)
         Assert.Equal("2", Db("SELECT ТипРаздела FROM Разделы WHERE КодРаздела = @p0", divs(1, 0)))
     End Sub
@@ -100,13 +101,17 @@ Public Class PartitionZoneTests
 
     <Fact>
     Public Sub AZoneMovedIntoAPartitionWithANewTypeAndSmsShowsAfterARestart()
-        NewDevice(Sub(data) data.UpdateDivisToDB(CUInt(divs(0, 0)), 0, "Дом"))
+        NewDevice(Sub(data)
+                      data.UpdateDivisToDB(CUInt(divs(0, 0)), 0, "Дом")
+                      data.UpdateZonesPrt1(CUInt(zones(1, 0)), 1, 0, "Дверь")
+                  End Sub)
         Ui.WithProgram(Sub(form)
                            EditZone(form, 2, "Охранная", "1", "Окно")
                            Ui.Press(form.btnOkZone)
                            AssertPanelsBack(form)
                            form = Ui.Restart()
                            Assert.Equal({"Охранная", "1", "Окно"}, {form.tableZones(2, 2).Value, form.tableZones(5, 2).Value, form.tableZones(7, 2).Value})
+                           Assert.Equal({"Охранная - Точка доступа"}, CType(form.tableZones(2, 1), DataGridViewComboBoxCell).Items.Cast(Of String)())
                        End Sub)
         Assert.Equal("4", Db("SELECT PART FROM Разделы WHERE КодРаздела = @p0", divs(0, 0)))
     End Sub
