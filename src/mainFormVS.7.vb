@@ -75,7 +75,7 @@ Partial Public Class mainFormVS
             Dim tmpPart As UInt32
             tmpPart = 0&
             For tmpRow = 0 To nRazd.Length - 1
-                For nByte = 0 To 2
+                For nByte = 0 To 3
                     ' Partition ordinal n maps to bit n-1, so ordinal 3 gives 4.
                     tmpPart = 1 << (nRazd(tmpRow) - 1)
                     ' If the partition's bit is already present in PART(nByte), that whole word is
@@ -189,6 +189,15 @@ Partial Public Class mainFormVS
             End If
             If Not CheckDateSimAndLen(tableZones.Item(3, tableZones.CurrentRow.Index).Value, "Наименование", textSplit, maxLenStr) Then Exit Sub
             If Not CheckDateSimAndLen(tableZones.Item(7, tableZones.CurrentRow.Index).Value, "SMS", textSplit, 15) Then Exit Sub
+            ' CheckDateSimAndLen tests the characters only, so the lengths are tested here.
+            If Len(tableZones.Item(3, tableZones.CurrentRow.Index).Value) > maxLenStr Then
+                MsgBox("ВНИМАНИЕ! Длина текста поля Наименование не может превышать " & maxLenStr & " символов !", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            If Len(tableZones.Item(7, tableZones.CurrentRow.Index).Value) > 15 Then
+                MsgBox("ВНИМАНИЕ! Длина текста поля SMS не может превышать 15 символов !", MsgBoxStyle.Information)
+                Exit Sub
+            End If
 
             str = "update Зоны Set Зоны.SMS = '" & tableZones.Item(7, tableZones.CurrentRow.Index).Value & "'  where Зоны.КодЗоны = " & tableZones.Item(0, tableZones.CurrentRow.Index).Value
             rdr_Klj = dataIO_DB.MakeQuery(str)
@@ -270,9 +279,9 @@ Partial Public Class mainFormVS
                                 And (511 - (1 << changeRowNum))
                 End If
 
-                ' The bit is set in the new partition only on a partition change. A type-only
-                ' change leaves the membership as it was.
-                If (tmpNZRazdel > 0) And (CInt(recTabZones(2)) <> tmpNZRazdel) Then
+                ' The bit is set in the zone's partition, so a type-only change leaves the
+                ' membership as it was.
+                If tmpNZRazdel > 0 Then
                     tmpPartAdres(tmpNZRazdel - 1) = tmpPartAdres(tmpNZRazdel - 1) Or (1 << changeRowNum)
                 End If
                 ' Values are matched to tableDivisions rows by position. This relies on ORDER BY
@@ -359,7 +368,8 @@ Partial Public Class mainFormVS
 
     ''' <summary>
     ''' Returns False and shows a message at the first entry of sim found in text. An empty sim
-    ''' array always returns True.
+    ''' array always returns True. maxLength is not tested here: the phone list passes its limit
+    ''' of digits, which a number with separators may exceed.
     ''' </summary>
     Private Function CheckDateSimAndLen(ByVal text As String, ByVal nameField As String, ByVal sim() As String, ByVal maxLength As Integer) As Boolean
         Dim nChar As Integer

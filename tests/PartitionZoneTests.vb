@@ -122,22 +122,27 @@ Public Class PartitionZoneTests
                       data.UpdateDivisToDB(CUInt(divs(0, 0)), 0, "Дом")
                       data.UpdateDivisToDB(CUInt(divs(1, 0)), 2, "Котельная")
                       data.UpdateZonesPrt1(CUInt(zones(0, 0)), 0, CUInt(divs(0, 0)), "Вход")
+                      data.UpdateZonesPrt1(CUInt(zones(1, 0)), 0, CUInt(divs(0, 0)), "Окно")
                       data.SetDefTaktsZone(CInt(zones(0, 0)), {False, False, False, False, True, False, False, False, False})
                       data.UpdateAddParmsZone(CUInt(zones(0, 0)), "Дверь", 3)
                       data.InsertNewKeys("1, 1, 0, '0123456789AB', '0', 'Иванов', " & zones(0, 0) & ", 0, 0")
                       TestDb.Exec("UPDATE Приборы SET ТипРеле2 = 13, Double = 1")
-                      TestDb.Exec("UPDATE Разделы SET PART = 1 WHERE КодРаздела = @p0", divs(0, 0))
+                      TestDb.Exec("UPDATE Разделы SET PART = 3 WHERE КодРаздела = @p0", divs(0, 0))
                   End Sub)
         Ui.WithProgram(Sub(form)
                            Assert.Equal("1,", form.tableZones(6, 0).Value)
                            EditZone(form, 0, "Пожарная", "2", Nothing)
                            Ui.Press(form.btnOkZone)
                            Assert.Equal({"Пожарная", "2", "-", "Дверь"}, {form.tableZones(2, 0).Value, form.tableZones(5, 0).Value, form.tableZones(6, 0).Value, form.tableZones(7, 0).Value})
+                           ' only the type: the zone stays in its partition
+                           EditZone(form, 1, "Пожарная", Nothing, Nothing)
+                           Ui.Press(form.btnOkZone)
                        End Sub)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM Ключи"))
         Assert.Equal("False", Zone(0, "Т_Автовзятие"))
         Assert.Equal("Дверь", Zone(0, "SMS"))
-        Assert.Equal("0 1", Db("SELECT PART || ' ' || (SELECT PART FROM Разделы WHERE КодРаздела = @p1) FROM Разделы WHERE КодРаздела = @p0", divs(0, 0), divs(1, 0)))
+        Assert.Equal("2 1", Db("SELECT PART || ' ' || (SELECT PART FROM Разделы WHERE КодРаздела = @p1) FROM Разделы WHERE КодРаздела = @p0", divs(0, 0), divs(1, 0)))
+        Assert.Equal(divs(0, 0), Zone(1, "КодРаздела"))
         Assert.Equal("0 0 0 0", Db("SELECT Реле1 || ' ' || Реле2 || ' ' || ТипРеле2 || ' ' || Double FROM Приборы"))
     End Sub
 
@@ -178,12 +183,15 @@ Public Class PartitionZoneTests
                                Ui.Press(form.btnCancelDivsn)
                                EditZone(form, 1, Nothing, Nothing, "Ок'но")
                                Ui.Press(form.btnOkZone)
+                               Edit(form.tableZones, 7, "Окно на втором этаже")
+                               Ui.Press(form.btnOkZone)
                                Edit(form.tableZones, 7, "Окно")
                                Edit(form.tableZones, 5, "1")
                                Ui.Press(form.btnOkZone)
                                Assert.True(form.btnOkZone.Enabled)
                                Assert.Equal({"ВНИМАНИЕ! В тексте поля Наименование присутствует недопустимый символ (') !",
                                              "ВНИМАНИЕ! В тексте поля SMS присутствует недопустимый символ (') !",
+                                             "ВНИМАНИЕ! Длина текста поля SMS не может превышать 15 символов !",
                                              "Внимание! В раздел включаются зоны с одинаковым значением тактики 'Круглосуточно' ! "}, d.Texts)
                            End Using
                        End Sub)
@@ -308,5 +316,30 @@ Public Class PartitionZoneTests
                            Assert.Contains("(для охранной зоны) противоречива!", texts(0))
                            Assert.Contains("(для пожарной зоны) противоречива!", texts(1))
                        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AZoneWithAControlKeyMarksTheZonesOfItsPartitionInTheConfiguration()
+        NewDevice(Sub(data)
+                      data.UpdateZonesPrt1(CUInt(zones(0, 0)), 0, CUInt(divs(3, 0)), "Вход")
+                      data.UpdateZonesPrt1(CUInt(zones(1, 0)), 0, CUInt(divs(3, 0)), "Окно")
+                      data.InsertNewKeys("1, 1, 0, '0123456789AB', '0', 'Иванов', " & zones(0, 0) & ", 0, 0")
+                      TestDb.Exec("UPDATE Разделы SET ТипРаздела = 0, PART = 3 WHERE КодРаздела = @p0", divs(3, 0))
+                  End Sub)
+        Dim dir = Path.Combine(Path.GetTempPath(), "allalin-part")
+        Directory.CreateDirectory(Path.Combine(dir, "CFG"))
+        Environment.SetEnvironmentVariable("ALLALIN_DEVICE_DIR", dir)
+        Try
+            Ui.WithProgram(Sub(form)
+                               Using New Dialogs()
+                                   Ui.Invoke(form, "WriteConfDevToFileAndDevice")
+                               End Using
+                           End Sub)
+        Finally
+            Environment.SetEnvironmentVariable("ALLALIN_DEVICE_DIR", Nothing)
+            Directory.Delete(dir, True)
+        End Try
+        ' the fourth PART word holds zones 1 and 2; zone 1 has the key
+        Assert.Equal(New Byte() {6, 6, 4}, PrjConstants.configDateDevice.sectionPK.TYPES.Take(3).ToArray())
     End Sub
 End Class
