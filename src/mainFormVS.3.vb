@@ -382,6 +382,12 @@ Partial Public Class mainFormVS
                     tmpTypeDivision(2) = PrjConstants.typesDivision(3)
                     tmpTypeDivision(3) = PrjConstants.typesDivision(4)
                 End If
+                Dim currentRecInComboBox As Integer = 0
+                If tableDivisions.CurrentRow Is Nothing Then
+                    currentRecInComboBox = 0
+                Else
+                    currentRecInComboBox = tableDivisions.CurrentRow.Index
+                End If
                 CreateListTypesDivision(iD, tmpTypeDivision)
                 ' A blank or missing type defaults to typesDivision(4).
                 If outDivisions(iD, 2) = " " Or outDivisions(iD, 2) Is Nothing Then
