@@ -25,11 +25,11 @@ Partial Public Class mainFormVS
       End If
     End If
     delKeyR = dataIO_DB.DelKeysDev(CStr(num_tail_type_dev))
-    ' The keys are already deleted at this point. With no zone rows the routine stops here, and
-    ' zones, divisions, calls, the device record and its grid row stay in place.
-    If tableZones.RowCount = 0 Then Exit Sub
-    nameZone = CStr(tableZones.Rows(tableZones.SelectedRows.Item(0).Index).Cells(2).Value)
-    nameZone = Mid(Trim(nameZone), 1, 3)
+    ' With no zone rows there is no selected zone to read, and the device is deleted all the same.
+    If tableZones.RowCount > 0 Then
+      nameZone = CStr(tableZones.Rows(tableZones.SelectedRows.Item(0).Index).Cells(2).Value)
+      nameZone = Mid(Trim(nameZone), 1, 3)
+    End If
     ' Dependent records are deleted before the device record, and the grid row is removed only
     ' after all database deletes.
     delKeyR = dataIO_DB.DelZonesDev(CStr(num_tail_type_dev))
@@ -415,7 +415,7 @@ Partial Public Class mainFormVS
     ' station-phone scan below uses the same test.
     If num_tail_type_dev > 3 And num_tail_type_dev < 7 Or num_tail_type_dev >= 7 And num_tail_type_dev <= 9 Then     '22-05-2018
       extraParams.grpTransmission2.Enabled = True    '12-03-2018
-      extraParams.valueTransMints.Value = CDec(numIDForTelephForPult(3))     '14-03-2018
+      If Not numIDForTelephForPult Is Nothing Then extraParams.valueTransMints.Value = CDec(numIDForTelephForPult(3))     '14-03-2018
     Else
       extraParams.grpTransmission2.Enabled = False   '14-03-2018
     End If

@@ -161,6 +161,29 @@ Public Class DeviceTests
                            Assert.True(form.newDevice.Enabled)
                        End Sub)
         Assert.Equal({0L, 0L, 0L, 0L}, {Rows("Приборы"), Rows("Зоны"), Rows("Разделы"), Rows("ТелефоныДозвона")})
+        ' a device whose zones are gone (the start asks whether to exit: no) is deleted whole too
+        TestDb.Exec("DELETE FROM Зоны WHERE КодПрибора = @p0", Seed.Fresh())
+        Ui.Run(Sub()
+                   Using d As New Dialogs(Function(text) If(text.EndsWith("Выйти из программы?"), DialogResult.No, DialogResult.OK))
+                       Try
+                           Ui.Press(Ui.StartMainForm().btnDelDevice)
+                       Finally
+                           Ui.CloseMainForm()
+                       End Try
+                   End Using
+               End Sub)
+        Assert.Equal({0L, 0L, 0L}, {Rows("Приборы"), Rows("Разделы"), Rows("ТелефоныДозвона")})
+    End Sub
+
+    <Fact>
+    Public Sub TheCallParametersDialogOfADeviceWhoseRecordIsGoneOpensWithItsDefaults()
+        Seed.Fresh()
+        Ui.WithProgram(Sub(form)
+                           TestDb.Exec("DELETE FROM Приборы")
+                           Dim minutes = -1D
+                           Ui.InDialog(Of extraParmTelCallDev)(Sub() Ui.Press(form.btnExtraDev), Sub(f) minutes = f.valueTransMints.Value)
+                           Assert.Equal(0D, minutes)
+                       End Sub)
     End Sub
 
     <Fact>
