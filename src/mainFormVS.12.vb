@@ -397,7 +397,11 @@ Partial Public Class mainFormVS
             Return 1
         End If
 
-        flagError = CInt(ReadFileConfDevToDB(pathToDevice, False, flagError))
+        ' A read that stored the device adds its row, also when it returns False for a version
+        ' mismatch; one that failed adds none and returns 1, as the failures above do.
+        Dim devicesBefore As Integer = tableAllDevices.RowCount
+        ReadFileConfDevToDB(pathToDevice, False, flagError)
+        Return If(tableAllDevices.RowCount > devicesBefore, 0, 1)
     End Function
 
     Private Sub WriteConfNewDev()

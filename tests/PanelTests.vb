@@ -205,6 +205,14 @@ Public Class PanelTests
                                    Assert.Equal({"Внимание! Сбой у прибора - в директории 'CFG\', должен присутствовать файл 'SAVE.TXT' !"}, d.Texts.Select(Function(t) t.Trim()))
                                End Using
                                Assert.Equal(1, form.tableAllDevices.Rows.Count)
+                               ' a configuration the panel returns empty cannot be read: the file dialog is offered too
+                               File.WriteAllText(Path.Combine(panel.Folder, "CFG", "Load.txt"), "")
+                               File.Create(Path.Combine(panel.Folder, "SET-INF.TXT")).Dispose()
+                               panel.WaitTaken("SET-INF.TXT")
+                               Using d As New Dialogs(), f As New FileDialogs(Path.Combine(panel.Folder, "CFG", "SAVE.TXT"))
+                                   form.КонфигурацияToolStripMenuItem.PerformClick()
+                                   Assert.Equal({"Внимание! Неверный формат входного файла!", "Внимание! Неверный формат входного файла!"}, d.Texts.Select(Function(t) t.Trim()))
+                               End Using
                            End Sub)
             Assert.Contains(";Конфигурация не считана: прибор не сконфигурирован", panel.Journal())
         End Using
