@@ -112,7 +112,7 @@ Partial Public Class mainFormVS
                             End If
                             If (Trim(curLine) = "**** Конфигурация приемно-контрольного прибора ****") Or
                                 (Trim(curLine) = "**** Конфигурация ключей ТМ ****") Then
-                                currentSection = curLine
+                                currentSection = Trim(curLine)
                             Else
                                 nRow += 1
                                 countRowGSM += 1
@@ -132,7 +132,7 @@ Partial Public Class mainFormVS
                             ' because only this case switches to its header.
                             If (Trim(curLine) = "**** Конфигурация ключей ТМ ****") Or
                                 (Trim(curLine) = "**** Конфигурация GSM модуля ****") Then
-                                currentSection = curLine
+                                currentSection = Trim(curLine)
                             Else
                                 nRow += 1
                                 countRowPK += 1
@@ -150,7 +150,7 @@ Partial Public Class mainFormVS
                             If (Trim(curLine) = "**** Конфигурация приемно-контрольного прибора ****") Or
                                 (Trim(curLine) = "**** Конфигурация GSM модуля ****") Or
                                 (Trim(curLine) = "**** Конфигурация имен зон ****") Then
-                                currentSection = curLine
+                                currentSection = Trim(curLine)
                             Else
                                 nRow += 1
                                 countRowKEY += 1
@@ -170,7 +170,7 @@ Partial Public Class mainFormVS
                             If (Trim(curLine) = "**** Конфигурация приемно-контрольного прибора ****") Or
                                 (Trim(curLine) = "**** Конфигурация GSM модуля ****") Or
                                 (Trim(curLine) = "**** Конфигурация ключей ТМ ****") Then
-                                currentSection = curLine
+                                currentSection = Trim(curLine)
                             Else
                                 nRow += 1
                                 countRowHUMAN += 1

@@ -237,6 +237,7 @@ Public Class PanelTests
     ''' <summary>
     ''' A configuration file of another version, read from disk into an empty device list: the
     ''' program says what it does not know, keeps the rest and stores it as the first device.
+    ''' Two of its later section headers carry blanks around them.
     ''' </summary>
     <Fact>
     Public Sub AFileOfAnotherVersionIsReadWithWarningsIntoTheFirstDevice()
@@ -244,10 +245,10 @@ Public Class PanelTests
         Dim onDisk = Path.Combine(Path.GetTempPath(), "SAVE-" & Guid.NewGuid().ToString("N") & ".TXT")
         File.WriteAllLines(onDisk, {"**** Конфигурация GSM модуля ****", "* SVER=3", "* SREV=4", "* HVER=2", "* HREV=1", "PRIBOR=07", "PAROL=00000", "USSD=*",
                                     "T0=+7 911 111-11-11,1S,2x,3 ,4W,5-,6-,7-,8V,1", "FOO=1",
-                                    "**** Конфигурация приемно-контрольного прибора ****", "* SVER=4", "* SREV=4", "* HVER=2", "* HREV=1",
+                                    "**** Конфигурация приемно-контрольного прибора **** ", "* SVER=4", "* SREV=4", "* HVER=2", "* HREV=1",
                                     "TYPES=6,7,2,4,4,4", "MODE=0x1", "PART=0x5,0,0,0", "RELAY1=1,0x4", "RELAY2=0,0", "RELAY3=10,0", "RELAY4=14,0", "E2=0x1",
                                     "**** Конфигурация ключей ТМ ****", "TM0=0x1A2B3C4D5E6F0100", "TM1=0x1A2B",
-                                    "**** Конфигурация имен зон ****", "ZN3=Пожар"}, Text.Encoding.GetEncoding(1251))
+                                    "  **** Конфигурация имен зон ****", "ZN3=Пожар"}, Text.Encoding.GetEncoding(1251))
         Try
             Ui.WithProgram(Sub(form)
                                Assert.False(form.tsbWriteConf.Enabled)
