@@ -96,6 +96,8 @@ Public Class Keys
             If Not (keysZone.Rows(0).Cells(6).Value = "0" Or keysZone.Rows(0).Cells(6).Value = "") Then
 
                 idKeyCodePortal.Text = keysZone.Rows(0).Cells(6).Value
+                idKeyCodePortal.Visible = True
+                lbIdKeyCodePortal.Visible = True
 
             End If
 
@@ -963,10 +965,12 @@ Public Class Keys
 
         If keysZone.SelectedRows.Count > 0 Then
 
-            rowIdxPrint = keysZone.SelectedRows(0).Index
+            rowIdxPrint = e.RowIndex ' the selection still points to the row being left
 
             If Not (keysZone.Rows.Item(rowIdxPrint).Cells(6).Value = "0" Or keysZone.Rows.Item(rowIdxPrint).Cells(6).Value = "") Then
                 idKeyCodePortal.Text = keysZone.Rows.Item(rowIdxPrint).Cells(6).Value
+                idKeyCodePortal.Visible = True
+                lbIdKeyCodePortal.Visible = True
 
             Else
                 idKeyCodePortal.Visible = False

@@ -116,7 +116,14 @@ Public Class KeysTests
                            form = Ui.Restart()
                            Assert.Equal("1,2,", form.tableZones(6, 0).Value)
                            Assert.Equal("1,2,", form.tableDivisions(4, 0).Value)
-                           InKeys(form, Sub(k) Assert.Equal("1 Иванов 1a2B3c4D5e6F;2  12345", Rows(k)))
+                           InKeys(form, Sub(k)
+                                            Assert.Equal("1 Иванов 1a2B3c4D5e6F;2  12345", Rows(k))
+                                            k.keysZone.CurrentCell = k.keysZone(5, 1)
+                                            Assert.True(k.idKeyCodePortal.Visible And k.lbIdKeyCodePortal.Visible)
+                                            Assert.Equal(Portal12345, k.idKeyCodePortal.Text)
+                                            k.keysZone.CurrentCell = k.keysZone(5, 0)
+                                            Assert.False(k.idKeyCodePortal.Visible Or k.lbIdKeyCodePortal.Visible)
+                                        End Sub)
                        End Sub)
         Assert.Equal("1 Иванов 1a2B3c4D5e6F 0 0;2  12345 " & Portal12345 & " 0", DbKeys(zone))
     End Sub
@@ -160,6 +167,17 @@ Public Class KeysTests
                            Assert.Empty(texts)
                        End Sub)
         Assert.Equal("1 Кузнецов AAAAAAAAAAAA 0 0;2 Петров 12345 " & Portal12345 & " 0", DbKeys(zone))
+    End Sub
+
+    <Fact>
+    Public Sub TheFirstKeysPortalCodeShowsWhenTheDialogOpens()
+        SeedZone(0, "1, 1, 0, '12345', '" & Portal12345 & "', 'Иванов', {0}, 0, 0", "2, 2, 0, 'AAAAAAAAAAAA', '0', 'Петров', {0}, 0, 0")
+        Ui.WithProgram(Sub(form)
+                           InKeys(form, Sub(k)
+                                            Assert.True(k.idKeyCodePortal.Visible And k.lbIdKeyCodePortal.Visible)
+                                            Assert.Equal(Portal12345, k.idKeyCodePortal.Text)
+                                        End Sub)
+                       End Sub)
     End Sub
 
     <Fact>
