@@ -838,6 +838,7 @@ Public Class Keys
 
                 ' These values repeat the VALUES list of sqlZapros, in the same column order.
                 keysZone.Item(0, i).Value = dataIO_DB.InsertNewKeys(maxOrdNumRowOnScreen.ToString + ", " + (MaxNomerKeyInDevice + numState).ToString + ", " + numStState.ToString + ", '" + valueIDKeySql + "', '" + codePortal + "', '" + nameKeySql + "', " + CodeZoneKey.ToString + ", " + codeSubSystemKey.ToString + ", " + codeUserKey.ToString)
+                keysZone.Item(6, i).Value = codePortal ' as saved: "0" when the key has no portal code
 
                 changeKey.Enabled = True
                 btnDelKey.Enabled = True

@@ -163,10 +163,15 @@ Public Class KeysTests
                                                         ChangeOwner(k, "Петров")
                                                         k.keysZone.CurrentCell = k.keysZone(3, 0)
                                                         ChangeOwner(k, "Кузнецов")
+                                                        AddKey(k, k.inputValueKey, "BBBBBBBBBBBB")
+                                                        Ui.Press(k.changeKey)
+                                                        Typed(k, 5, "BB")
+                                                        Ui.Press(k.okEditKey)
+                                                        Ui.Press(k.cancelEditKey)
                                                     End Sub)
-                           Assert.Empty(texts)
+                           Assert.Equal({"ВНИМАНИЕ!  Длина ключа должна быть ровно 12 символов."}, texts)
                        End Sub)
-        Assert.Equal("1 Кузнецов AAAAAAAAAAAA 0 0;2 Петров 12345 " & Portal12345 & " 0", DbKeys(zone))
+        Assert.Equal("1 Кузнецов AAAAAAAAAAAA 0 0;2 Петров 12345 " & Portal12345 & " 0;3  BBBBBBBBBBBB 0 0", DbKeys(zone))
     End Sub
 
     <Fact>
