@@ -427,6 +427,8 @@ Public Class Keys
         If maxOrdNumRowOnScreen = 0 Then Exit Sub
 
         isPressNewKey = False
+        isInputKeyViaDev = False ' a change writes the current key, not the keys read through the device before
+        countKeyWas = 0
         isPressBtnInput = True ' изменяется ключ (или код-портал ключа), а не вводится новый код портала
         changeKey.Enabled = False
         btnDelKey.Enabled = False

@@ -186,6 +186,39 @@ Public Class KeysTests
     End Sub
 
     <Fact>
+    Public Sub AKeyChangedAfterKeysReadOnThePanelIsSaved()
+        Dim zone = SeedZone(0, "1, 1, 0, 'AAAAAAAAAAAA', '0', 'Иванов', {0}, 0, 0")
+        Using panel As New PanelStandIn()
+            Ui.WithProgram(Sub(form)
+                               Using d As New Dialogs()
+                                   d.OnForm(Of AllaLin.Keys)(Sub(k) k.BeginInvoke(Sub()
+                                                                                      Ui.Press(k.newKey)
+                                                                                      Ui.Press(k.inputViaDevice)
+                                                                                      Ui.Press(k.okEditKey)
+                                                                                      k.keysZone.CurrentCell = k.keysZone(3, 0)
+                                                                                      ChangeOwner(k, "Кузнецов")
+                                                                                      k.Close()
+                                                                                  End Sub))
+                                   ' one key touches the reader; the wait form shown again is finished
+                                   d.OnForm(Of AllaLin.WaitReadKeyOfDeviceCycle)(Sub(w) Threading.Tasks.Task.Run(
+                                       Sub()
+                                           panel.WaitTaken("START-TM.txt")
+                                           panel.TouchKey("AABBCCDDEEFF")
+                                           panel.WaitTaken(AllaLin.PrjConstants.fileTMCode)
+                                           Dim until = DateTime.Now.AddSeconds(20)
+                                           While Not w.Visible AndAlso DateTime.Now < until
+                                               Threading.Thread.Sleep(50)
+                                           End While
+                                           w.BeginInvoke(Sub() Ui.Press(w.btnFinish))
+                                       End Sub))
+                                   Ui.Press(form.btnKeysZone)
+                               End Using
+                           End Sub)
+        End Using
+        Assert.Equal("1 Кузнецов AAAAAAAAAAAA 0 0;2  AABBCCDDEEFF 0 0", DbKeys(zone))
+    End Sub
+
+    <Fact>
     Public Sub CancelDropsTheNewRowAndRestoresTheChangedKey()
         Dim zone = SeedZone(0, "1, 1, 0, 'AAAAAAAAAAAA', '0', 'Иванов', {0}, 0, 0")
         Ui.WithProgram(Sub(form)
