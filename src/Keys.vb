@@ -214,7 +214,7 @@ Public Class Keys
                         Return ""
                     Else
 
-                        positIdKey = InStr(inText, "0x")
+                        positIdKey = InStr(Trim(inText), "0x")
                         If positIdKey <> 0 Then
                             idKeyFromFile = Mid(Trim(inText), positIdKey + 2)
                             Return idKeyFromFile
@@ -402,16 +402,13 @@ Public Class Keys
                 Next i
             End If
 
-        End If
+            maxOrdNumRowOnScreen -= 1
+            maxNumInDev -= 1
+            If maxOrdNumRowOnScreen = 0 Then
+                changeKey.Enabled = False
+                btnDelKey.Enabled = False
 
-
-
-        maxOrdNumRowOnScreen -= 1
-        maxNumInDev -= 1
-        If maxOrdNumRowOnScreen = 0 Then
-            changeKey.Enabled = False
-            btnDelKey.Enabled = False
-
+            End If
         End If
 
     End Sub
@@ -597,6 +594,7 @@ Public Class Keys
         If hdListKeys.Read Then
             numRepeat = hdListKeys.GetInt32(0)
         End If
+        hdListKeys.Close()
 
         ' numAllowCoincid = 0 - это не должно быть и при режиме изменения текущего ключа и при счиытвании или инициализации ключа,
         '                       т.е. любой ключ добавляем в таблицу ключей не должен присутствовать в ней
@@ -630,6 +628,7 @@ Public Class Keys
         If hdListKeys.Read Then
             numRepeat = hdListKeys.GetInt32(0)
         End If
+        hdListKeys.Close()
 
 
     End Function
@@ -651,6 +650,7 @@ Public Class Keys
         If hdListKeys.Read Then
             numRepeat = hdListKeys.GetInt32(0)
         End If
+        hdListKeys.Close()
 
 
     End Function
@@ -1045,10 +1045,12 @@ Public Class Keys
 
             If (nzm = 4444) Or (nzm = 2222) Then
                 WriteNewFile(pathToDevice, "STOP-TM.txt", "           ДЛЯ ЧТЕНИЯ КЛЮЧА, УКАЖИТЕ ПУТЬ ДО ФАЙЛА, ГДЕ ОН ПРОПИСАН. ")
+                readFromDevice.Dispose()
                 Return
             End If
             If pathToDevice = "" Then
                 MsgBox("Внимание! Прибор не подключён! Перед началом работы с прибором, подключите его.", MsgBoxStyle.Critical, "Внимание!")
+                readFromDevice.Dispose()
                 Return
             End If
 
@@ -1056,6 +1058,7 @@ Public Class Keys
             ' An empty result means no ID was found or the file could not be read; the loop ends
             ' here.
             If codeKeyOnDev = "" Then
+                readFromDevice.Dispose()
                 Return
             End If
             allowOrBlock = False
@@ -1084,6 +1087,7 @@ Public Class Keys
                     numKeyTraided = reader.GetInt32(0)
 
                 End If
+                reader.Close()
                 ' Установка числа разрешённых коинциденций в режиме изменения кода ключа, т.к. тогда БД содержит код обновлённого
                 '   ключа - в строке таблицы ключей и всегда найдется этот код обновляемого ключа при попытке найти ключ по этому коду
                 ' В остальных случаях использования ключа не может быть больше одного
