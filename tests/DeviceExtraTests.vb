@@ -24,7 +24,7 @@ Public Class DeviceExtraTests
     End Function
 
     ''' <summary>The configuration as the program's write path fills it, written to a folder standing for the panel.</summary>
-    Private Shared Function Config(ByVal form As mainFormVS) As configDataType
+    Friend Shared Function Config(ByVal form As mainFormVS) As configDataType
         Dim dir = Path.Combine(Path.GetTempPath(), "allalin-issue7")
         Directory.CreateDirectory(Path.Combine(dir, "CFG"))
         Environment.SetEnvironmentVariable("ALLALIN_DEVICE_DIR", dir)

@@ -326,20 +326,9 @@ Public Class PartitionZoneTests
                       data.InsertNewKeys("1, 1, 0, '0123456789AB', '0', 'Иванов', " & zones(0, 0) & ", 0, 0")
                       TestDb.Exec("UPDATE Разделы SET ТипРаздела = 0, PART = 3 WHERE КодРаздела = @p0", divs(3, 0))
                   End Sub)
-        Dim dir = Path.Combine(Path.GetTempPath(), "allalin-part")
-        Directory.CreateDirectory(Path.Combine(dir, "CFG"))
-        Environment.SetEnvironmentVariable("ALLALIN_DEVICE_DIR", dir)
-        Try
-            Ui.WithProgram(Sub(form)
-                               Using New Dialogs()
-                                   Ui.Invoke(form, "WriteConfDevToFileAndDevice")
-                               End Using
-                           End Sub)
-        Finally
-            Environment.SetEnvironmentVariable("ALLALIN_DEVICE_DIR", Nothing)
-            Directory.Delete(dir, True)
-        End Try
+        Dim types() As Byte = Nothing
+        Ui.WithProgram(Sub(form) types = DeviceExtraTests.Config(form).sectionPK.TYPES.Take(3).ToArray())
         ' the fourth PART word holds zones 1 and 2; zone 1 has the key
-        Assert.Equal(New Byte() {6, 6, 4}, PrjConstants.configDateDevice.sectionPK.TYPES.Take(3).ToArray())
+        Assert.Equal(New Byte() {6, 6, 4}, types)
     End Sub
 End Class
