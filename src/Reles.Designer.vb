@@ -1,6 +1,8 @@
 Partial Class Reles
     Inherits System.Windows.Forms.Form
 
+#Region " Windows Form Designer generated code "
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
@@ -1172,4 +1174,7 @@ Partial Class Reles
         Me.PerformLayout()
 
     End Sub
+
+#End Region
+
 End Class

@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 
 ''' <summary>
 ''' Работа с базой ZalrariaGSM: приборы, телефоны дозвона, разделы, преобразования (этот файл);
-''' зоны, ключи, реле и температуры - в workWithDB.2.vb. Схема - DB_VGSM2019\ZalrariaGSM.sql.
+''' зоны, ключи, реле и температуры - в workWithDB.Zones.vb. Схема - DB_VGSM2019\ZalrariaGSM.sql.
 ''' Новые запросы передают значения параметрами "?" (по порядку) через ExecParams / RowsParams / ValueParams.
 ''' </summary>
 Partial Public Class workWithDB

@@ -40,7 +40,7 @@ CREATE TABLE Приборы (
     Реле4                   INTEGER NOT NULL DEFAULT 0,
     Double                  BOOLEAN NOT NULL DEFAULT 0,
     AlternLogicRele         BOOLEAN NOT NULL DEFAULT 0,
-    -- поля версии 2.0 (миграция 1.1 -> 2.0, mainFormVS.4.vb)
+    -- поля версии 2.0 (миграция 1.1 -> 2.0, mainFormVS.LoadAndDeviceExtras.vb)
     LIVE                    INTEGER DEFAULT 0,
     ТемперМинЗона1          INTEGER DEFAULT 0,
     ТемперМаксЗона1         INTEGER DEFAULT 0,
