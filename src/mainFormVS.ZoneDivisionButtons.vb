@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports scripComponent
 Imports JRO
 Imports System.Data.OleDb
 Imports System
