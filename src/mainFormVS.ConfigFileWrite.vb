@@ -401,7 +401,7 @@ Partial Public Class mainFormVS
     ''' <summary>
     ''' End stops the process at once, so the size check and compaction must come before it.
     ''' </summary>
-    Private Sub ВыходToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ВыходToolStripMenuItem.Click, DfgdfgToolStripMenuItem.Click
+    Private Sub ВыходToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ВыходToolStripMenuItem.Click, ВыходToolStripMenuItem1.Click
 
         ' Compaction runs only when the file is larger than limSizeDB.
         checkLimSizeDB()

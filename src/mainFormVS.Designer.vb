@@ -110,8 +110,8 @@ Partial Class mainFormVS
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
         Me.ToolStripDropDownButton1 = New System.Windows.Forms.ToolStripDropDownButton
-        Me.ErertToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.DfgdfgToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.КопияБДToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.ВыходToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.iconReliabGuard = New System.Windows.Forms.ToolStripMenuItem
         Me.iconDacha = New System.Windows.Forms.ToolStripMenuItem
@@ -815,7 +815,7 @@ Partial Class mainFormVS
         '
         Me.ToolStripDropDownButton1.BackColor = System.Drawing.Color.YellowGreen
         Me.ToolStripDropDownButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.ToolStripDropDownButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ErertToolStripMenuItem, Me.DfgdfgToolStripMenuItem})
+        Me.ToolStripDropDownButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.КопияБДToolStripMenuItem1, Me.ВыходToolStripMenuItem1})
         Me.ToolStripDropDownButton1.Image = CType(resources.GetObject("ToolStripDropDownButton1.Image"), System.Drawing.Image)
         Me.ToolStripDropDownButton1.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.ToolStripDropDownButton1.Name = "ToolStripDropDownButton1"
@@ -823,20 +823,20 @@ Partial Class mainFormVS
         Me.ToolStripDropDownButton1.Text = "ToolStripDropDownButton1"
         Me.ToolStripDropDownButton1.ToolTipText = "Файл"
         '
-        'ErertToolStripMenuItem
+        'КопияБДToolStripMenuItem1
         '
-        Me.ErertToolStripMenuItem.BackColor = System.Drawing.Color.YellowGreen
-        Me.ErertToolStripMenuItem.Name = "ErertToolStripMenuItem"
-        Me.ErertToolStripMenuItem.Size = New System.Drawing.Size(227, 22)
-        Me.ErertToolStripMenuItem.Text = "Копия (резервирование) БД"
-        Me.ErertToolStripMenuItem.Visible = False
+        Me.КопияБДToolStripMenuItem1.BackColor = System.Drawing.Color.YellowGreen
+        Me.КопияБДToolStripMenuItem1.Name = "КопияБДToolStripMenuItem1"
+        Me.КопияБДToolStripMenuItem1.Size = New System.Drawing.Size(227, 22)
+        Me.КопияБДToolStripMenuItem1.Text = "Копия (резервирование) БД"
+        Me.КопияБДToolStripMenuItem1.Visible = False
         '
-        'DfgdfgToolStripMenuItem
+        'ВыходToolStripMenuItem1
         '
-        Me.DfgdfgToolStripMenuItem.BackColor = System.Drawing.Color.YellowGreen
-        Me.DfgdfgToolStripMenuItem.Name = "DfgdfgToolStripMenuItem"
-        Me.DfgdfgToolStripMenuItem.Size = New System.Drawing.Size(227, 22)
-        Me.DfgdfgToolStripMenuItem.Text = "Выход"
+        Me.ВыходToolStripMenuItem1.BackColor = System.Drawing.Color.YellowGreen
+        Me.ВыходToolStripMenuItem1.Name = "ВыходToolStripMenuItem1"
+        Me.ВыходToolStripMenuItem1.Size = New System.Drawing.Size(227, 22)
+        Me.ВыходToolStripMenuItem1.Text = "Выход"
         '
         'ToolStripMenuItem1
         '

@@ -21,7 +21,7 @@ Partial Public Class mainFormVS
     End Structure 'информация о телефоне и номерах групп событий
 
 #Region "Копирование/переименование БД"
-    Private Sub КопияБДToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles КопияБДToolStripMenuItem.Click, ErertToolStripMenuItem.Click
+    Private Sub КопияБДToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles КопияБДToolStripMenuItem.Click, КопияБДToolStripMenuItem1.Click
         Dim pathToNewDB As String = ""
         Dim dstErr As String = pathToCopyDBS
         If (MsgBox("Копирование базы может выполняется 1-2 минуты. Продолжить копирование?", MsgBoxStyle.Question + MsgBoxStyle.OkCancel, "Копирование базы данных... ") = MsgBoxResult.Cancel) Then

@@ -37,8 +37,8 @@ Partial Class mainFormVS
     Friend WithEvents ToolTipNum1 As System.Windows.Forms.ToolTip
     Friend WithEvents btnOkZone As System.Windows.Forms.Button
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents DfgdfgToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ErertToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ВыходToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents КопияБДToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripButton
