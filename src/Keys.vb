@@ -118,7 +118,7 @@ Public Class Keys
     ''' keys. A 0 in field 4 marks a control key and anything else an access point. Column 6 is not
     ''' filled here.
     ''' </summary>
-    Public Sub asa()
+    Public Sub FillGridFromKeysCtrl()
         Dim i As Integer
         If Not (keysCtrl Is Nothing) Then
             For i = 0 To UBound(keysCtrl, 2) Step 1
@@ -819,7 +819,7 @@ Public Class Keys
             numState += 1
 
             numStState = 1
-            ' ТипКлюча is 0 for a control key and 1 for an access point, matching field 4 in asa.
+            ' ТипКлюча is 0 for a control key and 1 for an access point, matching field 4 in FillGridFromKeysCtrl.
             If keysZone.Item(4, i).Value = "Управления" Then numStState = 0
 
             CodeZoneKey = codeZonePublic ' глобальная переменная
