@@ -169,7 +169,7 @@ Public Class Keys
         cancelEditKey.Enabled = True
         keysZone.Rows.Add()
         keysZone.Item(1, keysZone.RowCount - 1).Value = maxOrdNumRowOnScreen + 1 ' ВЫЧИСЛЯЕТ И ПОДСТАВЛЯЕТ ПОРЯДКОВЫЙ ОБЗОР в ОКНЕ!!!!!!
-        maxNumInDev = CInt(dataIO_DB.MinNumForDevice(singleNumKey).ToString)
+        maxNumInDev = dataIO_DB.MinNumForDevice(singleNumKey)
         newNum = maxNumInDev
 
         keysZone.Item(2, keysZone.RowCount - 1).Value = newNum
@@ -247,7 +247,7 @@ Public Class Keys
         keysZone.Rows.Add()
         keysZone.Item(1, keysZone.RowCount - 1).Value = maxOrdNumRowOnScreen + 1 ' ВЫЧИСЛЯЕТ И ПОДСТАВЛЯЕТ ПОРЯДКОВЫЙ ОБЗОР в ОКНЕ!!!!!!
         maxNumInDev = keysZone.RowCount
-        allNumberAtDev = CDbl(dataIO_DB.MinNumForDevice(singleNumKey).ToString)
+        allNumberAtDev = dataIO_DB.MinNumForDevice(singleNumKey)
         maxNumInDev = CInt(allNumberAtDev + keysZone.RowCount - 1)
 
         newNum = maxNumInDev
@@ -395,7 +395,7 @@ Public Class Keys
 
             ' When GetAllCodeKeysOfDevice returns 0, the device numbers of the remaining rows are
             ' reloaded from the database by the key codes in column 0.
-            If dataIO_DB.GetAllCodeKeysOfDevice(codeDev) = CDbl(0) Then ' если удаляется ключ не принадлежащий объекту
+            If dataIO_DB.GetAllCodeKeysOfDevice(codeDev) = 0 Then ' если удаляется ключ не принадлежащий объекту
                 For i As Integer = 1 To keysZone.RowCount Step 1 ' нумеруем оставшиеся ключи ( которые не будут удаляться )
                     keysZone.Item(2, i - 1).Value = dataIO_DB.GetNumKeyDevOfCodeKey(keysZone.Item(0, i - 1).Value)
 
@@ -933,7 +933,7 @@ Public Class Keys
         keysZone.Rows.Add()
         keysZone.Item(1, keysZone.RowCount - 1).Value = maxOrdNumRowOnScreen + 1 ' ВЫЧИСЛЯЕТ И ПОДСТАВЛЯЕТ ПОРЯДКОВЫЙ ОБЗОР в ОКНЕ!!!!!!
 
-        maxNumInDev = CInt(dataIO_DB.MinNumForDevice(singleNumKey).ToString)
+        maxNumInDev = dataIO_DB.MinNumForDevice(singleNumKey)
         newNum = maxNumInDev
 
         keysZone.Item(2, keysZone.RowCount - 1).Value = newNum
