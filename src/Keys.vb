@@ -678,7 +678,6 @@ Public Class Keys
         Dim numRepeat As Integer = 0
         Dim numAllowCoincid As Integer = 0
         Dim j As Integer
-        Dim ex As Exception
 
         ' countKeyWas is nonzero only after reading through the device. It then holds the row
         ' count before the first key was read, which is the index of the first new row. The
@@ -693,7 +692,6 @@ Public Class Keys
                 isExitEditRowK = False
                 keysZone.CurrentCell = keysZone.Rows(countKeyWas).Cells(5)
             Catch ex1 As Exception
-                ex = ex1
             End Try
             isExitEditRowK = True
         End If
@@ -1146,7 +1144,7 @@ Public Class Keys
         If pathToDeviceRoot <> "" Then
             SaveFileDialog_START_TM.InitialDirectory = pathToDeviceRoot
         Else
-            Dim result As Integer = MsgBox(" Не обнаружено подключение прибора MIRAVIO - ДОМ GSM ! Подключите его и попробуйте снова. ", MsgBoxStyle.Critical, "Внимание!")
+            MsgBox(" Не обнаружено подключение прибора MIRAVIO - ДОМ GSM ! Подключите его и попробуйте снова. ", MsgBoxStyle.Critical, "Внимание!")
             Return 111
         End If
 
