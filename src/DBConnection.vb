@@ -16,7 +16,6 @@ Public Class DBConnection
         Dim command As OleDbCommand
         command = conn_.CreateCommand()
         command.CommandText = query
-        Dim reader As OleDbDataReader
         Try
             If conn_.State <> ConnectionState.Open Then
                 conn_.Open()
@@ -26,8 +25,7 @@ Public Class DBConnection
             End
         End Try
         ' Errors while executing the query are not caught here and reach the caller.
-        reader = command.ExecuteReader()
-        Return reader
+        Return command.ExecuteReader()
     End Function
 
     ''' <summary>
