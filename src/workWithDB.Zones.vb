@@ -160,7 +160,7 @@ Partial Public Class workWithDB
         Dim s As String = ""
         Dim bit As Integer = DbInt(z(0)) - 1
         Dim reles As New List(Of String)
-        For k As Integer = 1 To 4
+        For k As Integer = 1 To PrjConstants.maxNRele
             If bit >= 0 AndAlso bit < 16 AndAlso (DbInt(z(2 + k)) And (1 << bit)) <> 0 Then reles.Add(k.ToString)
         Next
         If reles.Count > 0 Then s = "Реле: " & String.Join(", ", reles) & ". "
