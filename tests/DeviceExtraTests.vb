@@ -25,7 +25,7 @@ Public Class DeviceExtraTests
 
     ''' <summary>The configuration as the program's write path fills it, written to a folder standing for the panel.</summary>
     Friend Shared Function Config(ByVal form As mainFormVS) As configDataType
-        Dim dir = Path.Combine(Path.GetTempPath(), "allalin-issue7")
+        Dim dir = Path.Combine(Path.GetTempPath(), "allalin-config")
         Directory.CreateDirectory(Path.Combine(dir, "CFG"))
         Environment.SetEnvironmentVariable("ALLALIN_DEVICE_DIR", dir)
         Try
