@@ -58,7 +58,7 @@ Public Class ExtParamOnDevice
             reader.Close()
             ' With double relay on, relay 3 stays as that tactic set it.
             If Not isDoubleRele Then ' выключим реле, если нет "дубль реле"
-                sqlSelect = "update Приборы SET Приборы.ТипРеле3 = " & limTemp2const & ", Приборы.Реле3 = 0 WHERE Приборы.КодПрибора = " & indDev
+                sqlSelect = "update Приборы SET Приборы.ТипРеле3 = " & releDefault(2, 0) & ", Приборы.Реле3 = 0 WHERE Приборы.КодПрибора = " & indDev
                 reader = dataIO_DB.MakeQuery(sqlSelect)
                 reader.Close()
             End If
@@ -182,7 +182,7 @@ Public Class ExtParamOnDevice
         If endBttnPrsExtForm = 3 Then ' Значения по умолчанию
             sqlString = "update Приборы set ТипРеле1= " & 1 & ", Реле1= 0, " &
                                                               "ТипРеле2= " & 0 & ", Реле2= 0, " &
-                                                              "ТипРеле3= " & limTemp2const & ", Реле3= 0, " &
+                                                              "ТипРеле3= " & releDefault(2, 0) & ", Реле3= 0, " &
                                                               "ТипРеле4= " & 14 & ", Реле4= 0 where КодПРИБОРА=" & idDev
             dataIO_DB.MakeNonReaderQuery_ChkErr(sqlString)
             ' Row 0 of the zone table is zone №1, the zone that carries point access.
