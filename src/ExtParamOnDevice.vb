@@ -180,10 +180,10 @@ Public Class ExtParamOnDevice
         ' Code 3 is set only by the defaults button. Relay types 1, 0, 10, 14 with all relay
         ' values 0 match releForNotDouble and the point-access removal in CreatePointAccess.
         If endBttnPrsExtForm = 3 Then ' Значения по умолчанию
-            sqlString = "update Приборы set ТипРеле1= " & 1 & ", Реле1= 0, " &
-                                                              "ТипРеле2= " & 0 & ", Реле2= 0, " &
+            sqlString = "update Приборы set ТипРеле1= " & releDefault(0, 0) & ", Реле1= 0, " &
+                                                              "ТипРеле2= " & releDefault(1, 0) & ", Реле2= 0, " &
                                                               "ТипРеле3= " & releDefault(2, 0) & ", Реле3= 0, " &
-                                                              "ТипРеле4= " & 14 & ", Реле4= 0 where КодПРИБОРА=" & idDev
+                                                              "ТипРеле4= " & releDefault(3, 0) & ", Реле4= 0 where КодПРИБОРА=" & idDev
             dataIO_DB.MakeNonReaderQuery_ChkErr(sqlString)
             ' Row 0 of the zone table is zone №1, the zone that carries point access.
             idDevChgRel = CInt(mainFormVS.tableZones(0, 0).Value)
