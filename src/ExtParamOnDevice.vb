@@ -141,10 +141,10 @@ Public Class ExtParamOnDevice
         Dim idDev As Integer
         idDev = CInt(mainFormVS.tableAllDevices(0, mainFormVS.tableAllDevices.CurrentRow.Index).Value)
         ' Each row is {type, value} for relays 1–4 in order, written to ТипРелеN and РелеN.
-        Dim releForDoubleSec As UInt32(,) = {{0UI, CUInt(&H1FF)}, {0UI, CUInt(&H1FF)}, {0UI, CUInt(&H1FF)}, {CUInt(&HE), 0UI}}
-        Dim releForDoubleFire As UInt32(,) = {{1UI, CUInt(&H1FF)}, {1UI, CUInt(&H1FF)}, {10UI, 0UI}, {CUInt(&HE), 0UI}}
-        Dim releForDoubleTech As UInt32(,) = {{CUInt(&HD), CUInt(&H1FF)}, {CUInt(&HD), CUInt(&H1FF)}, {CUInt(&HD), CUInt(&H1FF)}, {CUInt(&HE), 0UI}}
-        Dim releForNotDouble As UInt32(,) = {{1UI, 0UI}, {0UI, 0UI}, {10UI, 0UI}, {CUInt(&HE), 0UI}}
+        Dim releForDoubleSec As UInt32(,) = {{0UI, &H1FF}, {0UI, &H1FF}, {0UI, &H1FF}, {&HE, 0UI}}
+        Dim releForDoubleFire As UInt32(,) = {{1UI, &H1FF}, {1UI, &H1FF}, {10UI, 0UI}, {&HE, 0UI}}
+        Dim releForDoubleTech As UInt32(,) = {{&HD, &H1FF}, {&HD, &H1FF}, {&HD, &H1FF}, {&HE, 0UI}}
+        Dim releForNotDouble As UInt32(,) = {{1UI, 0UI}, {0UI, 0UI}, {10UI, 0UI}, {&HE, 0UI}}
         Dim sqlQuery As String = ""
         If doubleRele Then
             ' Only the first three letters of the zone type are compared. A type matching no case
