@@ -58,7 +58,7 @@ Public Class ExtParamOnDevice
             reader.Close()
             ' With double relay on, relay 3 stays as that tactic set it.
             If Not isDoubleRele Then ' выключим реле, если нет "дубль реле"
-                sqlSelect = "update Приборы SET Приборы.ТипРеле3 = " & limTemp2const & ", Приборы.Реле3 = 0 WHERE Приборы.КодПрибора = " & indDev
+                sqlSelect = "update Приборы SET Приборы.ТипРеле3 = " & releDefault(2, 0) & ", Приборы.Реле3 = 0 WHERE Приборы.КодПрибора = " & indDev
                 reader = dataIO_DB.MakeQuery(sqlSelect)
                 reader.Close()
             End If
@@ -141,10 +141,10 @@ Public Class ExtParamOnDevice
         Dim idDev As Integer
         idDev = CInt(mainFormVS.tableAllDevices(0, mainFormVS.tableAllDevices.CurrentRow.Index).Value)
         ' Each row is {type, value} for relays 1–4 in order, written to ТипРелеN and РелеN.
-        Dim releForDoubleSec As UInt32(,) = {{0UI, CUInt(&H1FF)}, {0UI, CUInt(&H1FF)}, {0UI, CUInt(&H1FF)}, {CUInt(&HE), 0UI}}
-        Dim releForDoubleFire As UInt32(,) = {{1UI, CUInt(&H1FF)}, {1UI, CUInt(&H1FF)}, {10UI, 0UI}, {CUInt(&HE), 0UI}}
-        Dim releForDoubleTech As UInt32(,) = {{CUInt(&HD), CUInt(&H1FF)}, {CUInt(&HD), CUInt(&H1FF)}, {CUInt(&HD), CUInt(&H1FF)}, {CUInt(&HE), 0UI}}
-        Dim releForNotDouble As UInt32(,) = {{1UI, 0UI}, {0UI, 0UI}, {10UI, 0UI}, {CUInt(&HE), 0UI}}
+        Dim releForDoubleSec As UInt32(,) = {{0UI, &H1FF}, {0UI, &H1FF}, {0UI, &H1FF}, {&HE, 0UI}}
+        Dim releForDoubleFire As UInt32(,) = {{1UI, &H1FF}, {1UI, &H1FF}, {10UI, 0UI}, {&HE, 0UI}}
+        Dim releForDoubleTech As UInt32(,) = {{&HD, &H1FF}, {&HD, &H1FF}, {&HD, &H1FF}, {&HE, 0UI}}
+        Dim releForNotDouble As UInt32(,) = {{1UI, 0UI}, {0UI, 0UI}, {10UI, 0UI}, {&HE, 0UI}}
         Dim sqlQuery As String = ""
         If doubleRele Then
             ' Only the first three letters of the zone type are compared. A type matching no case
@@ -180,10 +180,10 @@ Public Class ExtParamOnDevice
         ' Code 3 is set only by the defaults button. Relay types 1, 0, 10, 14 with all relay
         ' values 0 match releForNotDouble and the point-access removal in CreatePointAccess.
         If endBttnPrsExtForm = 3 Then ' Значения по умолчанию
-            sqlString = "update Приборы set ТипРеле1= " & 1 & ", Реле1= 0, " &
-                                                              "ТипРеле2= " & 0 & ", Реле2= 0, " &
-                                                              "ТипРеле3= " & limTemp2const & ", Реле3= 0, " &
-                                                              "ТипРеле4= " & 14 & ", Реле4= 0 where КодПРИБОРА=" & idDev
+            sqlString = "update Приборы set ТипРеле1= " & releDefault(0, 0) & ", Реле1= 0, " &
+                                                              "ТипРеле2= " & releDefault(1, 0) & ", Реле2= 0, " &
+                                                              "ТипРеле3= " & releDefault(2, 0) & ", Реле3= 0, " &
+                                                              "ТипРеле4= " & releDefault(3, 0) & ", Реле4= 0 where КодПРИБОРА=" & idDev
             dataIO_DB.MakeNonReaderQuery_ChkErr(sqlString)
             ' Row 0 of the zone table is zone №1, the zone that carries point access.
             idDevChgRel = CInt(mainFormVS.tableZones(0, 0).Value)
