@@ -498,9 +498,7 @@ Partial Public Class mainFormVS
             strProvider = driverInfo & oldName & ";Jet OLEDB:Database Password=" & password & ";"
             Me.jro.CompactDatabase(strProvider, driverInfo & newName & ";Jet OLEDB:Database Password=" & password & ";")
         Catch excom As COMException
-            Dim error_Renamed As String
-            error_Renamed = excom.Message
-            MsgBox(error_Renamed, MsgBoxStyle.Exclamation, Nothing)
+            MsgBox(excom.Message, MsgBoxStyle.Exclamation, Nothing)
             Me.Cursor = Cursors.Default
             Return False
         End Try
