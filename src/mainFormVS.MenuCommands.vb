@@ -296,13 +296,13 @@ Partial Public Class mainFormVS
         tableTel_GrpEvents.Item(2, numString).Value = telForPult
         If (isPult = True) Then
             For i = 0 To 6
-                tableTel_GrpEvents.Item(CInt(indGrTelCall(i)), numString).Value = "Z"
+                tableTel_GrpEvents.Item(indGrTelCall(i), numString).Value = "Z"
             Next
 
-            tableTel_GrpEvents.Item(CInt(indGrTelCall(7)), numString).Value = "S"
+            tableTel_GrpEvents.Item(indGrTelCall(7), numString).Value = "S"
         Else
             For i = 0 To 7
-                tableTel_GrpEvents.Item(CInt(indGrTelCall(i)), numString).Value = "-"
+                tableTel_GrpEvents.Item(indGrTelCall(i), numString).Value = "-"
             Next
         End If
 
