@@ -23,7 +23,7 @@ Partial Public Class mainFormVS
         Dim allDev(,) As String = dataIO_DB.GetAllRecTablDev()
         If allDev Is Nothing Then Return False
         For j As Integer = 0 To UBound(allDev, 2)
-            If CStr(allDev(0, j)) = CStr(codeDevice) Then
+            If allDev(0, j) = CStr(codeDevice) Then
                 typeCode = dataIO_DB.ConvTypeDeviceTextToDig(allDev(2, j), order)
                 number = If(allDev(3, j), "")
                 Return True
@@ -180,7 +180,7 @@ Partial Public Class mainFormVS
                     Dim isPortal As Boolean = Not (keysZone(6, r) = "0" Or Trim(keysZone(6, r)) = "")
                     key.keyID = If(isPortal, Trim(keysZone(6, r)), Mid(Trim(keysZone(5, r)) & "000000000000", 1, 12))
                     key.tailOfKey = CByte(j + 1)
-                    key.keyLock = CStr(keysZone(4, r)) & If(isPortal, "1", "0")
+                    key.keyLock = keysZone(4, r) & If(isPortal, "1", "0")
                     keys.Add(Tuple.Create(CInt(Val(keysZone(2, r))), key))
                 Next
             Next
