@@ -200,7 +200,7 @@ Partial Public Class mainFormVS
             childCtrlTempDevice.tbZone3TmprCtrlMin.Value = p(10)
             childCtrlTempDevice.tbZone3TmprCtrlMax.Value = p(11)
         End If
-        If p(12) < minTemp Or p(12) > 125 Then
+        If p(12) < minTemp Or p(12) > maxTemp Then
             childCtrlTempDevice.tbZoneThermostabilization.Value = 0
         Else
             childCtrlTempDevice.tbZoneThermostabilization.Value = p(12)
