@@ -202,23 +202,23 @@ Partial Public Class mainFormVS
                 massLen(6) = 1
                 massLen(7) = 1
             Case 1 'Верcет-ПКnC_GSM
-                massLen(0) = 2
-                massLen(1) = 2
-                massLen(2) = 1
-                massLen(3) = 2
-                massLen(4) = 2
-                massLen(5) = 2
-                massLen(6) = 1
-                massLen(7) = 1
+                massLen(0) = gsmSoftVER
+                massLen(1) = gsmSoftREV
+                massLen(2) = gsmHardVER
+                massLen(3) = gsmHardREV
+                massLen(4) = pkSoftVER
+                massLen(5) = pkSoftREV
+                massLen(6) = pkHardVER
+                massLen(7) = pkHardREV
             Case 2 'Верcет-ПКnA_GSM
-                massLen(0) = 3
-                massLen(1) = 3
-                massLen(2) = 2
-                massLen(3) = 1
-                massLen(4) = 4
-                massLen(5) = 4
-                massLen(6) = 2
-                massLen(7) = 1
+                massLen(0) = gsmSoftVER369BM
+                massLen(1) = gsmSoftREV369BM
+                massLen(2) = gsmHardVER369BM
+                massLen(3) = gsmHardREV369BM
+                massLen(4) = pkSoftVER369BM
+                massLen(5) = pkSoftREV369BM
+                massLen(6) = pkHardVER369BM
+                massLen(7) = pkHardREV369BM
         End Select
         'поверяем версию и ревизию конфигурации
         errorDiag = checkVERAndREVConfig(massLen)
