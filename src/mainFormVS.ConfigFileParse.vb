@@ -202,7 +202,7 @@ Partial Public Class mainFormVS
 				arrParam = StrCommaToArrUint32(valueParam)
 				For i = 0 To arrParam.Length - 1
 					' Only the first six TYPES values are stored.
-					If i >= 6 Then
+					If i >= confZones Then
 						'Невернные значения, пришедшего массива, удаляем'
 						Exit For
 					End If
