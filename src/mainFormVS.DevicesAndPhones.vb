@@ -19,7 +19,7 @@ Partial Public Class mainFormVS
     End If
     ' With isAllDel set, the per-device prompt is skipped.
     If Not isAllDel Then
-      result = MsgBox("ВНИМАНИЕ!  При удалении прибора записи о 'телефонах дозвона', 'разделы' и 'зоны' прибора также будут удалены из базы и восстановить их будет невозможно!     Продолжить удаление прибора?", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Question, MsgBoxStyle), "Внимание!")
+      result = MsgBox("ВНИМАНИЕ!  При удалении прибора записи о 'телефонах дозвона', 'разделы' и 'зоны' прибора также будут удалены из базы и восстановить их будет невозможно!     Продолжить удаление прибора?", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "Внимание!")
       If result = MsgBoxResult.Cancel Then
         Exit Sub
       End If
@@ -549,7 +549,7 @@ Partial Public Class mainFormVS
     Dim groupSelect(7) As Char
     Dim prolongTelCall As Boolean = False
 
-    result = MsgBox("ВНИМАНИЕ!  При удалении записи, данные: 'номер телефона', 'группы событий' и признак 'продолжать дозвон' будут удалены из базы и восстановить их будет невозможно!     Продолжить удаление записи?", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Question, MsgBoxStyle), "Внимание!")
+    result = MsgBox("ВНИМАНИЕ!  При удалении записи, данные: 'номер телефона', 'группы событий' и признак 'продолжать дозвон' будут удалены из базы и восстановить их будет невозможно!     Продолжить удаление записи?", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "Внимание!")
     If result = MsgBoxResult.Cancel Then
       Exit Sub
     End If
@@ -580,7 +580,7 @@ Partial Public Class mainFormVS
     IsChangeTypeDev = False
     Dim maxIndex As Integer
     If numTailOldDev > numTailNewDev Then
-      Dim result = MsgBox("ВНИМАНИЕ!  При смене типа прибора, на меньшее число шлейфов, часть его параметров будут удалены из базы и восстановить их будет невозможно!     Продолжить смену типа прибора?", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Question, MsgBoxStyle), "Внимание!")
+      Dim result = MsgBox("ВНИМАНИЕ!  При смене типа прибора, на меньшее число шлейфов, часть его параметров будут удалены из базы и восстановить их будет невозможно!     Продолжить смену типа прибора?", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "Внимание!")
       If result = MsgBoxResult.Cancel Then
         Return IsChangeTypeDev
       End If
