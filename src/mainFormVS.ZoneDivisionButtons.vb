@@ -326,9 +326,9 @@ Partial Public Class mainFormVS
         ' Only type 0 (security) and type 1 (access point) have keys, each read with its own
         ' query. Every other type exits.
         Select Case lastSelectTypeZone
-            Case 0
+            Case alarmZone
                 keysTable = dataIO_DB.GetAllKeysZone(sSelAlarmKeysZone, numCodeZone)
-            Case 1
+            Case alarmPAZone
                 keysTable = dataIO_DB.GetAllKeysZone(sSelKeysZone, numCodeZone)
             Case Else
                 Exit Sub
@@ -757,19 +757,19 @@ Partial Public Class mainFormVS
             Case typesZone(4)
                 btnKeysZone.Enabled = False
                 btnExtraZone.Enabled = False
-                lastSelectTypeZone = 4
+                lastSelectTypeZone = notUseZone
             Case typesZone(0)
                 btnKeysZone.Enabled = True
-                lastSelectTypeZone = 0
+                lastSelectTypeZone = alarmZone
             Case typesZone(1)
                 btnKeysZone.Enabled = True
-                lastSelectTypeZone = 1
+                lastSelectTypeZone = alarmPAZone
             Case typesZone(2)
                 btnKeysZone.Enabled = False
-                lastSelectTypeZone = 2
+                lastSelectTypeZone = fireZone
             Case typesZone(3)
                 btnKeysZone.Enabled = False
-                lastSelectTypeZone = 3
+                lastSelectTypeZone = techZone
             Case Else
                 btnKeysZone.Enabled = False
                 btnExtraZone.Enabled = False
