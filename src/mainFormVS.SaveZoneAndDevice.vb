@@ -188,13 +188,13 @@ Partial Public Class mainFormVS
                 End If
             End If
             If Not CheckDateSimAndLen(tableZones.Item(3, tableZones.CurrentRow.Index).Value, "Наименование", textSplit, maxLenStr) Then Exit Sub
-            If Not CheckDateSimAndLen(tableZones.Item(7, tableZones.CurrentRow.Index).Value, "SMS", textSplit, 15) Then Exit Sub
+            If Not CheckDateSimAndLen(tableZones.Item(7, tableZones.CurrentRow.Index).Value, "SMS", textSplit, maxLenSMS) Then Exit Sub
             ' CheckDateSimAndLen tests the characters only, so the lengths are tested here.
             If Len(tableZones.Item(3, tableZones.CurrentRow.Index).Value) > maxLenStr Then
                 MsgBox("ВНИМАНИЕ! Длина текста поля Наименование не может превышать " & maxLenStr & " символов !", MsgBoxStyle.Information)
                 Exit Sub
             End If
-            If Len(tableZones.Item(7, tableZones.CurrentRow.Index).Value) > 15 Then
+            If Len(tableZones.Item(7, tableZones.CurrentRow.Index).Value) > maxLenSMS Then
                 MsgBox("ВНИМАНИЕ! Длина текста поля SMS не может превышать 15 символов !", MsgBoxStyle.Information)
                 Exit Sub
             End If
@@ -438,8 +438,8 @@ Partial Public Class mainFormVS
         ' its result, not to strTel.
         nText = dataIO_DB.GetOnlyDigitInStr(strTel)
         If nText = "error" Then Exit Sub
-        If nText.Length > 15 Then
-            MsgBox("Внимание! Длинна номера телефона (без разделителей) не может превышать " & 15 & " символов !", MsgBoxStyle.OkOnly, "")
+        If nText.Length > maxLengthTelefWDiv Then
+            MsgBox("Внимание! Длинна номера телефона (без разделителей) не может превышать " & maxLengthTelefWDiv & " символов !", MsgBoxStyle.OkOnly, "")
             Exit Sub
         End If
         typeText1 = tableAllDevices.Item(2, tableAllDevices.CurrentRow.Index).Value
