@@ -435,7 +435,7 @@ Partial Public Class mainFormVS
       End If
     End If
     '26.07.2018
-    typeMassage = 0
+    typeMassage = freeTel
     If num_tail_type_dev > 3 And num_tail_type_dev < 7 Or num_tail_type_dev >= 7 And num_tail_type_dev <= 9 Then     '22-05-2018
       If numPhoneOfPult < 2 Then
         ' Free rows, where column 2 is empty or "-", are reserved by their column-0 id until two
@@ -454,11 +454,11 @@ Partial Public Class mainFormVS
         ' 0 means no stored station phone and no free row. 1 means only one slot exists, so the
         ' second phone field is hidden.
         If numPhoneOfPult = 0 Then
-          typeMassage = 2    'нет свободных строк в таблице
+          typeMassage = notTelForPult    'нет свободных строк в таблице
           extraParams.Panel1.Visible = False
         ElseIf numPhoneOfPult = 1 Then
           extraParams.telForPult2.Visible = False
-          typeMassage = 1    'в таблице свободна только одна строка
+          typeMassage = onlyOneTelForPult    'в таблице свободна только одна строка
         End If
       End If
     Else
