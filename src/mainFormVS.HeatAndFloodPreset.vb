@@ -36,10 +36,10 @@ Partial Public Class mainFormVS
         currentNumDevice = tableAllDevices(0, tableAllDevices.CurrentRow.Index).Value
 
         If isOutMassege Then
-            msgBoxResult = MsgBox("Выбрана конфигурация прибора: 'Управление теплом, защита от затопления'. Установить её?", 4, "Выбор конфигурации")
+            msgBoxResult = MsgBox("Выбрана конфигурация прибора: 'Управление теплом, защита от затопления'. Установить её?", MsgBoxStyle.YesNo, "Выбор конфигурации")
             ' Style 4 gives Yes/No buttons and 7 means No, so declining leaves configDateDevice
             ' and the database untouched.
-            If msgBoxResult = 7 Then
+            If msgBoxResult = Microsoft.VisualBasic.MsgBoxResult.No Then
                 Exit Sub
             End If
         End If
