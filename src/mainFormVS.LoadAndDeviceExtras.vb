@@ -2,7 +2,6 @@ Partial Public Class mainFormVS
     Inherits System.Windows.Forms.Form
 
     Private Sub mainFormVS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim connProviderConf As String
         Dim i, j As Integer
         Dim resultQuery(,) As String
         Dim answuMsgBox As MsgBoxResult
@@ -20,8 +19,7 @@ Partial Public Class mainFormVS
         Me.BindingContext = New BindingContext
         ' Jet 4.0 OLE DB connection with the database password taken from prl. It is copied to
         ' connProviderConfig before workWithDB is built from it.
-        connProviderConf = "Provider= Microsoft.Jet.OLEDB.4.0; Data Source=" & pathToDBS & ";Jet OLEDB:Database Password=" & prl
-        connProviderConfig = connProviderConf
+        connProviderConfig = "Provider= Microsoft.Jet.OLEDB.4.0; Data Source=" & pathToDBS & ";Jet OLEDB:Database Password=" & prl
 
         dataIO_DB = New workWithDB(connProviderConfig)
 
