@@ -372,11 +372,11 @@ Partial Public Class mainFormVS
   ''' rows of the call table identified by their column-0 id.
   ''' </summary>
   Private Sub btnExtraDev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExtraDev.Click
-    Dim variableStr As Integer
+    Dim curIdDev As Integer
     Dim pultID As Integer
     Dim isVet50GSM As Boolean = False
     Dim numPhoneForPult() As Integer
-    Dim numIDForTelephForPult() As String
+    Dim addParamsOfDev() As String
     Dim numTelForPult1DB As String    '06.09.2019 
     Dim numTelForPult2DB As String    '06.09.2019 
     Dim extraParams As New extraParmTelCallDev       '11-03-2018
@@ -394,18 +394,18 @@ Partial Public Class mainFormVS
     ReDim numPhoneForPult(-1)
     numPhoneOfPult = 0
     '11-03-2018
-    variableStr = tableAllDevices(0, nTDevSelect).Value
+    curIdDev = tableAllDevices(0, nTDevSelect).Value
     ' Index 0 is the ring flag, 1 the ring repeats, 2 the password (it also fills the repeat field
     ' and passwordDeviceInDB), 3 the transmission minutes and 4 the USSD code. When the result is
     ' Nothing, the dialog opens with its own defaults.
-    numIDForTelephForPult = dataIO_DB.GetAddParams1OfDev(variableStr)
-    If Not numIDForTelephForPult Is Nothing Then
-      extraParams.yesInputRing.Checked = CBool(numIDForTelephForPult(0))
-      extraParams.valueRepeatRings.Text = CInt(numIDForTelephForPult(1))    '23-01-2018
-      extraParams.valuePassword.Text = numIDForTelephForPult(2)
-      extraParams.valueRepeatPasswd.Text = numIDForTelephForPult(2)   '16-04-2018
-      passwordDeviceInDB = numIDForTelephForPult(2)
-      extraParams.uSSD.Text = numIDForTelephForPult(4)      '30-08-2018
+    addParamsOfDev = dataIO_DB.GetAddParams1OfDev(curIdDev)
+    If Not addParamsOfDev Is Nothing Then
+      extraParams.yesInputRing.Checked = CBool(addParamsOfDev(0))
+      extraParams.valueRepeatRings.Text = CInt(addParamsOfDev(1))    '23-01-2018
+      extraParams.valuePassword.Text = addParamsOfDev(2)
+      extraParams.valueRepeatPasswd.Text = addParamsOfDev(2)   '16-04-2018
+      passwordDeviceInDB = addParamsOfDev(2)
+      extraParams.uSSD.Text = addParamsOfDev(4)      '30-08-2018
     End If
     typeDev = CStr(tableAllDevices(2, tableAllDevices.SelectedRows(0).Index).Value)    '.01.07
     ' Reset first so that types outside 4 to 9 show 0 minutes.
@@ -415,13 +415,13 @@ Partial Public Class mainFormVS
     ' station-phone scan below uses the same test.
     If num_tail_type_dev > 3 And num_tail_type_dev < 7 Or num_tail_type_dev >= 7 And num_tail_type_dev <= 9 Then     '22-05-2018
       extraParams.grpTransmission2.Enabled = True    '12-03-2018
-      If Not numIDForTelephForPult Is Nothing Then extraParams.valueTransMints.Value = CDec(numIDForTelephForPult(3))     '14-03-2018
+      If Not addParamsOfDev Is Nothing Then extraParams.valueTransMints.Value = CDec(addParamsOfDev(3))     '14-03-2018
     Else
       extraParams.grpTransmission2.Enabled = False   '14-03-2018
     End If
     ' Each row holds a table id in column 0 and the phone text in column 1. numRecChange returns
     ' how many station phones are stored, and at most two are used.
-    Dim numTelSecondPult(,) As String = dataIO_DB.GetTelForPult(variableStr, numRecChange)   '28-08-2018
+    Dim numTelSecondPult(,) As String = dataIO_DB.GetTelForPult(curIdDev, numRecChange)   '28-08-2018
     If numRecChange > 0 Then
       numPhoneOfPult += 1
       extraParams.telForPult1.Text = numTelSecondPult(0, 1)
@@ -478,7 +478,7 @@ Partial Public Class mainFormVS
       valueRepeatPasswd = extraParams.valueRepeatPasswd.Text    '11-03-2018
       uSSD_Copy = extraParams.uSSD.Text    '30-08-2018
       valueTransMints = extraParams.valueTransMints.Value    '12-03-2018
-      dataIO_DB.UpdateDeviceAdditnlParms(CUInt(variableStr), yesInputRing, CUInt(valueRepeatRings), valueRepeatPasswd, valueTransMints, uSSD_Copy)     '30-08-2018
+      dataIO_DB.UpdateDeviceAdditnlParms(CUInt(curIdDev), yesInputRing, CUInt(valueRepeatRings), valueRepeatPasswd, valueTransMints, uSSD_Copy)     '30-08-2018
       '****************************************** 26.08.2019 *******************************************
       numTelForPult1DB = extraParams.telForPult1.Text    '06.09.2019  
       numTelForPult2DB = extraParams.telForPult2.Text    '06.09.2019  
@@ -510,14 +510,14 @@ Partial Public Class mainFormVS
           ' rows.
           If Trim(numTelForPult2DB) = "" And tableTel_GrpEvents.RowCount = 8 Then    '04.09.2019
             pultID = numPhoneForPult(1)    '06.09.2019
-            dataIO_DB.UpdNotLinkTelphPult(CUInt(variableStr), CUInt(numTelSecondPult(1, 0)))    '18-04-2018
+            dataIO_DB.UpdNotLinkTelphPult(CUInt(curIdDev), CUInt(numTelSecondPult(1, 0)))    '18-04-2018
           End If
         End If
       Else
         ' With the box cleared, both slot ids are unlinked whether or not a phone was stored in
         ' them.
-        dataIO_DB.UpdNotLinkTelphPult(CUInt(variableStr), CUInt(numTelSecondPult(0, 0)))  '04.09.2019 удаление на пульте
-        dataIO_DB.UpdNotLinkTelphPult(CUInt(variableStr), CUInt(numTelSecondPult(1, 0)))  '04.09.2019 удаление на пульте
+        dataIO_DB.UpdNotLinkTelphPult(CUInt(curIdDev), CUInt(numTelSecondPult(0, 0)))  '04.09.2019 удаление на пульте
+        dataIO_DB.UpdNotLinkTelphPult(CUInt(curIdDev), CUInt(numTelSecondPult(1, 0)))  '04.09.2019 удаление на пульте
       End If
       Dim numIzmenenTeleph As Integer = 0
       ' Row count plus slots written decides how the grid is refreshed. For example, 9 rows and 2
@@ -533,7 +533,7 @@ Partial Public Class mainFormVS
           End If
         Next
       Else
-        selectTelCalls(CStr(variableStr))
+        selectTelCalls(CStr(curIdDev))
       End If
       ReSizeTable(True) '11-03-2018
     End If
