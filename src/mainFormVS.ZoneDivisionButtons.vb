@@ -159,7 +159,7 @@ Partial Public Class mainFormVS
                 End If
 
             Case "Пож" 'пожарные зоны
-                Dim extFZoneAlrm As New extParmFireZon
+                Dim extFZoneFire As New extParmFireZon
                 Dim numberNotifVerific As Integer = 0
                 Dim enAutoset As Boolean = False
                 Dim enCheckNotifOpt As Boolean = False
@@ -168,9 +168,9 @@ Partial Public Class mainFormVS
 
                 ' из основной таблицы зон - грузим польз.парам
                 If dataIO_DB.GetAddParamsZoneFire(CInt(numCodeZone), numberNotifVerific, enCheckNotifOpt, enAutoset, isWorkExtr) = 0 Then
-                    extFZoneAlrm.chbAutoset.Checked = enAutoset
-                    extFZoneAlrm.chb24hour.Checked = enCheckNotifOpt
-                    extFZoneAlrm.tailBigJobPower.Checked = isWorkExtr
+                    extFZoneFire.chbAutoset.Checked = enAutoset
+                    extFZoneFire.chb24hour.Checked = enCheckNotifOpt
+                    extFZoneFire.tailBigJobPower.Checked = isWorkExtr
                 End If
 
                 ' проверяем наличие завязавших на этой пожзоне подтверждматорах
@@ -181,12 +181,12 @@ Partial Public Class mainFormVS
                     If enAutoset = True Then
                         MsgBox("ВНИМАНИЕ!  Конфигурация по 'тактикам' (для пожарной зоны) противоречива! Восстановлены заводские настройки, см. руководство. ", MsgBoxStyle.Critical, ("Внимание!"))
                     End If
-                    extFZoneAlrm.chbAutoset.Checked = False
-                    extFZoneAlrm.chbAutoset.Enabled = False
-                    extFZoneAlrm.lbChbAutoset.Enabled = False
+                    extFZoneFire.chbAutoset.Checked = False
+                    extFZoneFire.chbAutoset.Enabled = False
+                    extFZoneFire.lbChbAutoset.Enabled = False
                 Else ' в авт-ии подтвер. не участвует - разрешаем
-                    extFZoneAlrm.chbAutoset.Enabled = True
-                    extFZoneAlrm.lbChbAutoset.Enabled = True
+                    extFZoneFire.chbAutoset.Enabled = True
+                    extFZoneFire.lbChbAutoset.Enabled = True
                 End If
 
                 ' переносим данные по релейным выходам за пределами репл. таблицы
@@ -197,11 +197,11 @@ Partial Public Class mainFormVS
                 ' the only branch that runs.
                 dataIO_DB.GetAddParamsZone(numCodeZone, sSMS, nOutState, nAlloutState, nWorkStateRele, sFieldsOut)
 
-                extFZoneAlrm.chbRele1.Checked = ((nOutState And (1 << (nNumRow))) >> nNumRow) <> 0
-                extFZoneAlrm.chbRele2.Checked = ((nAlloutState And (1 << (nNumRow))) >> nNumRow) <> 0
-                extFZoneAlrm.chbRele3.Checked = ((nWorkStateRele And (1 << (nNumRow))) >> nNumRow) <> 0
-                extFZoneAlrm.chbRele4.Checked = ((sFieldsOut And (1 << (nNumRow))) >> nNumRow) <> 0
-                extFZoneAlrm.valueSMS.Text = sSMS
+                extFZoneFire.chbRele1.Checked = ((nOutState And (1 << (nNumRow))) >> nNumRow) <> 0
+                extFZoneFire.chbRele2.Checked = ((nAlloutState And (1 << (nNumRow))) >> nNumRow) <> 0
+                extFZoneFire.chbRele3.Checked = ((nWorkStateRele And (1 << (nNumRow))) >> nNumRow) <> 0
+                extFZoneFire.chbRele4.Checked = ((sFieldsOut And (1 << (nNumRow))) >> nNumRow) <> 0
+                extFZoneFire.valueSMS.Text = sSMS
 
                 ' определяем кол-во круглосуточных в этом разделе
                 Dim numDivs As Integer = 0
@@ -214,26 +214,26 @@ Partial Public Class mainFormVS
                     nTmZone = 0
                     If reader.Read Then
                         nTmZone = reader.GetInt32(0)
-                        If nTmZone > 1 Then extFZoneAlrm.chb24hour.Enabled = False
+                        If nTmZone > 1 Then extFZoneFire.chb24hour.Enabled = False
                     End If
                     reader.Close()
                 End If
 
-                extFZoneAlrm.ShowDialog()
+                extFZoneFire.ShowDialog()
 
                 If endBttnPrsExtForm = 2 Then
                     enCountNotifExtr = True
 
-                    enAutoset = extFZoneAlrm.chbAutoset.Checked
-                    enCheckNotifOpt = extFZoneAlrm.chb24hour.Checked
-                    isWorkExtr = extFZoneAlrm.tailBigJobPower.Checked
+                    enAutoset = extFZoneFire.chbAutoset.Checked
+                    enCheckNotifOpt = extFZoneFire.chb24hour.Checked
+                    isWorkExtr = extFZoneFire.tailBigJobPower.Checked
                     ' The verification count is written back unchanged, passed as a string.
                     dataIO_DB.UpdateAddParmsZoneFire(numCodeZone, enAutoset, enCheckNotifOpt, isWorkExtr, CStr(numberNotifVerific))
 
                     ' сохраняем в БД
-                    sSMS = extFZoneAlrm.valueSMS.Text
+                    sSMS = extFZoneFire.valueSMS.Text
                     ' Here the SMS text and all four relay boxes are saved in one call.
-                    saveSmsReleInZone(numCodeZone, sSMS, extFZoneAlrm.chbRele1.Checked, extFZoneAlrm.chbRele2.Checked, extFZoneAlrm.chbRele3.Checked, extFZoneAlrm.chbRele4.Checked)
+                    saveSmsReleInZone(numCodeZone, sSMS, extFZoneFire.chbRele1.Checked, extFZoneFire.chbRele2.Checked, extFZoneFire.chbRele3.Checked, extFZoneFire.chbRele4.Checked)
                     tableZones(7, tableZones.CurrentRow.Index).Value = sSMS
                 End If
 
@@ -344,7 +344,7 @@ Partial Public Class mainFormVS
 
         Dim nIndexRow As Integer = 0
         Dim nCntRowKeys As Integer
-        Dim arrNumVars As Integer = 0
+        Dim nNumCtrlKey As Integer = 0
         Dim nNumInZone As Integer = 0
 
         If keysTable IsNot Nothing Then
@@ -359,8 +359,8 @@ Partial Public Class mainFormVS
                 ' For example, key types 0, 1, 0 give the numbers 1, 1, 2.
                 If keysTable(4, nIndexRow) = 0 Then ' управления
                     childKeys.keysZone.Item(4, nIndexRow).Value = "Управления"
-                    arrNumVars = arrNumVars + 1
-                    childKeys.keysZone.Item(1, nIndexRow).Value = arrNumVars
+                    nNumCtrlKey = nNumCtrlKey + 1
+                    childKeys.keysZone.Item(1, nIndexRow).Value = nNumCtrlKey
                 Else ' защиты
                     childKeys.keysZone.Item(4, nIndexRow).Value = "Точка Доступа"
 
