@@ -111,7 +111,7 @@ Partial Public Class mainFormVS
     Private Sub btnOkZone_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnOkZone.MouseDown
 
 
-        Dim fTanales(8) As Boolean
+        Dim fTakts(8) As Boolean
         Dim KodZonaRec As UInt32   'код записываемой зоны
         Dim nRazdRec As UInt32      'КодРаздела в базе Разделы
         Dim nameZone As String      'наименование зоны
@@ -121,7 +121,7 @@ Partial Public Class mainFormVS
         Dim rdr_Klj As OleDbDataReader
         Dim tmpOldRazdel As Boolean
         Dim tmpNewRazdel As Boolean
-        Dim numDev As Integer
+        Dim numCodeZone As Integer
         Const repType As Integer = 3
         Dim tmpTypeZone As UInt32
         Dim sms As String
@@ -136,7 +136,7 @@ Partial Public Class mainFormVS
         deffRele5Def = New UInt32(,) {{1, 0, 10, 14}, {0, 0, 0, 0}}
 
         Dim indZ As Integer
-        Dim typeRecDev As Object = tableAllDevices(0, tableAllDevices.CurrentRow.Index).Value
+        Dim codeDev As Object = tableAllDevices(0, tableAllDevices.CurrentRow.Index).Value
         Dim changeRowNum As Integer
         ' The zone's row index is used as its bit position in the partition PART masks and the
         ' relay masks. Row 3 maps to bit value 8.
@@ -262,7 +262,7 @@ Partial Public Class mainFormVS
 
             'шаги 4 и 6
             If (recTabZones(0) <> typeRec1) Or (CInt(recTabZones(2)) <> tmpNZRazdel) Then
-                str = "Select Разделы.PART FROM Разделы WHERE Разделы.КодПрибора = " & typeRecDev & " ORDER BY Разделы.ПорядковыйНомер;"
+                str = "Select Разделы.PART FROM Разделы WHERE Разделы.КодПрибора = " & codeDev & " ORDER BY Разделы.ПорядковыйНомер;"
                 'получаем значения PART Разделов, а затем обновляем их значения
                 rdr_Klj = dataIO_DB.MakeQuery(str)
                 tmpRow = 0
@@ -299,15 +299,15 @@ Partial Public Class mainFormVS
         ' resets the zone's tactics, its SMS/relay link and the device relay settings.
         If Not (recTabZones(0) = typeRec1) Then
             ' Holds the zone's code from column 0 of tableZones, not a device number.
-            numDev = tableZones.Item(0, tableZones.CurrentRow.Index).Value
+            numCodeZone = tableZones.Item(0, tableZones.CurrentRow.Index).Value
             'число тактик, которые нужно обновлять, определяем из таблицы зон
             For indZ = 0 To 8
-                fTanales(indZ) = False
+                fTakts(indZ) = False
             Next
-            dataIO_DB.SetDefTaktsZone(numDev, fTanales)                'обновляем деф.тактики зоны в БД
+            dataIO_DB.SetDefTaktsZone(numCodeZone, fTakts)                'обновляем деф.тактики зоны в БД
             'выполняем сброс связанного данного ключа и связанных выходов
-            saveSmsReleInZone(numDev, tableZones.Item(7, tableZones.CurrentRow.Index).Value, False, False, False, False)
-            deffRele5Def = dataIO_DB.GetRele(typeRecDev) 'считываем дефолтное значение Реле
+            saveSmsReleInZone(numCodeZone, tableZones.Item(7, tableZones.CurrentRow.Index).Value, False, False, False, False)
+            deffRele5Def = dataIO_DB.GetRele(codeDev) 'считываем дефолтное значение Реле
             ' When both options are checked, all four relay zone masks are cleared. Otherwise only
             ' this zone's bit is removed: 255 minus the bit keeps bits 0-7, so row 3 gives 247.
             If childSetting.cbResetZoneToRele.Checked AndAlso childExtraOnDevice.doubleRele.Checked Then
@@ -339,7 +339,7 @@ Partial Public Class mainFormVS
                 & ", Приборы.Реле1 = " & deffRele5Def(1, 0) _
                & ", Приборы.Реле2 = " & deffRele5Def(1, 1) _
                & ", Приборы.Реле3 = " & deffRele5Def(1, 2) _
-               & ", Приборы.Реле4 = " & deffRele5Def(1, 3) & " WHERE Приборы.КодПРИБОРА=" & typeRecDev
+               & ", Приборы.Реле4 = " & deffRele5Def(1, 3) & " WHERE Приборы.КодПРИБОРА=" & codeDev
             rdr_Klj = dataIO_DB.MakeQuery(str)
         End If
 
