@@ -53,7 +53,7 @@ Partial Public Class mainFormVS
     ' disabled.
     If nTDevSelect < 0 Then
       Me.BlockButtonForNoDevices()
-      EnabledOtherTableBtn(0, False)
+      EnabledOtherTableBtn(tablDevice, False)
       ЗаписьПараметровToolStripMenuItem1.Enabled = False    'пункт меню
     End If
   End Sub
@@ -205,7 +205,7 @@ Partial Public Class mainFormVS
 
   'изменение строки в таблице каналов дозвона - кнопка изменение порядка
   Private Sub moveRecTelCall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles moveRecTelCall.Click
-    EnabledOtherTableBtn(4, False)
+    EnabledOtherTableBtn(moveRecTelCall_, False)
     isExitEditRowT = False
     moveRecTelCall.Enabled = False
     cancelMoveRecTelCall.Enabled = True
@@ -229,7 +229,7 @@ Partial Public Class mainFormVS
     ' Cancel discards the swaps by reloading the current device's calls from the database, keyed
     ' by column 0 of the device table.
     selectTelCalls(CStr(num_tail))
-    EnabledOtherTableBtn(1, True)
+    EnabledOtherTableBtn(tablTelCalls, True)
   End Sub
 
   'изменение строки в таблице каналов дозвона - кнопка сохранить
@@ -254,7 +254,7 @@ Partial Public Class mainFormVS
       svAccessRing = CStr(tableTel_GrpEvents.Rows(ind).Cells(0).Value)   'порядок обхода
       dataIO_DB.UpdOrderInTelCalls(svAccessRing, svNumTeleph)
     Next
-    EnabledOtherTableBtn(1, True)
+    EnabledOtherTableBtn(tablTelCalls, True)
 
   End Sub
 
@@ -305,7 +305,7 @@ Partial Public Class mainFormVS
     btnOkTelDev.Enabled = True
     btnChgTelDev.Enabled = False
     btnDelTelDev.Enabled = False
-    EnabledOtherTableBtn(1, False)
+    EnabledOtherTableBtn(tablTelCalls, False)
     tableTel_GrpEvents.CurrentCell = tableTel_GrpEvents(tableTel_GrpEvents.CurrentCell.ColumnIndex, tableTel_GrpEvents.CurrentRow.Index)
     Dim svIndColumn As Integer = tableTel_GrpEvents.CurrentCell.ColumnIndex
     tableTel_GrpEvents.BeginEdit(True)
@@ -654,7 +654,7 @@ Partial Public Class mainFormVS
       tableZones(5, tableZones.CurrentRow.Index).Value = IIf(recTabZones(2) = "0", "-", recTabZones(2))
       tableZones(7, tableZones.CurrentRow.Index).Value = recTabZones(3)
       tableZones.ReadOnly = True
-      EnabledOtherTableBtn(3, True)
+      EnabledOtherTableBtn(tablZones, True)
       isExitEditRowZ = False
       CalcTypeZone()          '.01.07
     End If

@@ -116,7 +116,7 @@ Partial Public Class mainFormVS
             ' With no devices, every editing control that depends on a selected device is switched
             ' off.
             BlockButtonForNoDevices()
-            EnabledOtherTableBtn(0, False)
+            EnabledOtherTableBtn(tablDevice, False)
             ЗаписьПараметровToolStripMenuItem1.Enabled = False
             КонтрольТемпературыToolStripMenuItem1.Enabled = False
         End If
@@ -416,23 +416,23 @@ Partial Public Class mainFormVS
     ''' </summary>
     Private Sub EnabledOtherTableBtn(numberTable As Integer, valueEnabled As Boolean)
         Select Case numberTable
-            Case 0 'таблица приборов
+            Case tablDevice 'таблица приборов
                 Me.SplitVtlDevice.Panel2.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel2.Enabled = valueEnabled
-            Case 1 'таблица разделов
+            Case tablTelCalls 'таблица разделов
                 Me.SplitVtlDevice.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel2.Enabled = valueEnabled
-            Case 2 ' таблица зон
+            Case tablDivision ' таблица зон
                 Me.SplitVtlDevice.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDevice.Panel2.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel2.Enabled = valueEnabled
-            Case 3 ' таблица тел.дозвона и события
+            Case tablZones ' таблица тел.дозвона и события
                 Me.SplitVtlDevice.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDevice.Panel2.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel1.Enabled = valueEnabled
-            Case 4
+            Case moveRecTelCall_
                 Me.SplitVtlDevice.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel2.Enabled = valueEnabled

@@ -252,7 +252,7 @@ Partial Public Class mainFormVS
             End If
 
             tableZones.ReadOnly = True
-            EnabledOtherTableBtn(3, True)
+            EnabledOtherTableBtn(tablZones, True)
             ' The first 8 characters match both "Охранная" and "Охранная - Точка доступа".
             If Mid(Trim(typeRec1), 1, 8) = "Охранная" Then CalcTypeZone()
             updAftrChngDivOrZone(False, tableAllDevices.SelectedRows.Item(0).Cells(0).Value,
@@ -504,7 +504,7 @@ Partial Public Class mainFormVS
         Next
         isPressNew = False
         tableAllDevices.ReadOnly = True
-        EnabledOtherTableBtn(0, True)
+        EnabledOtherTableBtn(tablDevice, True)
         strText = tableAllDevices.CurrentRow.Index
         isExitEditRowD = False
         nTDevSelect = tableAllDevices.SelectedRows.Item(0).Index
@@ -542,7 +542,7 @@ Partial Public Class mainFormVS
             tableAllDevices.CurrentCell = tableAllDevices.Item(tableAllDevices.CurrentCell.ColumnIndex, nTDevSelect)
             btnChgDevice.Enabled = True
             btnDelDevice.Enabled = True
-            EnabledOtherTableBtn(0, True)
+            EnabledOtherTableBtn(tablDevice, True)
 
         End If
         isPressNew = False
@@ -579,7 +579,7 @@ Partial Public Class mainFormVS
             tableTel_GrpEvents(12, i).Value = recTablAllTelCalls(i).numZone
         Next
         tableTel_GrpEvents.ReadOnly = True
-        EnabledOtherTableBtn(1, True)
+        EnabledOtherTableBtn(tablTelCalls, True)
         changeStyleDGCombColmn(DataGridViewComboBoxDisplayStyle.Nothing, FlatStyle.Standard)
         isExitEditRowT = False   'восстанавливаем переход на новую строку
         btnDelAllTelDev.Enabled = True

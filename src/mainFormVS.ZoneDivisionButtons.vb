@@ -423,7 +423,7 @@ Partial Public Class mainFormVS
 
         ' запрещаем нажатие на 2ую таблицу
         isPressNew = False
-        EnabledOtherTableBtn(0, False)
+        EnabledOtherTableBtn(tablDevice, False)
 
         ' сохраняем в загрузочной таблице - старое значение строки
         SaveParamsDevice()
@@ -500,7 +500,7 @@ Partial Public Class mainFormVS
         btnNewChgDivsn.Enabled = False
         btnDelDivsn.Enabled = False
         ' запрещаем всю 1-ую таблицу
-        EnabledOtherTableBtn(2, False)
+        EnabledOtherTableBtn(tablDivision, False)
 
         ' сохраняем в загрузочной таблице - старое значение строки
         recTablDivis(0) = tableDivisions(1, tableDivisions.CurrentRow.Index).Value
@@ -541,7 +541,7 @@ Partial Public Class mainFormVS
             btnNewChgDivsn.Enabled = True
             btnDelDivsn.Enabled = True
             tableDivisions.ReadOnly = True
-            EnabledOtherTableBtn(2, True)
+            EnabledOtherTableBtn(tablDivision, True)
             isExitEditRowS = False 'разрешаем переход на новую запись
             ' списки разделов у зон зависят от типов разделов - перечитываем
             updAftrChngDivOrZone(False, tableAllDevices.SelectedRows.Item(0).Cells(0).Value, numEditRowDivins, tableZones.CurrentRow.Index)
@@ -558,7 +558,7 @@ Partial Public Class mainFormVS
             tableDivisions(2, numEditRowDivins).Value = recTablDivis(1)
             tableDivisions(3, numEditRowDivins).Value = recTablDivis(2)
             tableDivisions.ReadOnly = True
-            EnabledOtherTableBtn(2, True)
+            EnabledOtherTableBtn(tablDivision, True)
             isExitEditRowS = False
         End If
     End Sub
@@ -631,7 +631,7 @@ Partial Public Class mainFormVS
         btnKeysZone.Enabled = False
 
         ' запрещаем всю 1-ую таблицу
-        EnabledOtherTableBtn(3, False)
+        EnabledOtherTableBtn(tablZones, False)
 
         ' сохраняем в загрузочной таблице - старое значение строки
         recTabZones(0) = tableZones(2, tableZones.CurrentRow.Index).Value ' сохраняем тип зоны
@@ -714,7 +714,7 @@ Partial Public Class mainFormVS
         btnDelDevice.Enabled = False
 
         ' запрещаем все остальные таб.кнопки (кроме табл. приборов)
-        EnabledOtherTableBtn(0, False)
+        EnabledOtherTableBtn(tablDevice, False)
         isPressNew = True
 
         ' проверяем на нулевую выбранную строку - для записи в само начало таблы
