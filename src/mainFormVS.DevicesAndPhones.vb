@@ -19,7 +19,7 @@ Partial Public Class mainFormVS
     End If
     ' With isAllDel set, the per-device prompt is skipped.
     If Not isAllDel Then
-      result = MsgBox("ВНИМАНИЕ!  При удалении прибора записи о 'телефонах дозвона', 'разделы' и 'зоны' прибора также будут удалены из базы и восстановить их будет невозможно!     Продолжить удаление прибора?", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Question, MsgBoxStyle), "Внимание!")
+      result = MsgBox("ВНИМАНИЕ!  При удалении прибора записи о 'телефонах дозвона', 'разделы' и 'зоны' прибора также будут удалены из базы и восстановить их будет невозможно!     Продолжить удаление прибора?", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "Внимание!")
       If result = MsgBoxResult.Cancel Then
         Exit Sub
       End If
@@ -53,7 +53,7 @@ Partial Public Class mainFormVS
     ' disabled.
     If nTDevSelect < 0 Then
       Me.BlockButtonForNoDevices()
-      EnabledOtherTableBtn(0, False)
+      EnabledOtherTableBtn(tablDevice, False)
       ЗаписьПараметровToolStripMenuItem1.Enabled = False    'пункт меню
     End If
   End Sub
@@ -205,7 +205,7 @@ Partial Public Class mainFormVS
 
   'изменение строки в таблице каналов дозвона - кнопка изменение порядка
   Private Sub moveRecTelCall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles moveRecTelCall.Click
-    EnabledOtherTableBtn(4, False)
+    EnabledOtherTableBtn(moveRecTelCall_, False)
     isExitEditRowT = False
     moveRecTelCall.Enabled = False
     cancelMoveRecTelCall.Enabled = True
@@ -229,7 +229,7 @@ Partial Public Class mainFormVS
     ' Cancel discards the swaps by reloading the current device's calls from the database, keyed
     ' by column 0 of the device table.
     selectTelCalls(CStr(num_tail))
-    EnabledOtherTableBtn(1, True)
+    EnabledOtherTableBtn(tablTelCalls, True)
   End Sub
 
   'изменение строки в таблице каналов дозвона - кнопка сохранить
@@ -254,7 +254,7 @@ Partial Public Class mainFormVS
       svAccessRing = CStr(tableTel_GrpEvents.Rows(ind).Cells(0).Value)   'порядок обхода
       dataIO_DB.UpdOrderInTelCalls(svAccessRing, svNumTeleph)
     Next
-    EnabledOtherTableBtn(1, True)
+    EnabledOtherTableBtn(tablTelCalls, True)
 
   End Sub
 
@@ -305,7 +305,7 @@ Partial Public Class mainFormVS
     btnOkTelDev.Enabled = True
     btnChgTelDev.Enabled = False
     btnDelTelDev.Enabled = False
-    EnabledOtherTableBtn(1, False)
+    EnabledOtherTableBtn(tablTelCalls, False)
     tableTel_GrpEvents.CurrentCell = tableTel_GrpEvents(tableTel_GrpEvents.CurrentCell.ColumnIndex, tableTel_GrpEvents.CurrentRow.Index)
     Dim svIndColumn As Integer = tableTel_GrpEvents.CurrentCell.ColumnIndex
     tableTel_GrpEvents.BeginEdit(True)
@@ -372,11 +372,11 @@ Partial Public Class mainFormVS
   ''' rows of the call table identified by their column-0 id.
   ''' </summary>
   Private Sub btnExtraDev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExtraDev.Click
-    Dim variableStr As Integer
+    Dim curIdDev As Integer
     Dim pultID As Integer
     Dim isVet50GSM As Boolean = False
     Dim numPhoneForPult() As Integer
-    Dim numIDForTelephForPult() As String
+    Dim addParamsOfDev() As String
     Dim numTelForPult1DB As String    '06.09.2019 
     Dim numTelForPult2DB As String    '06.09.2019 
     Dim extraParams As New extraParmTelCallDev       '11-03-2018
@@ -394,18 +394,18 @@ Partial Public Class mainFormVS
     ReDim numPhoneForPult(-1)
     numPhoneOfPult = 0
     '11-03-2018
-    variableStr = tableAllDevices(0, nTDevSelect).Value
+    curIdDev = tableAllDevices(0, nTDevSelect).Value
     ' Index 0 is the ring flag, 1 the ring repeats, 2 the password (it also fills the repeat field
     ' and passwordDeviceInDB), 3 the transmission minutes and 4 the USSD code. When the result is
     ' Nothing, the dialog opens with its own defaults.
-    numIDForTelephForPult = dataIO_DB.GetAddParams1OfDev(variableStr)
-    If Not numIDForTelephForPult Is Nothing Then
-      extraParams.yesInputRing.Checked = CBool(numIDForTelephForPult(0))
-      extraParams.valueRepeatRings.Text = CInt(numIDForTelephForPult(1))    '23-01-2018
-      extraParams.valuePassword.Text = numIDForTelephForPult(2)
-      extraParams.valueRepeatPasswd.Text = numIDForTelephForPult(2)   '16-04-2018
-      passwordDeviceInDB = numIDForTelephForPult(2)
-      extraParams.uSSD.Text = numIDForTelephForPult(4)      '30-08-2018
+    addParamsOfDev = dataIO_DB.GetAddParams1OfDev(curIdDev)
+    If Not addParamsOfDev Is Nothing Then
+      extraParams.yesInputRing.Checked = CBool(addParamsOfDev(0))
+      extraParams.valueRepeatRings.Text = CInt(addParamsOfDev(1))    '23-01-2018
+      extraParams.valuePassword.Text = addParamsOfDev(2)
+      extraParams.valueRepeatPasswd.Text = addParamsOfDev(2)   '16-04-2018
+      passwordDeviceInDB = addParamsOfDev(2)
+      extraParams.uSSD.Text = addParamsOfDev(4)      '30-08-2018
     End If
     typeDev = CStr(tableAllDevices(2, tableAllDevices.SelectedRows(0).Index).Value)    '.01.07
     ' Reset first so that types outside 4 to 9 show 0 minutes.
@@ -415,13 +415,13 @@ Partial Public Class mainFormVS
     ' station-phone scan below uses the same test.
     If num_tail_type_dev > 3 And num_tail_type_dev < 7 Or num_tail_type_dev >= 7 And num_tail_type_dev <= 9 Then     '22-05-2018
       extraParams.grpTransmission2.Enabled = True    '12-03-2018
-      If Not numIDForTelephForPult Is Nothing Then extraParams.valueTransMints.Value = CDec(numIDForTelephForPult(3))     '14-03-2018
+      If Not addParamsOfDev Is Nothing Then extraParams.valueTransMints.Value = CDec(addParamsOfDev(3))     '14-03-2018
     Else
       extraParams.grpTransmission2.Enabled = False   '14-03-2018
     End If
     ' Each row holds a table id in column 0 and the phone text in column 1. numRecChange returns
     ' how many station phones are stored, and at most two are used.
-    Dim numTelSecondPult(,) As String = dataIO_DB.GetTelForPult(variableStr, numRecChange)   '28-08-2018
+    Dim numTelSecondPult(,) As String = dataIO_DB.GetTelForPult(curIdDev, numRecChange)   '28-08-2018
     If numRecChange > 0 Then
       numPhoneOfPult += 1
       extraParams.telForPult1.Text = numTelSecondPult(0, 1)
@@ -435,7 +435,7 @@ Partial Public Class mainFormVS
       End If
     End If
     '26.07.2018
-    typeMassage = 0
+    typeMassage = freeTel
     If num_tail_type_dev > 3 And num_tail_type_dev < 7 Or num_tail_type_dev >= 7 And num_tail_type_dev <= 9 Then     '22-05-2018
       If numPhoneOfPult < 2 Then
         ' Free rows, where column 2 is empty or "-", are reserved by their column-0 id until two
@@ -454,11 +454,11 @@ Partial Public Class mainFormVS
         ' 0 means no stored station phone and no free row. 1 means only one slot exists, so the
         ' second phone field is hidden.
         If numPhoneOfPult = 0 Then
-          typeMassage = 2    'нет свободных строк в таблице
+          typeMassage = notTelForPult    'нет свободных строк в таблице
           extraParams.Panel1.Visible = False
         ElseIf numPhoneOfPult = 1 Then
           extraParams.telForPult2.Visible = False
-          typeMassage = 1    'в таблице свободна только одна строка
+          typeMassage = onlyOneTelForPult    'в таблице свободна только одна строка
         End If
       End If
     Else
@@ -478,7 +478,7 @@ Partial Public Class mainFormVS
       valueRepeatPasswd = extraParams.valueRepeatPasswd.Text    '11-03-2018
       uSSD_Copy = extraParams.uSSD.Text    '30-08-2018
       valueTransMints = extraParams.valueTransMints.Value    '12-03-2018
-      dataIO_DB.UpdateDeviceAdditnlParms(CUInt(variableStr), yesInputRing, CUInt(valueRepeatRings), valueRepeatPasswd, valueTransMints, uSSD_Copy)     '30-08-2018
+      dataIO_DB.UpdateDeviceAdditnlParms(CUInt(curIdDev), yesInputRing, CUInt(valueRepeatRings), valueRepeatPasswd, valueTransMints, uSSD_Copy)     '30-08-2018
       '****************************************** 26.08.2019 *******************************************
       numTelForPult1DB = extraParams.telForPult1.Text    '06.09.2019  
       numTelForPult2DB = extraParams.telForPult2.Text    '06.09.2019  
@@ -510,14 +510,14 @@ Partial Public Class mainFormVS
           ' rows.
           If Trim(numTelForPult2DB) = "" And tableTel_GrpEvents.RowCount = 8 Then    '04.09.2019
             pultID = numPhoneForPult(1)    '06.09.2019
-            dataIO_DB.UpdNotLinkTelphPult(CUInt(variableStr), CUInt(numTelSecondPult(1, 0)))    '18-04-2018
+            dataIO_DB.UpdNotLinkTelphPult(CUInt(curIdDev), CUInt(numTelSecondPult(1, 0)))    '18-04-2018
           End If
         End If
       Else
         ' With the box cleared, both slot ids are unlinked whether or not a phone was stored in
         ' them.
-        dataIO_DB.UpdNotLinkTelphPult(CUInt(variableStr), CUInt(numTelSecondPult(0, 0)))  '04.09.2019 удаление на пульте
-        dataIO_DB.UpdNotLinkTelphPult(CUInt(variableStr), CUInt(numTelSecondPult(1, 0)))  '04.09.2019 удаление на пульте
+        dataIO_DB.UpdNotLinkTelphPult(CUInt(curIdDev), CUInt(numTelSecondPult(0, 0)))  '04.09.2019 удаление на пульте
+        dataIO_DB.UpdNotLinkTelphPult(CUInt(curIdDev), CUInt(numTelSecondPult(1, 0)))  '04.09.2019 удаление на пульте
       End If
       Dim numIzmenenTeleph As Integer = 0
       ' Row count plus slots written decides how the grid is refreshed. For example, 9 rows and 2
@@ -533,7 +533,7 @@ Partial Public Class mainFormVS
           End If
         Next
       Else
-        selectTelCalls(CStr(variableStr))
+        selectTelCalls(CStr(curIdDev))
       End If
       ReSizeTable(True) '11-03-2018
     End If
@@ -549,7 +549,7 @@ Partial Public Class mainFormVS
     Dim groupSelect(7) As Char
     Dim prolongTelCall As Boolean = False
 
-    result = MsgBox("ВНИМАНИЕ!  При удалении записи, данные: 'номер телефона', 'группы событий' и признак 'продолжать дозвон' будут удалены из базы и восстановить их будет невозможно!     Продолжить удаление записи?", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Question, MsgBoxStyle), "Внимание!")
+    result = MsgBox("ВНИМАНИЕ!  При удалении записи, данные: 'номер телефона', 'группы событий' и признак 'продолжать дозвон' будут удалены из базы и восстановить их будет невозможно!     Продолжить удаление записи?", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "Внимание!")
     If result = MsgBoxResult.Cancel Then
       Exit Sub
     End If
@@ -580,7 +580,7 @@ Partial Public Class mainFormVS
     IsChangeTypeDev = False
     Dim maxIndex As Integer
     If numTailOldDev > numTailNewDev Then
-      Dim result = MsgBox("ВНИМАНИЕ!  При смене типа прибора, на меньшее число шлейфов, часть его параметров будут удалены из базы и восстановить их будет невозможно!     Продолжить смену типа прибора?", CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Question, MsgBoxStyle), "Внимание!")
+      Dim result = MsgBox("ВНИМАНИЕ!  При смене типа прибора, на меньшее число шлейфов, часть его параметров будут удалены из базы и восстановить их будет невозможно!     Продолжить смену типа прибора?", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "Внимание!")
       If result = MsgBoxResult.Cancel Then
         Return IsChangeTypeDev
       End If
@@ -654,7 +654,7 @@ Partial Public Class mainFormVS
       tableZones(5, tableZones.CurrentRow.Index).Value = IIf(recTabZones(2) = "0", "-", recTabZones(2))
       tableZones(7, tableZones.CurrentRow.Index).Value = recTabZones(3)
       tableZones.ReadOnly = True
-      EnabledOtherTableBtn(3, True)
+      EnabledOtherTableBtn(tablZones, True)
       isExitEditRowZ = False
       CalcTypeZone()          '.01.07
     End If

@@ -2,7 +2,6 @@ Partial Public Class mainFormVS
     Inherits System.Windows.Forms.Form
 
     Private Sub mainFormVS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim connProviderConf As String
         Dim i, j As Integer
         Dim resultQuery(,) As String
         Dim answuMsgBox As MsgBoxResult
@@ -20,8 +19,7 @@ Partial Public Class mainFormVS
         Me.BindingContext = New BindingContext
         ' Jet 4.0 OLE DB connection with the database password taken from prl. It is copied to
         ' connProviderConfig before workWithDB is built from it.
-        connProviderConf = "Provider= Microsoft.Jet.OLEDB.4.0; Data Source=" & pathToDBS & ";Jet OLEDB:Database Password=" & prl
-        connProviderConfig = connProviderConf
+        connProviderConfig = "Provider= Microsoft.Jet.OLEDB.4.0; Data Source=" & pathToDBS & ";Jet OLEDB:Database Password=" & prl
 
         dataIO_DB = New workWithDB(connProviderConfig)
 
@@ -118,7 +116,7 @@ Partial Public Class mainFormVS
             ' With no devices, every editing control that depends on a selected device is switched
             ' off.
             BlockButtonForNoDevices()
-            EnabledOtherTableBtn(0, False)
+            EnabledOtherTableBtn(tablDevice, False)
             ЗаписьПараметровToolStripMenuItem1.Enabled = False
             КонтрольТемпературыToolStripMenuItem1.Enabled = False
         End If
@@ -418,23 +416,23 @@ Partial Public Class mainFormVS
     ''' </summary>
     Private Sub EnabledOtherTableBtn(numberTable As Integer, valueEnabled As Boolean)
         Select Case numberTable
-            Case 0 'таблица приборов
+            Case tablDevice 'таблица приборов
                 Me.SplitVtlDevice.Panel2.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel2.Enabled = valueEnabled
-            Case 1 'таблица разделов
+            Case tablTelCalls 'таблица разделов
                 Me.SplitVtlDevice.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel2.Enabled = valueEnabled
-            Case 2 ' таблица зон
+            Case tablDivision ' таблица зон
                 Me.SplitVtlDevice.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDevice.Panel2.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel2.Enabled = valueEnabled
-            Case 3 ' таблица тел.дозвона и события
+            Case tablZones ' таблица тел.дозвона и события
                 Me.SplitVtlDevice.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDevice.Panel2.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel1.Enabled = valueEnabled
-            Case 4
+            Case moveRecTelCall_
                 Me.SplitVtlDevice.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel2.Enabled = valueEnabled

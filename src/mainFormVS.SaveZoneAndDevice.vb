@@ -111,7 +111,7 @@ Partial Public Class mainFormVS
     Private Sub btnOkZone_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnOkZone.MouseDown
 
 
-        Dim fTanales(8) As Boolean
+        Dim fTakts(8) As Boolean
         Dim KodZonaRec As UInt32   'код записываемой зоны
         Dim nRazdRec As UInt32      'КодРаздела в базе Разделы
         Dim nameZone As String      'наименование зоны
@@ -121,7 +121,7 @@ Partial Public Class mainFormVS
         Dim rdr_Klj As OleDbDataReader
         Dim tmpOldRazdel As Boolean
         Dim tmpNewRazdel As Boolean
-        Dim numDev As Integer
+        Dim numCodeZone As Integer
         Const repType As Integer = 3
         Dim tmpTypeZone As UInt32
         Dim sms As String
@@ -136,7 +136,7 @@ Partial Public Class mainFormVS
         deffRele5Def = New UInt32(,) {{1, 0, 10, 14}, {0, 0, 0, 0}}
 
         Dim indZ As Integer
-        Dim typeRecDev As Object = tableAllDevices(0, tableAllDevices.CurrentRow.Index).Value
+        Dim codeDev As Object = tableAllDevices(0, tableAllDevices.CurrentRow.Index).Value
         Dim changeRowNum As Integer
         ' The zone's row index is used as its bit position in the partition PART masks and the
         ' relay masks. Row 3 maps to bit value 8.
@@ -188,13 +188,13 @@ Partial Public Class mainFormVS
                 End If
             End If
             If Not CheckDateSimAndLen(tableZones.Item(3, tableZones.CurrentRow.Index).Value, "Наименование", textSplit, maxLenStr) Then Exit Sub
-            If Not CheckDateSimAndLen(tableZones.Item(7, tableZones.CurrentRow.Index).Value, "SMS", textSplit, 15) Then Exit Sub
+            If Not CheckDateSimAndLen(tableZones.Item(7, tableZones.CurrentRow.Index).Value, "SMS", textSplit, maxLenSMS) Then Exit Sub
             ' CheckDateSimAndLen tests the characters only, so the lengths are tested here.
             If Len(tableZones.Item(3, tableZones.CurrentRow.Index).Value) > maxLenStr Then
                 MsgBox("ВНИМАНИЕ! Длина текста поля Наименование не может превышать " & maxLenStr & " символов !", MsgBoxStyle.Information)
                 Exit Sub
             End If
-            If Len(tableZones.Item(7, tableZones.CurrentRow.Index).Value) > 15 Then
+            If Len(tableZones.Item(7, tableZones.CurrentRow.Index).Value) > maxLenSMS Then
                 MsgBox("ВНИМАНИЕ! Длина текста поля SMS не может превышать 15 символов !", MsgBoxStyle.Information)
                 Exit Sub
             End If
@@ -252,7 +252,7 @@ Partial Public Class mainFormVS
             End If
 
             tableZones.ReadOnly = True
-            EnabledOtherTableBtn(3, True)
+            EnabledOtherTableBtn(tablZones, True)
             ' The first 8 characters match both "Охранная" and "Охранная - Точка доступа".
             If Mid(Trim(typeRec1), 1, 8) = "Охранная" Then CalcTypeZone()
             updAftrChngDivOrZone(False, tableAllDevices.SelectedRows.Item(0).Cells(0).Value,
@@ -262,7 +262,7 @@ Partial Public Class mainFormVS
 
             'шаги 4 и 6
             If (recTabZones(0) <> typeRec1) Or (CInt(recTabZones(2)) <> tmpNZRazdel) Then
-                str = "Select Разделы.PART FROM Разделы WHERE Разделы.КодПрибора = " & typeRecDev & " ORDER BY Разделы.ПорядковыйНомер;"
+                str = "Select Разделы.PART FROM Разделы WHERE Разделы.КодПрибора = " & codeDev & " ORDER BY Разделы.ПорядковыйНомер;"
                 'получаем значения PART Разделов, а затем обновляем их значения
                 rdr_Klj = dataIO_DB.MakeQuery(str)
                 tmpRow = 0
@@ -299,15 +299,15 @@ Partial Public Class mainFormVS
         ' resets the zone's tactics, its SMS/relay link and the device relay settings.
         If Not (recTabZones(0) = typeRec1) Then
             ' Holds the zone's code from column 0 of tableZones, not a device number.
-            numDev = tableZones.Item(0, tableZones.CurrentRow.Index).Value
+            numCodeZone = tableZones.Item(0, tableZones.CurrentRow.Index).Value
             'число тактик, которые нужно обновлять, определяем из таблицы зон
             For indZ = 0 To 8
-                fTanales(indZ) = False
+                fTakts(indZ) = False
             Next
-            dataIO_DB.SetDefTaktsZone(numDev, fTanales)                'обновляем деф.тактики зоны в БД
+            dataIO_DB.SetDefTaktsZone(numCodeZone, fTakts)                'обновляем деф.тактики зоны в БД
             'выполняем сброс связанного данного ключа и связанных выходов
-            saveSmsReleInZone(numDev, tableZones.Item(7, tableZones.CurrentRow.Index).Value, False, False, False, False)
-            deffRele5Def = dataIO_DB.GetRele(typeRecDev) 'считываем дефолтное значение Реле
+            saveSmsReleInZone(numCodeZone, tableZones.Item(7, tableZones.CurrentRow.Index).Value, False, False, False, False)
+            deffRele5Def = dataIO_DB.GetRele(codeDev) 'считываем дефолтное значение Реле
             ' When both options are checked, all four relay zone masks are cleared. Otherwise only
             ' this zone's bit is removed: 255 minus the bit keeps bits 0-7, so row 3 gives 247.
             If childSetting.cbResetZoneToRele.Checked AndAlso childExtraOnDevice.doubleRele.Checked Then
@@ -339,7 +339,7 @@ Partial Public Class mainFormVS
                 & ", Приборы.Реле1 = " & deffRele5Def(1, 0) _
                & ", Приборы.Реле2 = " & deffRele5Def(1, 1) _
                & ", Приборы.Реле3 = " & deffRele5Def(1, 2) _
-               & ", Приборы.Реле4 = " & deffRele5Def(1, 3) & " WHERE Приборы.КодПРИБОРА=" & typeRecDev
+               & ", Приборы.Реле4 = " & deffRele5Def(1, 3) & " WHERE Приборы.КодПРИБОРА=" & codeDev
             rdr_Klj = dataIO_DB.MakeQuery(str)
         End If
 
@@ -438,8 +438,8 @@ Partial Public Class mainFormVS
         ' its result, not to strTel.
         nText = dataIO_DB.GetOnlyDigitInStr(strTel)
         If nText = "error" Then Exit Sub
-        If nText.Length > 15 Then
-            MsgBox("Внимание! Длинна номера телефона (без разделителей) не может превышать " & 15 & " символов !", MsgBoxStyle.OkOnly, "")
+        If nText.Length > maxLengthTelefWDiv Then
+            MsgBox("Внимание! Длинна номера телефона (без разделителей) не может превышать " & maxLengthTelefWDiv & " символов !", MsgBoxStyle.OkOnly, "")
             Exit Sub
         End If
         typeText1 = tableAllDevices.Item(2, tableAllDevices.CurrentRow.Index).Value
@@ -504,7 +504,7 @@ Partial Public Class mainFormVS
         Next
         isPressNew = False
         tableAllDevices.ReadOnly = True
-        EnabledOtherTableBtn(0, True)
+        EnabledOtherTableBtn(tablDevice, True)
         strText = tableAllDevices.CurrentRow.Index
         isExitEditRowD = False
         nTDevSelect = tableAllDevices.SelectedRows.Item(0).Index
@@ -542,7 +542,7 @@ Partial Public Class mainFormVS
             tableAllDevices.CurrentCell = tableAllDevices.Item(tableAllDevices.CurrentCell.ColumnIndex, nTDevSelect)
             btnChgDevice.Enabled = True
             btnDelDevice.Enabled = True
-            EnabledOtherTableBtn(0, True)
+            EnabledOtherTableBtn(tablDevice, True)
 
         End If
         isPressNew = False
@@ -579,7 +579,7 @@ Partial Public Class mainFormVS
             tableTel_GrpEvents(12, i).Value = recTablAllTelCalls(i).numZone
         Next
         tableTel_GrpEvents.ReadOnly = True
-        EnabledOtherTableBtn(1, True)
+        EnabledOtherTableBtn(tablTelCalls, True)
         changeStyleDGCombColmn(DataGridViewComboBoxDisplayStyle.Nothing, FlatStyle.Standard)
         isExitEditRowT = False   'восстанавливаем переход на новую строку
         btnDelAllTelDev.Enabled = True

@@ -159,7 +159,7 @@ Partial Public Class mainFormVS
                 End If
 
             Case "Пож" 'пожарные зоны
-                Dim extFZoneAlrm As New extParmFireZon
+                Dim extFZoneFire As New extParmFireZon
                 Dim numberNotifVerific As Integer = 0
                 Dim enAutoset As Boolean = False
                 Dim enCheckNotifOpt As Boolean = False
@@ -168,9 +168,9 @@ Partial Public Class mainFormVS
 
                 ' из основной таблицы зон - грузим польз.парам
                 If dataIO_DB.GetAddParamsZoneFire(CInt(numCodeZone), numberNotifVerific, enCheckNotifOpt, enAutoset, isWorkExtr) = 0 Then
-                    extFZoneAlrm.chbAutoset.Checked = enAutoset
-                    extFZoneAlrm.chb24hour.Checked = enCheckNotifOpt
-                    extFZoneAlrm.tailBigJobPower.Checked = isWorkExtr
+                    extFZoneFire.chbAutoset.Checked = enAutoset
+                    extFZoneFire.chb24hour.Checked = enCheckNotifOpt
+                    extFZoneFire.tailBigJobPower.Checked = isWorkExtr
                 End If
 
                 ' проверяем наличие завязавших на этой пожзоне подтверждматорах
@@ -181,12 +181,12 @@ Partial Public Class mainFormVS
                     If enAutoset = True Then
                         MsgBox("ВНИМАНИЕ!  Конфигурация по 'тактикам' (для пожарной зоны) противоречива! Восстановлены заводские настройки, см. руководство. ", MsgBoxStyle.Critical, ("Внимание!"))
                     End If
-                    extFZoneAlrm.chbAutoset.Checked = False
-                    extFZoneAlrm.chbAutoset.Enabled = False
-                    extFZoneAlrm.lbChbAutoset.Enabled = False
+                    extFZoneFire.chbAutoset.Checked = False
+                    extFZoneFire.chbAutoset.Enabled = False
+                    extFZoneFire.lbChbAutoset.Enabled = False
                 Else ' в авт-ии подтвер. не участвует - разрешаем
-                    extFZoneAlrm.chbAutoset.Enabled = True
-                    extFZoneAlrm.lbChbAutoset.Enabled = True
+                    extFZoneFire.chbAutoset.Enabled = True
+                    extFZoneFire.lbChbAutoset.Enabled = True
                 End If
 
                 ' переносим данные по релейным выходам за пределами репл. таблицы
@@ -197,11 +197,11 @@ Partial Public Class mainFormVS
                 ' the only branch that runs.
                 dataIO_DB.GetAddParamsZone(numCodeZone, sSMS, nOutState, nAlloutState, nWorkStateRele, sFieldsOut)
 
-                extFZoneAlrm.chbRele1.Checked = ((nOutState And (1 << (nNumRow))) >> nNumRow) <> 0
-                extFZoneAlrm.chbRele2.Checked = ((nAlloutState And (1 << (nNumRow))) >> nNumRow) <> 0
-                extFZoneAlrm.chbRele3.Checked = ((nWorkStateRele And (1 << (nNumRow))) >> nNumRow) <> 0
-                extFZoneAlrm.chbRele4.Checked = ((sFieldsOut And (1 << (nNumRow))) >> nNumRow) <> 0
-                extFZoneAlrm.valueSMS.Text = sSMS
+                extFZoneFire.chbRele1.Checked = ((nOutState And (1 << (nNumRow))) >> nNumRow) <> 0
+                extFZoneFire.chbRele2.Checked = ((nAlloutState And (1 << (nNumRow))) >> nNumRow) <> 0
+                extFZoneFire.chbRele3.Checked = ((nWorkStateRele And (1 << (nNumRow))) >> nNumRow) <> 0
+                extFZoneFire.chbRele4.Checked = ((sFieldsOut And (1 << (nNumRow))) >> nNumRow) <> 0
+                extFZoneFire.valueSMS.Text = sSMS
 
                 ' определяем кол-во круглосуточных в этом разделе
                 Dim numDivs As Integer = 0
@@ -214,26 +214,26 @@ Partial Public Class mainFormVS
                     nTmZone = 0
                     If reader.Read Then
                         nTmZone = reader.GetInt32(0)
-                        If nTmZone > 1 Then extFZoneAlrm.chb24hour.Enabled = False
+                        If nTmZone > 1 Then extFZoneFire.chb24hour.Enabled = False
                     End If
                     reader.Close()
                 End If
 
-                extFZoneAlrm.ShowDialog()
+                extFZoneFire.ShowDialog()
 
                 If endBttnPrsExtForm = 2 Then
                     enCountNotifExtr = True
 
-                    enAutoset = extFZoneAlrm.chbAutoset.Checked
-                    enCheckNotifOpt = extFZoneAlrm.chb24hour.Checked
-                    isWorkExtr = extFZoneAlrm.tailBigJobPower.Checked
+                    enAutoset = extFZoneFire.chbAutoset.Checked
+                    enCheckNotifOpt = extFZoneFire.chb24hour.Checked
+                    isWorkExtr = extFZoneFire.tailBigJobPower.Checked
                     ' The verification count is written back unchanged, passed as a string.
                     dataIO_DB.UpdateAddParmsZoneFire(numCodeZone, enAutoset, enCheckNotifOpt, isWorkExtr, CStr(numberNotifVerific))
 
                     ' сохраняем в БД
-                    sSMS = extFZoneAlrm.valueSMS.Text
+                    sSMS = extFZoneFire.valueSMS.Text
                     ' Here the SMS text and all four relay boxes are saved in one call.
-                    saveSmsReleInZone(numCodeZone, sSMS, extFZoneAlrm.chbRele1.Checked, extFZoneAlrm.chbRele2.Checked, extFZoneAlrm.chbRele3.Checked, extFZoneAlrm.chbRele4.Checked)
+                    saveSmsReleInZone(numCodeZone, sSMS, extFZoneFire.chbRele1.Checked, extFZoneFire.chbRele2.Checked, extFZoneFire.chbRele3.Checked, extFZoneFire.chbRele4.Checked)
                     tableZones(7, tableZones.CurrentRow.Index).Value = sSMS
                 End If
 
@@ -326,9 +326,9 @@ Partial Public Class mainFormVS
         ' Only type 0 (security) and type 1 (access point) have keys, each read with its own
         ' query. Every other type exits.
         Select Case lastSelectTypeZone
-            Case 0
+            Case alarmZone
                 keysTable = dataIO_DB.GetAllKeysZone(sSelAlarmKeysZone, numCodeZone)
-            Case 1
+            Case alarmPAZone
                 keysTable = dataIO_DB.GetAllKeysZone(sSelKeysZone, numCodeZone)
             Case Else
                 Exit Sub
@@ -344,7 +344,7 @@ Partial Public Class mainFormVS
 
         Dim nIndexRow As Integer = 0
         Dim nCntRowKeys As Integer
-        Dim arrNumVars As Integer = 0
+        Dim nNumCtrlKey As Integer = 0
         Dim nNumInZone As Integer = 0
 
         If keysTable IsNot Nothing Then
@@ -359,8 +359,8 @@ Partial Public Class mainFormVS
                 ' For example, key types 0, 1, 0 give the numbers 1, 1, 2.
                 If keysTable(4, nIndexRow) = 0 Then ' управления
                     childKeys.keysZone.Item(4, nIndexRow).Value = "Управления"
-                    arrNumVars = arrNumVars + 1
-                    childKeys.keysZone.Item(1, nIndexRow).Value = arrNumVars
+                    nNumCtrlKey = nNumCtrlKey + 1
+                    childKeys.keysZone.Item(1, nIndexRow).Value = nNumCtrlKey
                 Else ' защиты
                     childKeys.keysZone.Item(4, nIndexRow).Value = "Точка Доступа"
 
@@ -423,7 +423,7 @@ Partial Public Class mainFormVS
 
         ' запрещаем нажатие на 2ую таблицу
         isPressNew = False
-        EnabledOtherTableBtn(0, False)
+        EnabledOtherTableBtn(tablDevice, False)
 
         ' сохраняем в загрузочной таблице - старое значение строки
         SaveParamsDevice()
@@ -500,7 +500,7 @@ Partial Public Class mainFormVS
         btnNewChgDivsn.Enabled = False
         btnDelDivsn.Enabled = False
         ' запрещаем всю 1-ую таблицу
-        EnabledOtherTableBtn(2, False)
+        EnabledOtherTableBtn(tablDivision, False)
 
         ' сохраняем в загрузочной таблице - старое значение строки
         recTablDivis(0) = tableDivisions(1, tableDivisions.CurrentRow.Index).Value
@@ -541,7 +541,7 @@ Partial Public Class mainFormVS
             btnNewChgDivsn.Enabled = True
             btnDelDivsn.Enabled = True
             tableDivisions.ReadOnly = True
-            EnabledOtherTableBtn(2, True)
+            EnabledOtherTableBtn(tablDivision, True)
             isExitEditRowS = False 'разрешаем переход на новую запись
             ' списки разделов у зон зависят от типов разделов - перечитываем
             updAftrChngDivOrZone(False, tableAllDevices.SelectedRows.Item(0).Cells(0).Value, numEditRowDivins, tableZones.CurrentRow.Index)
@@ -558,7 +558,7 @@ Partial Public Class mainFormVS
             tableDivisions(2, numEditRowDivins).Value = recTablDivis(1)
             tableDivisions(3, numEditRowDivins).Value = recTablDivis(2)
             tableDivisions.ReadOnly = True
-            EnabledOtherTableBtn(2, True)
+            EnabledOtherTableBtn(tablDivision, True)
             isExitEditRowS = False
         End If
     End Sub
@@ -631,7 +631,7 @@ Partial Public Class mainFormVS
         btnKeysZone.Enabled = False
 
         ' запрещаем всю 1-ую таблицу
-        EnabledOtherTableBtn(3, False)
+        EnabledOtherTableBtn(tablZones, False)
 
         ' сохраняем в загрузочной таблице - старое значение строки
         recTabZones(0) = tableZones(2, tableZones.CurrentRow.Index).Value ' сохраняем тип зоны
@@ -714,7 +714,7 @@ Partial Public Class mainFormVS
         btnDelDevice.Enabled = False
 
         ' запрещаем все остальные таб.кнопки (кроме табл. приборов)
-        EnabledOtherTableBtn(0, False)
+        EnabledOtherTableBtn(tablDevice, False)
         isPressNew = True
 
         ' проверяем на нулевую выбранную строку - для записи в само начало таблы
@@ -757,19 +757,19 @@ Partial Public Class mainFormVS
             Case typesZone(4)
                 btnKeysZone.Enabled = False
                 btnExtraZone.Enabled = False
-                lastSelectTypeZone = 4
+                lastSelectTypeZone = notUseZone
             Case typesZone(0)
                 btnKeysZone.Enabled = True
-                lastSelectTypeZone = 0
+                lastSelectTypeZone = alarmZone
             Case typesZone(1)
                 btnKeysZone.Enabled = True
-                lastSelectTypeZone = 1
+                lastSelectTypeZone = alarmPAZone
             Case typesZone(2)
                 btnKeysZone.Enabled = False
-                lastSelectTypeZone = 2
+                lastSelectTypeZone = fireZone
             Case typesZone(3)
                 btnKeysZone.Enabled = False
-                lastSelectTypeZone = 3
+                lastSelectTypeZone = techZone
             Case Else
                 btnKeysZone.Enabled = False
                 btnExtraZone.Enabled = False
