@@ -344,7 +344,7 @@ Partial Public Class mainFormVS
             updateAfterSelDevice(True, tableAllDevices.Item(0, 0).Value)
             tableAllDevices.ReadOnly = True
 
-            EnabledOtherTableBtn(0, True)
+            EnabledOtherTableBtn(tablDevice, True)
             ЗаписьПараметровToolStripMenuItem1.Enabled = True
             tsbWriteConf.Enabled = True
             ВыборТактикиToolStripMenuItem.Enabled = True

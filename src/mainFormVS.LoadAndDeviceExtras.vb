@@ -420,15 +420,15 @@ Partial Public Class mainFormVS
                 Me.SplitVtlDevice.Panel2.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel2.Enabled = valueEnabled
-            Case tablTelCalls 'таблица разделов
+            Case tablTelCalls 'таблица тел.дозвона и события
                 Me.SplitVtlDevice.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel2.Enabled = valueEnabled
-            Case tablDivision ' таблица зон
+            Case tablDivision ' таблица разделов
                 Me.SplitVtlDevice.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDevice.Panel2.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel2.Enabled = valueEnabled
-            Case tablZones ' таблица тел.дозвона и события
+            Case tablZones ' таблица зон
                 Me.SplitVtlDevice.Panel1.Enabled = valueEnabled
                 Me.SplitVtlDevice.Panel2.Enabled = valueEnabled
                 Me.SplitVtlDivisionZones.Panel1.Enabled = valueEnabled

@@ -363,7 +363,7 @@ Partial Public Class mainFormVS
         btnChgTelDev.Enabled = True
         btnDelTelDev.Enabled = True
         tableTel_GrpEvents.ReadOnly = True
-        EnabledOtherTableBtn(1, True)
+        EnabledOtherTableBtn(tablTelCalls, True)
         changeStyleDGCombColmn(DataGridViewComboBoxDisplayStyle.Nothing, FlatStyle.Standard)
         isExitEditRowT = False
         btnDelAllTelDev.Enabled = True
