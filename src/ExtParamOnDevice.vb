@@ -403,10 +403,10 @@ Public Class ExtParamOnDevice
         ' boxes below.
         Dim formDevReleConfig As New Reles
         'в глобальных переменных сбросим маски реле
-        globMaskRele1 = 0UI
-        globMaskRele2 = 0UI
-        globMaskRele3 = 0UI
-        globMaskRele4 = 0UI
+        globTypeRele1 = 0UI
+        globTypeRele2 = 0UI
+        globTypeRele3 = 0UI
+        globTypeRele4 = 0UI
 
         ' While double relay is on, the relay dialog's change button is disabled.
         If doubleRele.Checked Then
@@ -428,13 +428,13 @@ Public Class ExtParamOnDevice
             chbRele1.Checked = False
             chbRele2.Checked = False
             chbRele3.Checked = False
-            If globMaskRele1 = &H14UL Then
+            If globTypeRele1 = &H14UL Then
                 chbRele1.Checked = True
             End If
-            If globMaskRele2 = &H14UL Then
+            If globTypeRele2 = &H14UL Then
                 chbRele2.Checked = True
             End If
-            If globMaskRele3 = &H14UL Then
+            If globTypeRele3 = &H14UL Then
                 chbRele3.Checked = True
             End If
         Else

@@ -393,9 +393,9 @@ Public Class Keys
 
             keysZone.Rows.Remove(keysZone.CurrentRow)
 
-            ' When GetAllCodeKeysOfDevice returns 0, the device numbers of the remaining rows are
+            ' When RenumberKeysOfDevice returns 0, the device numbers of the remaining rows are
             ' reloaded from the database by the key codes in column 0.
-            If dataIO_DB.GetAllCodeKeysOfDevice(codeDev) = 0 Then ' если удаляется ключ не принадлежащий объекту
+            If dataIO_DB.RenumberKeysOfDevice(codeDev) = 0 Then ' если удаляется ключ не принадлежащий объекту
                 For i As Integer = 1 To keysZone.RowCount Step 1 ' нумеруем оставшиеся ключи ( которые не будут удаляться )
                     keysZone.Item(2, i - 1).Value = dataIO_DB.GetNumKeyDevOfCodeKey(keysZone.Item(0, i - 1).Value)
 

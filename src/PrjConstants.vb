@@ -54,10 +54,10 @@ Public Module PrjConstants
     Public ReadOnly releDefault(,) As UInteger = {{1UI, 0UI}, {0UI, 0UI}, {10UI, 0UI}, {14UI, 0UI}}
 
     ' Relay type codes of row 0 of the Reles dialog, written when it closes (20 = дистанционное).
-    Public globMaskRele1 As UInteger = 0UI
-    Public globMaskRele2 As UInteger = 0UI
-    Public globMaskRele3 As UInteger = 0UI
-    Public globMaskRele4 As UInteger = 0UI
+    Public globTypeRele1 As UInteger = 0UI
+    Public globTypeRele2 As UInteger = 0UI
+    Public globTypeRele3 As UInteger = 0UI
+    Public globTypeRele4 As UInteger = 0UI
 
     ' Глобальная переменная "Альтернативная логика" реле.
     Public isAltLogicRele As Boolean = False

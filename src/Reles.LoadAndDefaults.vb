@@ -257,13 +257,13 @@ Partial Public Class Reles
 
         ' Отключаем 2-е реле через ТС выбранного объекта
         dataIO_DB = New workWithDB(connProviderConfig)
-        isWorkTermStab = dataIO_DB.IsKeysOfZone(codeDevice)
+        isWorkTermStab = dataIO_DB.IsWorkTermStab(codeDevice)
 
         ' Отключаем 2-е реле
         dataIO_DB = New workWithDB(connProviderConfig)
         ' The result stays in isWorkTermStab. BtnChange_Click reads it again to keep relay 2 and
         ' the reset-all button locked.
-        isWorkTermStab = dataIO_DB.IsKeysOfZone(codeDevice)
+        isWorkTermStab = dataIO_DB.IsWorkTermStab(codeDevice)
         ' Shown first, then hidden only while thermal stabilisation holds relay 2.
         distCtrlRele2.Visible = True
         If isWorkTermStab Then

@@ -158,10 +158,10 @@ Partial Public Class Reles
 
         rc = dataIO_DB.MakeNonReaderQuery_ChkErr(sqlQstr)
         ' These globals receive the relay type codes from row 0, not the zone masks.
-        PrjConstants.globMaskRele1 = typesRele(0, 0)
-        PrjConstants.globMaskRele2 = typesRele(0, 1)
-        PrjConstants.globMaskRele3 = typesRele(0, 2)
-        PrjConstants.globMaskRele4 = typesRele(0, 3)
+        PrjConstants.globTypeRele1 = typesRele(0, 0)
+        PrjConstants.globTypeRele2 = typesRele(0, 1)
+        PrjConstants.globTypeRele3 = typesRele(0, 2)
+        PrjConstants.globTypeRele4 = typesRele(0, 3)
     End Sub
 
     Private Sub Reles_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed

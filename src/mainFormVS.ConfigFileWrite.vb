@@ -461,7 +461,7 @@ Partial Public Class mainFormVS
                 ДляДомаИОфисаВариант2ToolStripMenuItem.Enabled = True
                 ДляДомаИОфисаВариант3ToolStripMenuItem.Enabled = True
 
-                iconReliabGuard.Enabled = True
+                iconHeatProtectFlooding.Enabled = True
                 iconDacha.Enabled = True
                 reliableProtection.Enabled = True
                 iconGuardFire.Enabled = True

@@ -113,7 +113,7 @@ Partial Class mainFormVS
         Me.КопияБДToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.ВыходToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
-        Me.iconReliabGuard = New System.Windows.Forms.ToolStripMenuItem
+        Me.iconHeatProtectFlooding = New System.Windows.Forms.ToolStripMenuItem
         Me.iconDacha = New System.Windows.Forms.ToolStripMenuItem
         Me.reliableProtection = New System.Windows.Forms.ToolStripMenuItem
         Me.iconGuardFire = New System.Windows.Forms.ToolStripMenuItem
@@ -841,18 +841,18 @@ Partial Class mainFormVS
         'ToolStripMenuItem1
         '
         Me.ToolStripMenuItem1.BackColor = System.Drawing.Color.YellowGreen
-        Me.ToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.iconReliabGuard, Me.iconDacha, Me.reliableProtection, Me.iconGuardFire, Me.iconForHomeOffice1, Me.iconForHomeOffice2NotMinZone, Me.iconForHomeOffice3})
+        Me.ToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.iconHeatProtectFlooding, Me.iconDacha, Me.reliableProtection, Me.iconGuardFire, Me.iconForHomeOffice1, Me.iconForHomeOffice2NotMinZone, Me.iconForHomeOffice3})
         Me.ToolStripMenuItem1.Image = CType(resources.GetObject("ToolStripMenuItem1.Image"), System.Drawing.Image)
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
         Me.ToolStripMenuItem1.Size = New System.Drawing.Size(28, 25)
         Me.ToolStripMenuItem1.ToolTipText = "Установка новой конфигурации"
         '
-        'iconReliabGuard
+        'iconHeatProtectFlooding
         '
-        Me.iconReliabGuard.BackColor = System.Drawing.Color.MediumSeaGreen
-        Me.iconReliabGuard.Name = "iconReliabGuard"
-        Me.iconReliabGuard.Size = New System.Drawing.Size(336, 22)
-        Me.iconReliabGuard.Text = "1) «Управление теплом, защита от затопления»"
+        Me.iconHeatProtectFlooding.BackColor = System.Drawing.Color.MediumSeaGreen
+        Me.iconHeatProtectFlooding.Name = "iconHeatProtectFlooding"
+        Me.iconHeatProtectFlooding.Size = New System.Drawing.Size(336, 22)
+        Me.iconHeatProtectFlooding.Text = "1) «Управление теплом, защита от затопления»"
         '
         'iconDacha
         '

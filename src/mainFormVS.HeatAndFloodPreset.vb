@@ -87,9 +87,9 @@ Partial Public Class mainFormVS
 #Region " ' К О Н Ф И Г У Р А Ц И И   П Р И Б О Р О В "
 
     ''' <summary>
-    ''' Also handles iconReliabGuard.Click, so that toolbar icon applies this same preset.
+    ''' Also handles iconHeatProtectFlooding.Click, so that toolbar icon applies this same preset.
     ''' </summary>
-    Private Sub УправТеплЗащЗатоплToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles УправТеплЗащЗатоплToolStripMenuItem.Click, iconReliabGuard.Click
+    Private Sub УправТеплЗащЗатоплToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles УправТеплЗащЗатоплToolStripMenuItem.Click, iconHeatProtectFlooding.Click
         ' True asks for confirmation first; the closing message appears either way.
         CntrlHeatProtectFlooding(True)
     End Sub

@@ -39,7 +39,7 @@ Partial Public Class mainFormVS
     Friend WithEvents ОхранаОтПожараToolStripMenuItem As Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem1 As Windows.Forms.ToolStripMenuItem
     Friend WithEvents btnDelAllTelDev As Windows.Forms.Button
-    Friend WithEvents iconReliabGuard As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents iconHeatProtectFlooding As Windows.Forms.ToolStripMenuItem
     Friend WithEvents iconDacha As Windows.Forms.ToolStripMenuItem
     Friend WithEvents reliableProtection As Windows.Forms.ToolStripMenuItem
     Friend WithEvents iconGuardFire As Windows.Forms.ToolStripMenuItem

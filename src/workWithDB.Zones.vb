@@ -307,7 +307,7 @@ Partial Public Class workWithDB
     ''' Перенумеровывает ключи прибора (НомерКлючаВПриборе = 1..N в прежнем порядке) после удаления
     ''' ключа. 0 - готово, 1 - сбой записи.
     ''' </summary>
-    Public Function GetAllCodeKeysOfDevice(deviceCode As Integer) As Integer
+    Public Function RenumberKeysOfDevice(deviceCode As Integer) As Integer
         Dim rows As List(Of Object()) = RowsParams("SELECT КодКлюча, НомерКлючаВПриборе" & keysOfDevice & " ORDER BY НомерКлючаВПриборе, КодКлюча", deviceCode)
         Dim rc As Integer = 0
         For j As Integer = 0 To rows.Count - 1
@@ -423,7 +423,7 @@ Partial Public Class workWithDB
     ''' Включена ли у прибора термостабилизация (Приборы.ДоступВыборТермостблзр) - тогда реле 2 занято ею.
     ''' Нет прибора - False.
     ''' </summary>
-    Public Function IsKeysOfZone(deviceCode As UInt32) As Boolean
+    Public Function IsWorkTermStab(deviceCode As UInt32) As Boolean
         Return DbFlag(ValueParams("SELECT ДоступВыборТермостблзр FROM Приборы WHERE КодПРИБОРА = ?", CInt(deviceCode)))
     End Function
 #End Region
