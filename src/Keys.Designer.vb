@@ -34,9 +34,9 @@ Partial Class Keys
         Me.keysZone = New System.Windows.Forms.DataGridView()
         Me.codeKey = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.DeviceType = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.NameDevice = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.comment = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.numKeyInDevice = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ownerKey = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.typeKey = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.valueKey = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.valueKeyPortal = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.grpTypeKey = New System.Windows.Forms.GroupBox()
@@ -118,7 +118,7 @@ Partial Class Keys
         DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.keysZone.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
         Me.keysZone.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.keysZone.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.codeKey, Me.DataGridViewTextBoxColumn1, Me.DeviceType, Me.NameDevice, Me.comment, Me.valueKey, Me.valueKeyPortal})
+        Me.keysZone.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.codeKey, Me.DataGridViewTextBoxColumn1, Me.numKeyInDevice, Me.ownerKey, Me.typeKey, Me.valueKey, Me.valueKeyPortal})
         Me.keysZone.Location = New System.Drawing.Point(20, 20)
         Me.keysZone.MultiSelect = False
         Me.keysZone.Name = "keysZone"
@@ -157,42 +157,42 @@ Partial Class Keys
         Me.DataGridViewTextBoxColumn1.Visible = False
         Me.DataGridViewTextBoxColumn1.Width = 50
         '
-        'DeviceType
+        'numKeyInDevice
         '
-        Me.DeviceType.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
+        Me.numKeyInDevice.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
-        Me.DeviceType.DefaultCellStyle = DataGridViewCellStyle3
-        Me.DeviceType.FillWeight = 60.0!
-        Me.DeviceType.Frozen = True
-        Me.DeviceType.HeaderText = "Номер ключа в приборе"
-        Me.DeviceType.MinimumWidth = 80
-        Me.DeviceType.Name = "DeviceType"
-        Me.DeviceType.ReadOnly = True
-        Me.DeviceType.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.DeviceType.ToolTipText = "номер ключа в приборе"
+        Me.numKeyInDevice.DefaultCellStyle = DataGridViewCellStyle3
+        Me.numKeyInDevice.FillWeight = 60.0!
+        Me.numKeyInDevice.Frozen = True
+        Me.numKeyInDevice.HeaderText = "Номер ключа в приборе"
+        Me.numKeyInDevice.MinimumWidth = 80
+        Me.numKeyInDevice.Name = "numKeyInDevice"
+        Me.numKeyInDevice.ReadOnly = True
+        Me.numKeyInDevice.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.numKeyInDevice.ToolTipText = "номер ключа в приборе"
         '
-        'NameDevice
+        'ownerKey
         '
         DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
-        Me.NameDevice.DefaultCellStyle = DataGridViewCellStyle5
-        Me.NameDevice.HeaderText = "Собственник"
-        Me.NameDevice.MaxInputLength = 50
-        Me.NameDevice.MinimumWidth = 150
-        Me.NameDevice.Name = "NameDevice"
-        Me.NameDevice.ReadOnly = True
-        Me.NameDevice.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.NameDevice.ToolTipText = "Владелец ключа"
+        Me.ownerKey.DefaultCellStyle = DataGridViewCellStyle5
+        Me.ownerKey.HeaderText = "Собственник"
+        Me.ownerKey.MaxInputLength = 50
+        Me.ownerKey.MinimumWidth = 150
+        Me.ownerKey.Name = "ownerKey"
+        Me.ownerKey.ReadOnly = True
+        Me.ownerKey.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.ownerKey.ToolTipText = "Владелец ключа"
         '
-        'comment
+        'typeKey
         '
         DataGridViewCellStyle6.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
-        Me.comment.DefaultCellStyle = DataGridViewCellStyle6
-        Me.comment.HeaderText = "Тип ключа"
-        Me.comment.MinimumWidth = 100
-        Me.comment.Name = "comment"
-        Me.comment.ReadOnly = True
-        Me.comment.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.comment.ToolTipText = "Тип ключа: ключ управления или доступа"
+        Me.typeKey.DefaultCellStyle = DataGridViewCellStyle6
+        Me.typeKey.HeaderText = "Тип ключа"
+        Me.typeKey.MinimumWidth = 100
+        Me.typeKey.Name = "typeKey"
+        Me.typeKey.ReadOnly = True
+        Me.typeKey.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.typeKey.ToolTipText = "Тип ключа: ключ управления или доступа"
         '
         'valueKey
         '
@@ -373,9 +373,9 @@ Partial Class Keys
     Friend WithEvents lbIdKeyCodePortal As System.Windows.Forms.Label
     Friend WithEvents codeKey As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DeviceType As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents NameDevice As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents comment As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents numKeyInDevice As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ownerKey As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents typeKey As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents valueKey As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents valueKeyPortal As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents OpenFileDialogReadKey As System.Windows.Forms.OpenFileDialog
