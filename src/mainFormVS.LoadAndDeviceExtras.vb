@@ -463,10 +463,10 @@ Partial Public Class mainFormVS
 
     End Sub
     ''' <summary>
-    ''' Overload that fills nothing. For an access-point zone it disables the alarm button, tail-off
+    ''' For an access-point zone it disables the alarm button, tail-off
     ''' control and 24-hour option along with their labels; for any other type it enables them.
     ''' </summary>
-    Private Sub fillArrFromForme(ByRef forma As extParamAlarmZon, typeZone As String)
+    Private Sub EnableAlarmZoneOptions(ByRef forma As extParamAlarmZon, typeZone As String)
         Dim enabledForm As Boolean
 
         enabledForm = False

@@ -101,7 +101,7 @@ Partial Public Class mainFormVS
                 End If
 
                 ' устанавливаем в форму поля из текст. полей
-                fillArrFromForme(extFZone, sTypeZone)
+                EnableAlarmZoneOptions(extFZone, sTypeZone)
 
                 ' переносим данные по релейным выходам за пределами репл. таблицы
                 nOutState = 0
