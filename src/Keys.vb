@@ -1151,7 +1151,7 @@ Public Class Keys
         ' File names are appended to this root with no separator between them.
         pathAndNameFile = SaveFileDialog_START_TM.InitialDirectory
         'выясняем наличие файла - если есть TM-CODE.TXT - его удаляем из корневой директории прибора
-        If File.Exists(pathAndNameFile + "TM-CODE.TXT") = True Then File.Delete(pathAndNameFile + "TM-CODE.TXT")
+        If File.Exists(pathAndNameFile + fileTMCode) = True Then File.Delete(pathAndNameFile + fileTMCode)
 
         ' The UI thread is blocked for 3 seconds between removing the old code file and creating
         ' the control file.
