@@ -75,7 +75,7 @@ Partial Public Class Reles
                 typeZoneDIG = 20
             Case "Оповещение"
                 typeZoneDIG = 14
-            Case "Альт. логика реле"
+            Case "Альт. логика реле", "Альтерн. логика"
                 typeZoneDIG = 11
         End Select
         ConvReleTypeSTRToDig = typeZoneDIG

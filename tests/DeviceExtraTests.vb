@@ -194,6 +194,15 @@ Public Class DeviceExtraTests
                             Relays(form, Sub(r) seen.AddRange({r.lbTypeRele1.Text, r.lbTypeRele2.Text, r.cbZone1OnRele2.Checked, r.lbTypeRele3.Text, r.distCtrlRele3.Checked, r.lbTypeRele4.Text}))
                             Assert.Equal(New Object() {" Пожар", " Тревога", True, " Дистанционное", True, " Оповещение"}, seen.ToArray())
                             Assert.Equal(New UInteger() {1, 0, 0, 1, 20, 0, 14, 0}, Relay(form))
+                            ' реле типа 11, как его записывает чтение конфигурации, остается 11 после "Изменить" - "Применить"
+                            TestDb.Exec("UPDATE Приборы SET ТипРеле2 = 11, Реле2 = 0")
+                            Relays(form, Sub(r)
+                                             seen.Add(r.lbTypeRele2.Text)
+                                             Ui.Press(r.btnChange)
+                                             Ui.Press(r.btnOk)
+                                         End Sub)
+                            seen.Add(CInt(TestDb.Scalar("SELECT ТипРеле2 FROM Приборы")))
+                            Assert.Equal(New Object() {" Альтерн. логика", 11}, seen.Skip(6).ToArray())
                         End Sub)
     End Sub
 
